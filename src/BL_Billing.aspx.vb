@@ -1,0 +1,359 @@
+Imports System.Data
+Imports System.Data.SqlClient
+Imports Microsoft.VisualBasic
+Imports System.Globalization
+Imports System.Web.Security
+Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
+Imports System.Web
+Imports System.Web.UI
+Imports System.Web.UI.WebControls
+Imports System.Web.UI.HtmlControls
+
+Partial Class BL_Billing
+    Inherits System.Web.UI.Page
+
+    Protected WithEvents btnShowEmployee As HtmlInputButton
+    Protected WithEvents UpdatepanelMaster1 As UpdatePanel
+    Protected WithEvents form1 As HtmlForm
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim objHospitalDto As HospitalDto
+        Dim objHospitalBLL As HospitalBLL
+        Dim objDataTable As DataTable
+        Dim dtDecimal As New DataTable
+        Try
+            _genfun.CheckSession()
+            LoadAuthority(Session("UserCode").ToString)
+            EditDelRights("")
+            mhCode = Session("HoCode").ToString()
+            userCode = Session("UserCode").ToString()
+            hfuserCode.Value = userCode
+            hfmhcode.Value = mhCode
+            counterCode = hfCounter.Value
+            objHospitalDto = New HospitalDto
+            Dim objHospitalCriteria As Criteria
+            Dim objHospitalInfo As HospitalDto = New HospitalDto
+            objHospitalBLL = New HospitalBLL()
+            objHospitalCriteria = New Criteria()
+            objHospitalInfo = objHospitalBLL.Retrieve(objHospitalCriteria)(0)
+            decimalCount = Convert.ToInt32(objHospitalInfo.HospitalDecimal)
+            hidDecimal.Value = IIf(decimalCount = 0, 2, decimalCount)
+            FinYr = SettingsBll.GetFinancialYear(System.DateTime.Now)
+
+            If Not IsPostBack Then
+                _genfun.RunScript(Me, "$('#btnInsurance').css('visibility','hidden');", True)
+                Me.ViewState("IPCreditSel") = "Y"
+
+                objDataTable = New DataTable
+                objDataTable = _billingBLL.GetAssameBillType(mhCode)
+                If objDataTable.Rows.Count > 0 Then
+                    hfOpCreditColl.Value = IIf(IsDBNull(objDataTable.Rows(0)("MHC_OPCREDITCOLL")) = True, "N", objDataTable.Rows(0)("MHC_OPCREDITCOLL"))
+                    hfPartial.Value = IIf(IsDBNull(objDataTable.Rows(0)("Mhc_Blpartialpay")) = True, "N", objDataTable.Rows(0)("Mhc_Blpartialpay"))
+                    hdnUserShift.Value = objDataTable.Rows(0)("MHC_USERCASHSHIFT") & ""
+                    hdnDigitalPrint.Value = objDataTable.Rows(0)("MHC_DIGITALBILL") & ""
+                    hdnDiagnosticCenter.Value = objDataTable.Rows(0)("MHC_DIAGNOSTICCenter") & ""
+                End If
+                If Request("from") = "op" Then
+                    hdfrom.Value = Request("from")
+                    hdnconsoleedit.Value = Request("editmode")
+                    hdvisitslno.Value = Request("visitslno")
+                    hfopcslno.Value = Request("opcslno")
+                    hfSplitBill.Value = Request("Split")
+                    oucode = Request("OutletCode").ToString()
+                    counterCode = Request("CounterCode").ToString()
+                    hfCounter.Value = counterCode
+                    If Not Request("docname") = "" Then
+                        txtDoctor.Value = Request("docname")
+                        hidDocCode.Value = Request("doccode")
+                    End If
+                    hfisconsolidated.Value = "Y"
+                ElseIf Request("Cmodule") = "NS" Or Request("module") = "NS" Then
+                    lblBillMode.InnerText = "IP"
+                    dtDecimal = _billingBLL.GetNursparamDetails(Session("OutletCode"))
+                    If dtDecimal.Rows.Count > 0 Then
+                        counterCode = IIf(IsDBNull(dtDecimal.Rows(0)("CN_LABCODE")) = True, "", dtDecimal.Rows(0)("CN_LABCODE"))
+                        hfCounter.Value = counterCode
+                        oucode = IIf(IsDBNull(dtDecimal.Rows(0)("OU_LABCODE")) = True, "", dtDecimal.Rows(0)("OU_LABCODE"))
+                        hfshw_Discount.Value = IIf(IsDBNull(dtDecimal.Rows(0)("nsc_ShowDiscinBilling")) = True, "", dtDecimal.Rows(0)("nsc_ShowDiscinBilling"))
+                        Session("CounterCode") = counterCode
+                        If Session("CounterCode") Is Nothing Then
+                            _genfun.RunScript(Me, "window.parent.$('#CallingPageDiv').dialog('close');", False)
+                        End If
+                    End If
+                    If String.IsNullOrEmpty(oucode) Then
+                        _genfun.RunScript(Me, "ShowError('Warning','Set nursing station bill outlet.');", True)
+                        _genfun.RunScript(Me, "disablecontrols();", True)
+                        txtPatientID.Disabled = True
+                        Exit Sub
+                    ElseIf String.IsNullOrEmpty(counterCode) Then
+                        _genfun.RunScript(Me, "ShowError('Warning','Set nursing station bill counter.');", True)
+                        _genfun.RunScript(Me, "disablecontrols();", True)
+                        txtPatientID.Disabled = True
+                        Exit Sub
+                    End If
+                ElseIf Request("module") = "CA" Then
+                    If String.IsNullOrEmpty(Session("BlOuCode").ToString()) Then
+                        _genfun.RunScript(Me, "ShowError('Warning','Set casualty bill outlet.');", True)
+                        _genfun.RunScript(Me, "disablecontrols();", True)
+                        txtPatientID.Disabled = True
+                        Exit Sub
+                    ElseIf String.IsNullOrEmpty(Session("BlCnCode").ToString()) Then
+                        _genfun.RunScript(Me, "ShowError('Warning','Set casualty bill counter.');", True)
+                        _genfun.RunScript(Me, "disablecontrols();", True)
+                        txtPatientID.Disabled = True
+                        Exit Sub
+                    End If
+                    oucode = Session("BlOuCode").ToString()
+                    counterCode = Session("BlCnCode").ToString()
+                    hfCounter.Value = counterCode
+                ElseIf Request("Cmodule") = "RD" Or Request("module") = "RD" Then
+                    If String.IsNullOrEmpty(Session("OutletCode").ToString()) Then
+                        _genfun.RunScript(Me, "ShowError('Warning','Set radiology bill outlet.');", True)
+                        _genfun.RunScript(Me, "disablecontrols();", True)
+                        txtPatientID.Disabled = True
+                        Exit Sub
+                    ElseIf String.IsNullOrEmpty(Session("CounterCode").ToString()) Then
+                        _genfun.RunScript(Me, "ShowError('Warning','Set radiology bill counter.');", True)
+                        _genfun.RunScript(Me, "disablecontrols();", True)
+                        txtPatientID.Disabled = True
+                        Exit Sub
+                    End If
+                    oucode = Session("OutletCode").ToString()
+                    counterCode = Session("CounterCode").ToString()
+                    hfCounter.Value = counterCode
+                ElseIf Request("Cmodule") = "LR" Or Request("module") = "LR" Then
+                    If Session("CounterCode") Is Nothing Then
+                        _genfun.RunScript(Me, "window.parent.$('#CallingPageDiv').dialog('close');", False)
+                    End If
+                    oucode = Session("OutletCode").ToString()
+                    lblBillMode.InnerText = "IP"
+                ElseIf Request("from") = "disbill" Then
+                    lblBillMode.InnerText = "IP"
+                    ddlBill.SelectedValue = "I"
+                    counterCode = Request("cncode")
+                    hfCounter.Value = counterCode
+                    oucode = Request("oucode")
+                    Session("CounterCode") = counterCode
+                    btNew.Enabled = False
+                    If Session("CounterCode") Is Nothing Then
+                        _genfun.RunScript(Me, "window.parent.$('#CallingPageDiv').dialog('close');", False)
+                    End If
+                ElseIf Not Request("from") = "op" Then
+                    oucode = Session("OutletCode").ToString()
+                    counterCode = Session("CounterCode").ToString()
+                    hfCounter.Value = counterCode
+                End If
+                hfoucode.Value = oucode
+
+                ''-----------------------StaffCredit Cutomer And Payroll----------
+                Dim objoPBillBLL As New OPBillBLL
+                Dim dtstaffcredit As DataTable
+                dtstaffcredit = objoPBillBLL.GetStaffcreditcustomer()
+                If dtstaffcredit.Rows.Count > 0 Then
+                    hidPayroll.Value = dtstaffcredit.Rows(0).Item("OPC_PAYROLL").ToString
+                    hidStaffCust.Value = dtstaffcredit.Rows(0).Item("CUC_NAME").ToString
+                    hidStaffCucode.Value = dtstaffcredit.Rows(0).Item("OPC_STAFFCRCOCODE").ToString
+                Else
+                    hidPayroll.Value = "N"
+                    hidStaffCust.Value = ""
+                    hidStaffCucode.Value = ""
+                End If
+
+                objHospitalCriteria.Clear()
+                objHospitalCriteria.Add("MH_Code", "=", Session("HoCode"), " ")
+                Dim _objMultiDal As New MultiHospitalBLL
+                Dim dtlst As DataTable = _objMultiDal.RetrieveAsDt(objHospitalCriteria)
+                If dtlst.Rows.Count <> 0 Then
+                    hidTaxOnNet.Value = dtlst.Rows(0)("MHC_TAXONNET").ToString
+                    hidMhcGst.Value = dtlst.Rows(0)("MHC_GST").ToString
+                End If
+
+                If hidMhcGst.Value <> "N" Then
+                    lblTax.Visible = True
+                    lblTaxtitle.Visible = True
+                    lbltdtax.Visible = True
+                    lblCesstitle.Visible = True
+                    lbltdcess.Visible = True
+                Else
+                    lblTax.Visible = False
+                    lblTaxtitle.Visible = False
+                    lbltdtax.Visible = False
+                    TaxHead.InnerText = ""
+                    TaxHeadAmt.InnerText = ""
+                    lblCesstitle.Visible = False
+                    lbltdcess.Visible = False
+                End If
+
+                GetParameterDetails()
+                GenerateBillNo()
+                GetBillDate()
+                FillRepeater("")
+                Dim objPkdt = CType(_billingBLL.GetPackageApprovalStatus, DataTable)
+                If objPkdt.Rows.Count > 0 Then
+                    Dim Code As Object
+                    Code = IIf(IsDBNull(objPkdt.Rows(0).Item("hoc_nonptdefault_ptcode")), "N", objPkdt.Rows(0).Item("hoc_nonptdefault_ptcode"))
+                    If Code <> "N" Then
+                        hidPatientType.Value = IIf(IsDBNull(objPkdt.Rows(0).Item("hoc_nonptdefault_ptcode")), "N", objPkdt.Rows(0).Item("hoc_nonptdefault_ptcode"))
+                        txtPatientType.Value = IIf(IsDBNull(objPkdt.Rows(0).Item("PTC_DESC")), "N", objPkdt.Rows(0).Item("PTC_DESC"))
+                    End If
+                End If
+
+                If hfCashType.Value <> "N" Then
+                    ddlBill.Items.Add(New ListItem("Cash", "C"))
+                End If
+                If hfCreditType.Value <> "N" Then
+                    ddlBill.Items.Add(New ListItem("Credit", "R"))
+                End If
+                If hfCompliType.Value <> "N" Then
+                    ddlBill.Items.Add(New ListItem("Complimentary", "M"))
+                End If
+                If hfIpcredittype.Value <> "N" Then
+                    ddlBill.Items.Add(New ListItem("InPatient", "I"))
+                End If
+                If hfOpCredit.Value <> "N" Then
+                    ddlBill.Items.Add(New ListItem("OpCredit", "O"))
+                End If
+                ddlBill.DataBind()
+                If ddlBill.Items.Count > 0 Then
+                    If Request("Cmodule") = "NS" Or Request("module") = "NS" Then
+                        If hfIpcredittype.Value = "Y" Then
+                            ddlBill.SelectedValue = "I"
+                            ddlBill.Enabled = False
+                            hdnipop.Value = "I"
+                        Else
+                            ddlBill.SelectedIndex = 0
+                            ddlBill.Enabled = True
+                        End If
+                        txtPatientID.Value = Request("Pt_No")
+                        hidPatientID.Value = txtPatientID.Value
+                        If Not Request("Pt_No") = "" Then
+                            txtPatientID.Disabled = True
+                            btSearch_ServerClick(sender, e)
+                        End If
+                    ElseIf Request("Cmodule") = "LR" Or Request("module") = "LR" Then
+                        If hfIpcredittype.Value = "Y" Then
+                            ddlBill.SelectedValue = "I"
+                            ddlBill.Enabled = False
+                        Else
+                            ddlBill.SelectedIndex = 0
+                            ddlBill.Enabled = True
+                        End If
+                        If Request("Disable") = 1 Then
+                            ddlBill.Enabled = False
+                        End If
+                    ElseIf (Request("Cmodule") = "RD" Or Request("module") = "RD") And Not Request("isfrompeding") = "PedingRequest" Then
+                        ddlBill.SelectedIndex = 0
+                        ddlBill.Enabled = True
+                        txtPatientID.Value = Request("Pt_No")
+                        hidPatientID.Value = txtPatientID.Value
+                        If Not Request("Pt_No") = "" Then
+                            txtPatientID.Disabled = True
+                        End If
+                        btnlnkdpatient.Enabled = False
+                        If Request("bmcslno") = "" Or Request("bmcslno") = Nothing Then
+                            btSearch_ServerClick(sender, e)
+                        End If
+                        btnlnkdpatient.Enabled = False
+                    Else
+                        ddlBill.SelectedIndex = 0
+                    End If
+                End If
+                If Not Request("pkcode") = "" And Not Request("pkcode") Is Nothing Then
+                    hidpkcode.Value = Request("pkcode")
+                End If
+                If Not Request("ptno") = "" And Not Request("ptype") = "" Then
+                    hdptype.Value = Request("ptype").Trim
+                    hdptno.Value = Request("ptno")
+                    Loadpatient(Request("ptno"), "")
+                    If Request("bmcslno") = "" Or Request("bmcslno") = Nothing Then
+                        SearchPatient(Request("ptno"), Request("ptype").Trim)
+                    End If
+                    AdvanceView(0, txtPatientID.Value, Session("HoCode").ToString())
+                    If hfPendingSelection.Value = "N" And Not Request("prslno") = "" Then
+                        LoadProcedureList(Nothing)
+                    ElseIf hfPendingSelection.Value = "Y" Then
+                        If grdproced.Rows.Count >= 1 Then
+                            Dim _genfun As New GenFunction
+                            _genfun.RunScript(Me, "LoadProcedure();", True)
+                        End If
+                    ElseIf hfPendingSelection.Value = "D" Then
+                        btDetailView_ServerClick(sender, e)
+                    End If
+                End If
+
+                If ddlBill.SelectedValue = "M" Then
+                    lblCustomer.Text = "Compli.Type"
+                    txtCustomer.Disabled = False
+                    txtCustomer.Attributes.Add("class", "Mandatory")
+                ElseIf ddlBill.SelectedValue = "R" Then
+                    lblCustomer.Text = "Customer"
+                    txtCustomer.Disabled = False
+                    txtCustomer.Attributes.Add("class", "Mandatory")
+                Else
+                    lblCustomer.Text = "Customer"
+                    txtCustomer.Attributes.Add("class", " ")
+                    txtCustomer.Disabled = True
+                End If
+                If Not Request("bmcslno") = "" And Not Request("bmcslno") = Nothing Then
+                    If Request("Prod") = "R" Then
+                        hidMode.Value = "R"
+                        LoadBillForClone(Request("bmcslno"))
+                    Else
+                        hdnopcslno.Value = Request("opcslno")
+                        hdnopno.Value = Request("opno")
+                        hdbmcslno.Value = Request("bmcslno")
+                        If Not CheckExistingOfLock(Request("bmcslno")) Then
+                            Exit Sub
+                        End If
+                    End If
+                End If
+                GetCreditLimit()
+
+            Else
+                hdnChanged.Value = "0"
+            End If
+
+            Dim objRegBLL As New RegistrationBLL
+            hdnManRefDoCode.Value = objRegBLL.GetdetailsforMANDT("BMC_DOCODE", "BILLING")
+            hdnManRefHosCode.Value = objRegBLL.GetdetailsforMANDT("RH_CODE", "BILLING")
+            If hdnManRefDoCode.Value = "" Then hdnManRefDoCode.Value = "N"
+            If hdnManRefHosCode.Value = "" Then hdnManRefHosCode.Value = "N"
+            oucode = hfoucode.Value
+            DisableControlsOnLoad()
+            Timeval = DateTime.Now.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
+            _genfun.RunScript(Me, "SetDateTimePicker();", True)
+            _genfun.RunScript(Me, "FormatNumbers();", True)
+            If hidinsslno.Value = "" Then
+                _genfun.RunScript(Me, "StaffCreditSetting();", True)
+            End If
+            _genfun.RunScript(Me, "ShowMandatory();", True)
+            If ddlBill.SelectedValue = "C" Or ddlBill.SelectedValue = "M" Or txtPatientID.Value = "" Then
+                _genfun.RunScript(Me, "$('#btnInsurance').css('visibility','hidden');", True)
+                If txtScheme.Value <> "" Then
+                    chkScheme.Checked = True
+                Else
+                    chkScheme.Checked = False
+                    chkScheme.Disabled = True
+                End If
+            ElseIf ddlBill.SelectedValue = "I" Or ddlBill.SelectedValue = "O" Then
+                _genfun.RunScript(Me, "$('#btnInsurance').css('visibility','hidden');", True)
+                If txtScheme.Value <> "" Then
+                    chkScheme.Checked = True
+                Else
+                    chkScheme.Checked = False
+                    chkScheme.Disabled = True
+                End If
+            ElseIf hdnDiagnosticCenter.Value = "Y" Then
+                _genfun.RunScript(Me, "$('#btnInsurance').css('visibility','visible');", True)
+            Else
+                _genfun.RunScript(Me, "$('#btnInsurance').css('visibility','hidden');", True)
+            End If
+
+
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+        End Try
+    End Sub
+
+End Class
