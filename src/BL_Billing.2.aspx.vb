@@ -1,7 +1,7 @@
 Imports System.Web.UI
 Imports System.IO
 Imports System.Data.SqlClient
-Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.Domain
 Imports System.Data
 Imports System.Web.UI.HtmlControls
 Imports System.Web
@@ -15,7 +15,7 @@ Partial Class BL_Billing
     ''' co-payment and focus. Exceptions are only logged, so a failure part-way leaves the screen in
     ''' whatever state was reached.
     ''' </summary>
-    Protected Sub btSearch_ServerClick(ByVal sender As Object, ByVal e As EventArgs)
+    Protected Sub btSearch_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btSearch.ServerClick
 
         Dim PatientLinkDt As DataTable
         Dim AdmissionDt As DataTable

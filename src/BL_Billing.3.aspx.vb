@@ -5,7 +5,7 @@ Imports System.Globalization
 Imports System.Text
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
-Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.Domain
 
 Partial Public Class BL_Billing
     Inherits System.Web.UI.Page

@@ -6,8 +6,8 @@ Imports System.Web.UI
 Imports System.Web.UI.HtmlControls
 Imports System.Drawing
 Imports System.Linq
-Imports Cylaza.Sysatro.CAS.Domain
-Imports CylazaFx40.Sysatro.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
+Imports Cylaza.Mediware.CAS.Core
 
 Partial Public Class BL_Billing
     Inherits System.Web.UI.Page
@@ -37,7 +37,7 @@ Partial Public Class BL_Billing
 #Region "Free Code"
     Public Sub DisableControlsOnLoad()
 
-        Dim objBillBll As New Cylaza.Sysatro.CAS.Domain.BillingBLL
+        Dim objBillBll As New Cylaza.Mediware.CAS.Domain.BillingBLL
         If Request("from") = "op" Then
             _genfun.RunScript(Me, "disablecontrols();", True)
             btnPrint.Visible = False

@@ -7,8 +7,8 @@ Imports System.Reflection
 Imports System.Drawing
 Imports System.Web
 Imports CylazaFx40.Sysatro.CAS.SqlDataLayer
-Imports CylazaFx40.Sysatro.CAS.Core
-Imports CylazaFx40.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
 Imports System.Web.UI.HtmlControls
 Imports System.Web.Hosting
 Imports System.IO
@@ -17,7 +17,18 @@ Partial Public Class BL_Billing
     Inherits System.Web.UI.Page
     Implements System.Web.SessionState.IRequiresSessionState
 
-    Dim _genfun As GenFunction
+    Dim _genfun As New GenFunction
+    Dim _billingBLL As New BillingBLL
+    Dim billBLL As New BillingBLL
+    Dim decimalCount As Integer = 2
+    Dim counterCode As String = ""
+    Dim oucode As String = ""
+    Dim ipno As String = ""
+    Dim userCode As String = ""
+    Dim FinYr As String = ""
+    Protected Timeval As String = ""
+    Dim dSender As Object
+    Dim DE As EventArgs = EventArgs.Empty
 
     Protected WithEvents ddlBill As Global.System.Web.UI.WebControls.DropDownList
     Protected WithEvents lblBillMode As Global.System.Web.UI.HtmlControls.HtmlGenericControl

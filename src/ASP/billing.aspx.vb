@@ -1,5 +1,5 @@
 Imports System.Web.Services
-Imports CylazaFx40.Sysatro.CAS.Core
+Imports Cylaza.Mediware.CAS.Core
 Imports System.Data.OleDb
 Imports VB = Microsoft.VisualBasic
 Imports System.Environment
