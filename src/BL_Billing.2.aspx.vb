@@ -250,7 +250,7 @@ Partial Class BL_Billing
             End If
 
             If intDoccalledFrom = 1 Then
-                Dim genfun As New GenFunction
+                Dim genfun As New Cylaza.Mediware.CAS.Core.GenFunction
                 genfun.RunScript(Me, "LoadProcedure();", True)
             ElseIf intDoccalledFrom = 2 Then
                 btDetailView_ServerClick(sender, e)
@@ -443,7 +443,7 @@ Partial Class BL_Billing
 
             GetCreditLimit()
 
-            If Not (hidPackage.Value.Trim = "") And strAdmissionNo = "" Then   ' ip no check added bec package cant be given for an admitted patient
+            If Not (hidPackage.Value.Trim = "") And strAdmissionNo = "N" Then   ' ip no check added bec package cant be given for an admitted patient
                 btSearchByPack_ServerClick(sender, e)
             End If
 
@@ -558,6 +558,115 @@ Partial Class BL_Billing
             _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Lists the patient's pending procedure requests (ptype IP, OP or all) in grdproced and, with
+    ''' their pending items under each, in rptPendingHead. The patient and type are kept in hdptno
+    ''' and hdptype, from which the grid's paging reloads the list.
+    ''' </summary>
+    Private Sub SearchPatient(ByVal ptno As String, ByVal ptype As String)
+        Try
+            hdptno.Value = ptno
+            hdptype.Value = ptype
+            Dim dtPending As DataTable = _billingBLL.GetPendingRequests(ptno, ptype, mhCode)
+            grdproced.DataSource = dtPending
+            grdproced.DataBind()
+            rptPendingHead.DataSource = dtPending
+            rptPendingHead.DataBind()
+            Dim dtItems As DataTable = _billingBLL.GetPendingRequestItems(ptno, ptype, mhCode)
+            For i As Integer = 0 To rptPendingHead.Items.Count - 1
+                Dim rptDetail As WebControls.Repeater = CType(rptPendingHead.Items(i).FindControl("rptPendingDetail"), WebControls.Repeater)
+                rptDetail.DataSource = New DataView(dtItems, "PR_SLNO = " & dtPending.Rows(i)("PR_SLNO").ToString, "", DataViewRowState.CurrentRows)
+                rptDetail.DataBind()
+            Next
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The patient's advances in grdAdvance, each with its balance and an amount to adjust (0 to
+    ''' start with); hidTotalAdvance holds the total balance and hdnisadv whether there is any. With
+    ''' mode 0 only advances with a balance are listed, otherwise all of them.
+    ''' </summary>
+    Private Sub AdvanceView(ByVal mode As Integer, ByVal ptno As String, ByVal mhcode As String)
+        Try
+            Dim dtAdvance As DataTable = _billingBLL.GetPatientAdvances(ptno, mhcode, mode)
+            Dim totalAdvance As Decimal = 0
+            dtAdvance.Columns.Add("Advance")
+            For Each dr As DataRow In dtAdvance.Rows
+                dr("Advance") = FormatNumber(0, decimalCount, , , TriState.False)
+                totalAdvance += Convert.ToDecimal(dr("BALANCE"))
+            Next
+            grdAdvance.DataSource = dtAdvance
+            grdAdvance.DataBind()
+            hidTotalAdvance.Value = FormatNumber(totalAdvance, decimalCount, , , TriState.False)
+            hdnisadv.Value = IIf(totalAdvance > 0, "Y", "N")
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The patients linked to this one, listed in rptlinkedpatient.
+    ''' </summary>
+    Private Sub linkedPatient(ByVal ptno As String)
+        Try
+            rptlinkedpatient.DataSource = _billingBLL.GetLinkedPatients(ptno)
+            rptlinkedpatient.DataBind()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Switches between editing a saved bill (True) and entering a new one (False): a new bill has
+    ''' nothing to edit, delete or print yet. Editing a saved bill applies the user's rights again.
+    ''' </summary>
+    Private Sub EnableEditting(ByVal bEdit As Boolean)
+        Try
+            btEdit.Enabled = bEdit
+            btDelete.Enabled = bEdit
+            btnPrint.Enabled = bEdit
+            If bEdit Then EditDelRights("")
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens the detail view of the pending requests (divPendingList), listing them first when
+    ''' they are not listed yet.
+    ''' </summary>
+    Protected Sub btDetailView_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btDetailView.ServerClick
+        Try
+            If rptPendingHead.Items.Count = 0 Then SearchPatient(txtPatientID.Value, "all")
+            If rptPendingHead.Items.Count > 0 Then
+                _genfun.RunScript(Me, "$('#divPendingList').dialog({ modal: true, width: '80%' });", True)
+            End If
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads the procedures of the package chosen in txtPackage (hidPackage) as the bill lines. A
+    ''' package cannot be given to an admitted patient.
+    ''' </summary>
+    Protected Sub btSearchByPack_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btSearchByPack.ServerClick
+        Try
+            If hidPackage.Value.Trim = "" Then
+                _genfun.RunScript(Me, "ShowError('Warning','Select a package');", False)
+            ElseIf hdipno.Value <> "" And hdipno.Value <> "N" Then
+                _genfun.RunScript(Me, "ShowError('Warning','Package cannot be given for an admitted patient');", False)
+            Else
+                LoadProcedureByPackage(mhCode, hidPackage.Value.Trim, "N", "", "", "N")
+                txtPackage.Disabled = True
+            End If
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
     End Sub
 
 End Class

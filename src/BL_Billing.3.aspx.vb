@@ -32,7 +32,7 @@ Partial Public Class BL_Billing
 
     Private Function OnPatientNumberEntry(Optional sFrom As String = "") As Integer
         Dim _BillBAl As New BillingBLL
-        Dim sgenFun As GenFunction
+        Dim sgenFun As Cylaza.Mediware.CAS.Core.GenFunction
         Dim sb As StringBuilder
         Dim value As Integer
         Dim dtRegdoc As New DataTable
@@ -40,7 +40,7 @@ Partial Public Class BL_Billing
         Dim Con_date As Date
         Dim _PatientBLL As New PatientBLL
         sb = New StringBuilder
-        sgenFun = New GenFunction
+        sgenFun = New Cylaza.Mediware.CAS.Core.GenFunction
         value = 0
         Dim dateCap As String = ""
         Try
@@ -301,7 +301,7 @@ Partial Public Class BL_Billing
     <WebMethod()>
     Public Shared Function GetDuplicateProcedure(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim dictParam As New Dictionary(Of String, String)
-        Dim sgenFun As New GenFunction
+        Dim sgenFun As New Cylaza.Mediware.CAS.Core.GenFunction
         Dim Reason As String = ""
         Dim Discountdate As New Date
         Dim cls As New BillingBLL
@@ -331,7 +331,7 @@ Partial Public Class BL_Billing
     End Function
 
 
-    Private Sub FillPackageGrid()
+    Private Sub FillPackageGrid() Handles btnPkDoctor.ServerClick
         Dim ds As New DataTable
         rptPackageDoctor.DataSource = Nothing
         rptPackageDoctor.DataBind()
@@ -443,6 +443,10 @@ Partial Public Class BL_Billing
 
     End Sub
 
+
+    Protected Sub rptPackageDoctor_ItemDataBound(ByVal sender As Object, ByVal e As RepeaterItemEventArgs) Handles rptPackageDoctor.ItemDataBound
+        If e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem Then BindPackageDoctor(e)
+    End Sub
 
     Private Sub BindPackageDoctor(ByVal e As System.Web.UI.WebControls.RepeaterItemEventArgs)
         Try

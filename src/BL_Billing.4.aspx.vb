@@ -333,6 +333,21 @@ Partial Public Class BL_Billing
             btCancel.Enabled = False
         End If
     End Sub
+
+    ''' <summary>
+    ''' False when saved bill bmcslno is locked by another user, whose bill may then be neither
+    ''' saved nor cancelled here. A new bill (no bmcslno) is never locked.
+    ''' </summary>
+    Private Function CheckLock(ByVal bmcslno As String) As Boolean
+        Try
+            If bmcslno = "" Then Return True
+            Dim dtLock As DataTable = _billingBLL.GetBillLock(bmcslno)
+            Return dtLock.Rows.Count = 0 OrElse dtLock.Rows(0)("US_CODE").ToString = userCode
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            Return False
+        End Try
+    End Function
 #End Region
 
 End Class

@@ -727,6 +727,15 @@ Partial Public Class BL_Billing
     Protected WithEvents btSearch As Global.System.Web.UI.HtmlControls.HtmlInputButton
 
     '''<summary>
+    '''btnPkDoctor control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents btnPkDoctor As Global.System.Web.UI.HtmlControls.HtmlInputButton
+
+    '''<summary>
     '''hdnBlockIPCreditBL control.
     '''</summary>
     '''<remarks>

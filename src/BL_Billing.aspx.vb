@@ -356,4 +356,164 @@ Partial Class BL_Billing
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Reads the hospital's billing parameters into the hidden fields the page reads: the bill
+    ''' types offered, how the category box works, how pending requests are taken, scheme names,
+    ''' the due alert, credit exclusion, the duplicate check, discount authority, name, rate and
+    ''' tax editing.
+    ''' </summary>
+    Private Sub GetParameterDetails()
+        Try
+            Dim dtParam As DataTable = _billingBLL.GetBillingParameters(mhCode)
+            If dtParam.Rows.Count > 0 Then
+                hfCashType.Value = dtParam.Rows(0)("MHC_BLCASH") & ""
+                hfCreditType.Value = dtParam.Rows(0)("MHC_BLCREDIT") & ""
+                hfCompliType.Value = dtParam.Rows(0)("MHC_BLCOMPLI") & ""
+                hfIpcredittype.Value = dtParam.Rows(0)("MHC_BLIPCREDIT") & ""
+                hfOpCredit.Value = dtParam.Rows(0)("MHC_BLOPCREDIT") & ""
+                hidaliasbased.Value = dtParam.Rows(0)("MHC_ALIASBASED") & ""
+                hidcatselectstatatus.Value = dtParam.Rows(0)("MHC_CATSELECT") & ""
+                hfPendingSelection.Value = dtParam.Rows(0)("MHC_PENDINGSELECTION") & ""
+                hfschemename.Value = dtParam.Rows(0)("MHC_SCHEMENAME") & ""
+                hdnDueAlert.Value = dtParam.Rows(0)("MHC_DUEALERT") & ""
+                hfCreditExcldProcd.Value = dtParam.Rows(0)("BPC_CREDITEXCLPROC") & ""
+                hdnDuplicateItem.Value = dtParam.Rows(0)("BPC_DUPLICATEITEM") & ""
+                hidacceptAthority.Value = dtParam.Rows(0)("BPC_ACCEPTAUTHORITY") & ""
+                hidnameedit.Value = dtParam.Rows(0)("BPC_NAMEEDIT") & ""
+                hidrateedit.Value = dtParam.Rows(0)("BPC_RATEEDIT") & ""
+                hidTaxchange.Value = IIf(dtParam.Rows(0)("BPC_TAXCHANGE") & "" = "Y", "yes", "no")
+            End If
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the next bill number of the counter in the current financial year.
+    ''' </summary>
+    Private Sub GenerateBillNo()
+        Try
+            lblBillNo.InnerText = _billingBLL.GetNextBillNo(counterCode, FinYr)
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A new bill is dated today; the label holds the date as dd/MM/yyyy.
+    ''' </summary>
+    Private Sub GetBillDate()
+        Try
+            billDate = DateTime.Today
+            lblBillDate.InnerText = billDate.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Binds the bill lines to an empty line table, which leaves only the entry row in the footer.
+    ''' </summary>
+    Private Sub FillRepeater(ByVal sFrom As String)
+        Try
+            RptProcedReq.DataSource = NewLineTable()
+            RptProcedReq.DataBind()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An empty bill line table, with the columns of the line tables built by LoadProcedureList.
+    ''' </summary>
+    Private Function NewLineTable() As DataTable
+        Dim dtLines As New DataTable
+        For Each colName As String In ("DataSlno,Slno,Category,CategoryCode,Procedure,ProcedureCode,Lab,LabCode,Units,Rate,Disc%,DiscAmt,NetAmt,Ded%,Deduct,Co%,CoPayAmt,DiscAuth,DiscAuthCode,Insured,PK,DiscountCategory,DiscountCategoryCode,ProMastSlNo,Saved,Removed,Edited,ItemSlno,BMC_CNT,PickUpBy,PickUpDate,ApprovalCode,CollectedStatus,PAC_REJECT,approvalreqd,pcc_type,CreditExcludeProc,PrPkcode,PrRemark,RateEdit,ToothNo,InsConsult,ProDoCode,SH_DATE,OPC_SLNO,Tax,TaxCode,TaxSalePer,TaxAmt,Sgstper,ChTax,CrTax,SgstCh,SgstCr,CgstCh,CgstCr,AllowZeroRate,ReqQty,SchemeDisc%,Minrate,Maxrate,Orgrate,Cessper,CessAmt,ChCess,CrCess,PickupCode").Split(","c)
+            dtLines.Columns.Add(colName)
+        Next
+        Return dtLines
+    End Function
+
+    ''' <summary>
+    ''' Fills DdlAuthority with the discount authorities the user may apply: those whose limit does
+    ''' not exceed the limit of the user's own authority. The list is kept across postbacks.
+    ''' </summary>
+    Private Sub LoadAuthority(ByVal usCode As String)
+        Try
+            If IsPostBack Then Exit Sub
+            DdlAuthority.DataSource = _billingBLL.GetUserDiscountAuthorities(usCode)
+            DdlAuthority.DataTextField = "DAC_DESC"
+            DdlAuthority.DataValueField = "DA_CODE"
+            DdlAuthority.DataBind()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The rights of user usCode (the signed-in user when empty): editing and deleting a bill
+    ''' (btEdit, btDelete), cancelling it (hdncancelRights) and editing rates (hidrateeditrights). A
+    ''' right only ever takes a button away, so a lock set elsewhere is never undone here.
+    ''' </summary>
+    Private Sub EditDelRights(ByVal usCode As String)
+        Try
+            Dim dtRights As DataTable = _billingBLL.GetUserRights(IIf(usCode = "", Session("UserCode"), usCode).ToString)
+            Dim editRight As String = "N"
+            Dim cancelRight As String = "N"
+            Dim rateRight As String = "N"
+            If dtRights.Rows.Count > 0 Then
+                editRight = dtRights.Rows(0)("USC_EDITRIGHTS") & ""
+                cancelRight = dtRights.Rows(0)("USC_CANCELRIGHTS") & ""
+                rateRight = dtRights.Rows(0)("USC_RATEEDIT") & ""
+            End If
+            If editRight <> "Y" Then
+                btEdit.Enabled = False
+                btDelete.Enabled = False
+            End If
+            hdncancelRights.Value = IIf(cancelRight = "Y", "Y", "N")
+            hidrateeditrights.Value = IIf(rateRight = "Y", "yes", "no")
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A saved bill is locked to the user who opens it. When the bill has no lock, or the lock is the
+    ''' user's own, the lock is taken and the bill is loaded; otherwise a warning names the user who
+    ''' holds it and False stops the load.
+    ''' </summary>
+    Private Function CheckExistingOfLock(ByVal bmcslno As String) As Boolean
+        Try
+            Dim dtLock As DataTable = _billingBLL.GetBillLock(bmcslno)
+            If dtLock.Rows.Count > 0 AndAlso dtLock.Rows(0)("US_CODE").ToString <> userCode Then
+                _genfun.RunScript(Me, "ShowError('Warning','Bill is locked by " & HttpUtility.JavaScriptStringEncode(dtLock.Rows(0)("USC_NAME").ToString) & "');", True)
+                _genfun.RunScript(Me, "disablecontrols();", True)
+                Return False
+            End If
+            _billingBLL.LockBill(bmcslno, userCode)
+            LoadBilledDeatils(bmcslno)
+            Return True
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The customer's credit limit and what is left of it, shown for a credit bill.
+    ''' </summary>
+    Private Sub GetCreditLimit()
+        Try
+            lblCreditlimit.Text = ""
+            If ddlBill.SelectedValue = "R" And hidCustCode.Value <> "" Then
+                Dim dtLimit As DataTable = _billingBLL.GetCustomerCreditLimit(hidCustCode.Value)
+                If dtLimit.Rows.Count > 0 AndAlso Val(dtLimit.Rows(0)("CUN_CREDITLIMIT") & "") > 0 Then
+                    lblCreditlimit.Text = "Credit limit " & FormatNumber(dtLimit.Rows(0)("CUN_CREDITLIMIT"), decimalCount, , , TriState.False) & ", available " & FormatNumber(dtLimit.Rows(0)("AVAILABLE"), decimalCount, , , TriState.False)
+                End If
+            End If
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+        End Try
+    End Sub
+
 End Class

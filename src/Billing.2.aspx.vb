@@ -38,6 +38,13 @@ Partial Public Class BL_Billing
     Protected WithEvents hfinsslno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
     Protected WithEvents hfIpcredittype As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
+    ''' <summary>
+    ''' Emits a client script through _genfun.
+    ''' </summary>
+    Private Sub RunScript(ByVal script As String, ByVal addScriptTags As Boolean)
+        _genfun.RunScript(Me, script, addScriptTags)
+    End Sub
+
     Protected Sub grdproced_RowDataBound(sender As Object, e As GridViewRowEventArgs) Handles grdproced.RowDataBound
         Try
             Dim varchkcheck As CheckBox

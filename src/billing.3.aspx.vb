@@ -1161,4 +1161,60 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
         End Try
     End Sub
 
+
+    ''' <summary>
+    ''' Makes the procedures of package pkCode the bill lines, each at its package rate and units,
+    ''' linked to request prSlno when the package comes from a request. The package rules of
+    ''' CheckInsurance ("P") then price each line against hidPackage, the scheme and the admission,
+    ''' which is why ipNo, scCode and fromRequest (as LoadProcedureList passes them) need no use
+    ''' here; the summary is totalled last.
+    ''' </summary>
+    Private Sub LoadProcedureByPackage(ByVal procMhCode As String, ByVal pkCode As String, ByVal ipNo As String, ByVal scCode As String, ByVal prSlno As String, ByVal fromRequest As String)
+        Try
+            Dim dtPack As DataTable = _billingBLL.GetPackageProcedures(pkCode, procMhCode)
+            Dim dtLines As DataTable = NewLineTable()
+            For Each dr As DataRow In dtPack.Rows
+                Dim rRow As DataRow = dtLines.NewRow
+                rRow("DataSlno") = dtLines.Rows.Count + 1
+                rRow("Slno") = dtLines.Rows.Count + 1
+                rRow("ItemSlno") = rRow("Slno")
+                rRow("BMC_CNT") = (dtLines.Rows.Count + 1).ToString().PadLeft(3, "0")
+                If hidaliasbased.Value = "N" And (hidcatselectstatatus.Value = "Y" Or hidcatselectstatatus.Value = "N") Then
+                    rRow("Category") = dr("Category").ToString()
+                    rRow("CategoryCode") = dr("CategoryCode").ToString()
+                Else
+                    rRow("Category") = dr("PDC_ALIAS").ToString()
+                    rRow("CategoryCode") = dr("PDC_ALIAS").ToString()
+                End If
+                For Each colName As String In New String() {"Procedure", "ProcedureCode", "Lab", "LabCode", "Tax", "TaxCode", "TaxSalePer", "AllowZeroRate", "Minrate", "Maxrate", "Cessper", "pcc_type"}
+                    rRow(colName) = dr(colName).ToString()
+                Next
+                rRow("Units") = FormatNumber(dr("Units").ToString(), 3, , , TriState.False)
+                rRow("Rate") = FormatNumber(dr("Rate").ToString(), decimalCount, , , TriState.False)
+                rRow("Orgrate") = rRow("Rate")
+                rRow("NetAmt") = FormatNumber(Val(dr("Rate").ToString()) * Val(dr("Units").ToString()), decimalCount, , , TriState.False)
+                For Each colName As String In New String() {"Disc%", "DiscAmt", "Ded%", "Deduct", "Co%", "CoPayAmt", "SchemeDisc%", "TaxAmt", "ChTax", "CrTax", "SgstCh", "SgstCr", "CgstCh", "CgstCr", "CessAmt", "ChCess", "CrCess", "ReqQty", "Saved", "Removed", "Edited"}
+                    rRow(colName) = 0
+                Next
+                rRow("Sgstper") = dr("PDN_TAXSPLITPER").ToString()
+                rRow("RateEdit") = dr("PDC_RATEDIT").ToString()
+                rRow("InsConsult") = dr("PDC_DEDCONS").ToString()
+                rRow("Insured") = "N"
+                rRow("PK") = "Y"
+                rRow("PrPkcode") = pkCode
+                rRow("ProMastSlNo") = prSlno
+                dtLines.Rows.Add(rRow)
+            Next
+            hidPackage.Value = pkCode
+            RptProcedReq.DataSource = dtLines
+            RptProcedReq.DataBind()
+            For i As Integer = 0 To RptProcedReq.Items.Count - 1
+                CheckInsurance("P", i, "N")
+            Next
+            CalculateSummaryAmount()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
 End Class

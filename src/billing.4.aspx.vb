@@ -821,4 +821,42 @@ Partial Public Class BL_Billing
     End Sub
 
 
+
+    ''' <summary>
+    ''' A saved bill older than the hospital's allowed number of back days cannot be changed: save
+    ''' and cancel are locked with a warning and False is returned. No allowance means no limit.
+    ''' </summary>
+    Private Function BackDayvalidation() As Boolean
+        Try
+            Dim dtParam As DataTable = _billingBLL.GetBillingParameters(mhCode)
+            If dtParam.Rows.Count = 0 OrElse IsDBNull(dtParam.Rows(0)("BPN_BACKDAYS")) Then Return True
+            Dim backDays As Integer = Convert.ToInt32(dtParam.Rows(0)("BPN_BACKDAYS"))
+            _genfun.ConvertToDate(lblBillDate.InnerText, billDate, "dd/MM/yyyy")
+            If DateTime.Today.Subtract(billDate.Date).Days > backDays Then
+                _genfun.RunScript(Me, "ShowError('Warning','A bill older than " & backDays & " days cannot be modified');", True)
+                _genfun.RunScript(Me, "$('#btSave').attr('disabled',true);$('#btCancel').attr('disabled',true);", True)
+                btSave.Enabled = False
+                btCancel.Enabled = False
+                Return False
+            End If
+            Return True
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The work status of line cnt (procedure pdCode) of saved bill bmcslno: empty until work has
+    ''' started on it (sample collected, radiology accepted).
+    ''' </summary>
+    Private Function GetProcedureStatus(ByVal pdCode As String, ByVal bmcslno As String, ByVal cnt As String) As String
+        Try
+            Return _billingBLL.GetBilledProcedureStatus(bmcslno, pdCode, cnt)
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            Return ""
+        End Try
+    End Function
+
 End Class

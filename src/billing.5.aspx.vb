@@ -1091,4 +1091,96 @@ Partial Class BL_Billing
         End Try
     End Sub
 
+
+    ''' <summary>
+    ''' Totals the lines that are not removed into the summary. Gross is net plus discount. On a
+    ''' bill with insurance or a scheme the insured lines' net less deduction and co-payment is the
+    ''' credit part and the other lines are the non-insured part; a credit or complimentary bill
+    ''' without insurance is credit whole. The patient pays the rest with the tax and cess charged
+    ''' to the patient (hidChTax, hidChCess); the credit part takes the remaining tax and cess. The
+    ''' final amount is net plus tax plus cess, and the advance adjusted (hidadvance) comes off what
+    ''' the patient still has to pay.
+    ''' </summary>
+    Public Sub CalculateSummaryAmount()
+        Try
+            Dim gross, discount, net, deduct, copay, nonInsured, credit, tax, cess, chTax, chCess As Decimal
+            Dim insuredBill As Boolean = hfinsslno.Value <> "" Or hfSchemeCode.Value <> ""
+            Dim amount = Function(item As RepeaterItem, id As String) CDec(Val(CType(item.FindControl(id), HtmlInputHidden).Value.Replace(",", "")))
+            Dim fmt = Function(value As Decimal) FormatNumber(value, decimalCount, , , TriState.False)
+            For Each item As RepeaterItem In RptProcedReq.Items
+                If amount(item, "hidRemovd") <> 1 Then
+                    Dim lineNet As Decimal = amount(item, "hidNtAmt")
+                    gross += lineNet + amount(item, "hiddiscamt")
+                    discount += amount(item, "hiddiscamt")
+                    net += lineNet
+                    If insuredBill And CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked Then
+                        deduct += amount(item, "hidDduct")
+                        copay += amount(item, "hidCoPAmt")
+                        credit += lineNet - amount(item, "hidDduct") - amount(item, "hidCoPAmt")
+                    Else
+                        If insuredBill Then nonInsured += lineNet
+                        If Not insuredBill And (ddlBill.SelectedValue = "R" Or ddlBill.SelectedValue = "M") Then credit += lineNet
+                    End If
+                    tax += amount(item, "hidtaxamt")
+                    cess += amount(item, "hidCessAmt")
+                    chTax += amount(item, "hidChTax")
+                    chCess += amount(item, "hidChCess")
+                End If
+            Next
+            Dim patientPay As Decimal = net - credit + chTax + chCess
+            Dim advance As Decimal = Val(hidadvance.Value)
+            lblGross.InnerText = fmt(gross)
+            lblDiscount.InnerText = fmt(discount)
+            lblNet.InnerText = fmt(net)
+            lblNetAmt.InnerText = fmt(net)
+            hdnNetAmount.Value = fmt(net)
+            lblDuduct.InnerText = fmt(deduct)
+            lblCoPayment.InnerText = fmt(copay)
+            lblNonInsured.InnerText = fmt(nonInsured)
+            lblCreditAmount.InnerText = fmt(credit + tax - chTax + cess - chCess)
+            lblCreditAmt.InnerText = lblCreditAmount.InnerText
+            lblTax.InnerText = fmt(tax)
+            lblCess.InnerText = fmt(cess)
+            lblTaxAmt.InnerText = fmt(tax + cess)
+            lblFinalAmount.InnerText = fmt(net + tax + cess)
+            lblFinalAmt.InnerText = lblFinalAmount.InnerText
+            lblPatientPay.InnerText = fmt(patientPay)
+            lblPatientPayable.InnerText = lblPatientPay.InnerText
+            hdPatientPayable.Value = lblPatientPay.InnerText
+            lblAdvance.InnerText = fmt(advance)
+            hffinalptpayable.Value = fmt(Math.Max(patientPay - advance, 0))
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A discount beyond what the scheme gives is the user's own, and may not exceed the limit of
+    ''' the user's discount authority. Every line that is not removed and the entry row are checked;
+    ''' a discount over the limit is refused with a warning and False.
+    ''' </summary>
+    Public Function UserWiseDiscountChecking() As Boolean
+        Try
+            Dim maxPer As Decimal = _billingBLL.GetUserDiscountLimit(Session("UserCode").ToString)
+            Dim discPer As Decimal = 0
+            For Each item As RepeaterItem In RptProcedReq.Items
+                If Val(CType(item.FindControl("hidRemovd"), HtmlInputHidden).Value) <> 1 And Val(CType(item.FindControl("lblDiscPercentage"), HtmlInputText).Value) > Val(CType(item.FindControl("hidSchemeDiscper"), HtmlInputHidden).Value) Then
+                    discPer = Math.Max(discPer, Val(CType(item.FindControl("lblDiscPercentage"), HtmlInputText).Value))
+                End If
+            Next
+            Dim footer As Control = RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0)
+            If Val(CType(footer.FindControl("txtDiscPercentage"), HtmlInputText).Value) > Val(CType(footer.FindControl("hidFootSchemeDiscper"), HtmlInputHidden).Value) Then
+                discPer = Math.Max(discPer, Val(CType(footer.FindControl("txtDiscPercentage"), HtmlInputText).Value))
+            End If
+            If discPer > maxPer Then
+                _genfun.RunScript(Me, "ShowError('Warning','A discount above " & FormatNumber(maxPer, 2, , , TriState.False) & "% is not allowed for this user');", False)
+                Return False
+            End If
+            Return True
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+            Return False
+        End Try
+    End Function
+
 End Class

@@ -413,4 +413,48 @@ Partial Class BL_Billing
         End Try
     End Sub
 
+
+    ''' <summary>
+    ''' A change of bill type: the customer box becomes the complimentary type (M), a mandatory
+    ''' customer (R) or is cleared and locked; every line is priced again under the new type, and
+    ''' the credit limit and control states follow.
+    ''' </summary>
+    Protected Sub ddlBill_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ddlBill.SelectedIndexChanged
+        Try
+            If ddlBill.SelectedValue = "M" Or ddlBill.SelectedValue = "R" Then
+                lblCustomer.Text = IIf(ddlBill.SelectedValue = "M", "Compli.Type", "Customer")
+                txtCustomer.Disabled = False
+                txtCustomer.Attributes.Add("class", "Mandatory")
+            Else
+                lblCustomer.Text = "Customer"
+                txtCustomer.Attributes.Add("class", " ")
+                txtCustomer.Disabled = True
+                txtCustomer.Value = ""
+                hidCustCode.Value = ""
+            End If
+            hfptPymentType.Value = ddlBill.SelectedValue
+            For i As Integer = 0 To RptProcedReq.Items.Count - 1
+                If CType(RptProcedReq.Items(i).FindControl("hidRemovd"), HtmlInputHidden).Value <> 1 Then
+                    CheckInsurance(IIf(hidPackage.Value = "", "I", "P"), i, "N")
+                End If
+            Next
+            GetCreditLimit()
+            DisableControlsOnLoad()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Copies the tax of line hfindex (1-based) to the other lines of the same procedure.
+    ''' </summary>
+    Protected Sub btGetTax_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btGetTax.ServerClick
+        Try
+            Dim ri As RepeaterItem = RptProcedReq.Items(Val(hfindex.Value) - 1)
+            TaxSplitting(CType(ri.FindControl("hidTax"), HtmlInputHidden).Value, CType(ri.FindControl("hidTaxCode"), HtmlInputHidden).Value, CType(ri.FindControl("hidProcdreCode"), HtmlInputHidden).Value, Val(CType(ri.FindControl("hidSalesperc"), HtmlInputHidden).Value.Replace(",", "")), Val(CType(ri.FindControl("hidCessper"), HtmlInputHidden).Value.Replace(",", "")))
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
+        End Try
+    End Sub
+
 End Class

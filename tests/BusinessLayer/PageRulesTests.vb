@@ -1,0 +1,89 @@
+Imports Cylaza.Mediware.CAS.Domain
+Imports CylazaFx40.Sysatro.CAS.SqlDataLayer
+
+''' <summary>
+''' The rules of the business-layer members that only the page's own methods call. Each test
+''' adds its own rows (serials 9xx, MH000006, CN09, CU99) so that it shares the database safely.
+''' </summary>
+<Collection("Database")>
+Public Class PageRulesTests
+    Private ReadOnly bill As New BillingBLL
+
+    Private Shared Function Column(dt As DataTable, name As String) As String()
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) r(name).ToString()).ToArray()
+    End Function
+
+    <Fact> Public Sub BillNumbersRunPerCounterAndFinancialYear()
+        Dim lastYear As Date = Date.Today.AddYears(-1)
+        SqlHelper.ExecuteNonQuery("INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, BMD_DATE, CN_CODE) VALUES (901, 'LB/000041', @p0, 'CN09'), (902, 'LB/000077', @p1, 'CN09')", Date.Today, lastYear)
+        Assert.Equal("LB/000042", bill.GetNextBillNo("CN09", SettingsBll.GetFinancialYear(Date.Today)))
+        Assert.Equal("LB/000078", bill.GetNextBillNo("CN09", SettingsBll.GetFinancialYear(lastYear)))
+        Assert.Equal("LB/000001", bill.GetNextBillNo("CN08", SettingsBll.GetFinancialYear(Date.Today)))
+    End Sub
+
+    <Fact> Public Sub ABillIsLockedToTheFirstUserWhoOpensIt()
+        Assert.Equal(0, bill.GetBillLock("911").Rows.Count)
+        Assert.True(bill.LockBill("911", "U001"))
+        Assert.True(bill.LockBill("911", "U001"))
+        Assert.False(bill.LockBill("911", "U002"))
+        Assert.Equal({"U001", "cashier"}, {bill.GetBillLock("911").Rows(0)("US_CODE"), bill.GetBillLock("911").Rows(0)("USC_NAME")})
+    End Sub
+
+    <Fact> Public Sub PendingRequestsAreThoseWithPendingItemsOfTheType()
+        SqlHelper.ExecuteNonQuery("INSERT INTO PR_REQUEST (PR_SLNO, PT_NO, MH_CODE, IP_NO, DO_CODE, PRD_DATE, PRC_STATUS, PRC_PRIORITY) VALUES " &
+            "(951, 'MH000006', 'MH01', NULL, 'D002', @p0, 'P', 'H'), (952, 'MH000006', 'MH01', 'IP000009', 'D001', @p0, 'P', 'N')", Date.Today)
+        SqlHelper.ExecuteNonQuery("INSERT INTO PR_DETAIL (PR_SLNO, PRN_ITEMSLNO, PD_CODE, PRN_QTY, PAC_REJECT, PRC_STATUS) VALUES " &
+            "(951, 1, 'PD001', 2, 'N', 'P'), (951, 2, 'PD002', 1, 'N', 'B'), (952, 1, 'PD003', 1, 'N', 'B')")
+        Dim pending As DataTable = bill.GetPendingRequests("MH000006", "all", "MH01")
+        Assert.Equal({"951"}, Column(pending, "PR_SLNO"))
+        Assert.Equal({"OP", "H", "N", "Radiology", Date.Today.ToString("dd/MM/yyyy")},
+                     {pending.Rows(0)("ptc_type"), pending.Rows(0)("PRC_PRIORITY"), pending.Rows(0)("PK_CODE"), pending.Rows(0)("OUC_DESC"), pending.Rows(0)("Prd_Date")})
+        Assert.Equal(0, bill.GetPendingRequests("MH000006", "IP", "MH01").Rows.Count)
+        Assert.Equal({"PD001"}, Column(bill.GetPendingRequestItems("MH000006", "OP", "MH01"), "PD_CODE"))
+    End Sub
+
+    <Fact> Public Sub AdvancesShowTheirBalanceAndMode0OnlyOpenOnes()
+        SqlHelper.ExecuteNonQuery("INSERT INTO AR_ADVANCE VALUES (951, 'AR/951', 'MH000006', 'MH01', @p0, 'Paid off', 500, 500, 'N'), " &
+            "(952, 'AR/952', 'MH000006', 'MH01', @p0, 'Open', 300, 100, 'N'), (953, 'AR/953', 'MH000006', 'MH01', @p0, 'Cancelled', 900, 0, 'Y')", Date.Today)
+        Dim open As DataTable = bill.GetPatientAdvances("MH000006", "MH01", 0)
+        Assert.Equal({"AR/952"}, Column(open, "AR_NO"))
+        Assert.Equal(200, Convert.ToDecimal(open.Rows(0)("BALANCE")))
+        Assert.Equal({"AR/951", "AR/952"}, Column(bill.GetPatientAdvances("MH000006", "MH01", 1), "AR_NO"))
+    End Sub
+
+    <Fact> Public Sub ADiscountAuthorityCoversTheLowerOnes()
+        Assert.Equal({"DA01", "DA02"}, Column(bill.GetUserDiscountAuthorities("U001"), "DA_CODE"))
+        Assert.Equal({"DA02"}, Column(bill.GetUserDiscountAuthorities("U002"), "DA_CODE"))
+        Assert.Equal(10D, bill.GetUserDiscountLimit("U002"))
+        Assert.Equal(0D, bill.GetUserDiscountLimit("NOBODY"))
+    End Sub
+
+    <Fact> Public Sub AvailableCreditIsTheLimitLessOutstandingCredit()
+        SqlHelper.ExecuteNonQuery("INSERT INTO CU_CUSTOMER (CU_CODE, CUC_NAME, MH_CODE, CUN_CREDITLIMIT) VALUES ('CU99', 'Test Corporate', 'MH01', 1000)")
+        SqlHelper.ExecuteNonQuery("INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, CU_CODE, BMN_CREDIT, BMN_CRRECVD, BMC_CANCEL) VALUES " &
+            "(921, 'LB/900921', 'CU99', 600, 100, NULL), (922, 'LB/900922', 'CU99', 300, 0, 'C')")
+        Assert.Equal(500, Convert.ToDecimal(bill.GetCustomerCreditLimit("CU99").Rows(0)("AVAILABLE")))
+    End Sub
+
+    <Fact> Public Sub LinkedPatientsShareTheLinkNumber()
+        Dim linked As DataTable = bill.GetLinkedPatients("MH000008")
+        Assert.Equal({"MH000009"}, Column(linked, "PTC_SUBPTNO"))
+        Assert.Equal({"Female", "Wife"}, {linked.Rows(0)("Gender"), linked.Rows(0)("relations")})
+        Assert.Equal(0, bill.GetLinkedPatients("MH000001").Rows.Count)
+    End Sub
+
+    <Fact> Public Sub ABilledLineHasAStatusOnceWorkHasStarted()
+        SqlHelper.ExecuteNonQuery("INSERT INTO BL_BILLDETL (BMC_SLNO, BMC_CNT, PD_CODE, BMC_SCOLL, BDC_RADACCEPTED) VALUES " &
+            "(931, '001', 'PD001', 'Y', NULL), (931, '002', 'PD003', 'N', 'Y'), (931, '003', 'PD004', 'N', 'N')")
+        Assert.Equal("Sample collected", bill.GetBilledProcedureStatus("931", "PD001", "001"))
+        Assert.Equal("Accepted", bill.GetBilledProcedureStatus("931", "PD003", "002"))
+        Assert.Equal("", bill.GetBilledProcedureStatus("931", "PD004", "003"))
+    End Sub
+
+    <Fact> Public Sub APackageGivesItsProceduresAtPackageRates()
+        Dim lines As DataTable = bill.GetPackageProcedures("PK01", "MH01")
+        Assert.Equal({"PD001", "PD002", "PD003"}, Column(lines, "ProcedureCode"))
+        Assert.Equal({"250", "500", "400"}, Column(lines, "Rate"))
+        Assert.Equal(0, bill.GetPackageProcedures("PK01", "MH02").Rows.Count)
+    End Sub
+End Class
