@@ -8,33 +8,6 @@ Namespace ASP
 Partial Public Class billing_billing_aspx
     Inherits Global.BL_Billing
 
-    '''<summary>
-    '''grdproced control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents grdproced As Global.System.Web.UI.WebControls.GridView
-
-    '''<summary>
-    '''btSelect control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents btSelect As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''UpdatePanel2 control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents UpdatePanel2 As Global.System.Web.UI.UpdatePanel
-
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Sub __BuildControl__control471(ByVal ctrl As TableItemStyle)
         ctrl.HorizontalAlign = HorizontalAlign.Left

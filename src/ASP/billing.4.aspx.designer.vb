@@ -2,26 +2,6 @@ Namespace ASP
 Partial Public Class billing_billing_aspx
     Inherits Global.BL_Billing
 
-    '''<summary>
-    '''DivLinkPatient control.
-    '''</summary>
-    Protected WithEvents DivLinkPatient As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''rptlinkedpatient control.
-    '''</summary>
-    Protected WithEvents rptlinkedpatient As Global.System.Web.UI.WebControls.Repeater
-
-    '''<summary>
-    '''UpdatePanel3 control.
-    '''</summary>
-    Protected WithEvents UpdatePanel3 As Global.System.Web.UI.UpdatePanel
-
-    '''<summary>
-    '''Divproced control.
-    '''</summary>
-    Protected WithEvents Divproced As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
     Public Sub __DataBind__control498(sender As Object, e As System.EventArgs)
         Dim container As System.Web.UI.WebControls.RepeaterItem
         Dim literal As System.Web.UI.DataBoundLiteralControl = CType(sender, System.Web.UI.DataBoundLiteralControl)
