@@ -1,15 +1,14 @@
 #!/usr/bin/env bash
-# The test command: installs what the machine lacks, builds the library and the site, runs the
+# The test command: installs what the machine lacks, builds and starts the site, runs the
 # tests (dotnet test runs the net48 xunit tests on Mono) and ends with "N passed, N failed".
 set -uo pipefail
 ROOT=$(cd "$(dirname "$0")/.." && pwd)
 export DOTNET_NOLOGO=1 DOTNET_CLI_TELEMETRY_OPTOUT=1
 cd "$ROOT"
 
-if [ -f scripts/setup.sh ]; then bash scripts/setup.sh || exit 1; fi
-for proj in BusinessLayer/BusinessLayer.vbproj src/App.vbproj; do
-  dotnet build "$proj" -nologo -v q </dev/null || { echo "build of $proj failed" >&2; exit 1; }
-done
+# Installs, builds, makes a fresh database and starts the site that the page tests call.
+BILLING_RESET_DB=1 bash scripts/start.sh </dev/null || { echo "the site did not start" >&2; exit 1; }
+trap 'bash scripts/stop.sh' EXIT
 
 log=$(mktemp)
 dotnet test tests/Tests.vbproj -nologo </dev/null 2>&1 | tee "$log"
