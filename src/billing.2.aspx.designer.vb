@@ -182,6 +182,15 @@ Partial Public Class BL_Billing
     Protected WithEvents btnHoldDetails As Global.System.Web.UI.HtmlControls.HtmlInputButton
 
     '''<summary>
+    '''hdnHoldSlno control: the held bill chosen in the held bills list, to be loaded back.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents hdnHoldSlno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
+
+    '''<summary>
     '''btnChangeScheme control.
     '''</summary>
     '''<remarks>

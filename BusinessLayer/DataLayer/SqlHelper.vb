@@ -68,5 +68,25 @@ Namespace CylazaFx40.Sysatro.CAS.SqlDataLayer
                 End Using
             End Using
         End Function
+
+        ''' <summary>
+        ''' Runs work inside one transaction: each call of the function work is given runs one
+        ''' command (SQL, arguments) and gives its ExecuteScalar result. Committed when work
+        ''' returns, rolled back when it throws.
+        ''' </summary>
+        Public Shared Sub ExecuteInTransaction(work As Action(Of Func(Of String, Object(), Object)))
+            Using conn As New SqliteConnection(ConnectionString())
+                conn.Open()
+                Using tran As SqliteTransaction = conn.BeginTransaction()
+                    work(Function(sql As String, args() As Object)
+                             Using cmd As SqliteCommand = NewCommand(conn, sql, args)
+                                 cmd.Transaction = tran
+                                 Return cmd.ExecuteScalar()
+                             End Using
+                         End Function)
+                    tran.Commit()
+                End Using
+            End Using
+        End Sub
     End Class
 End Namespace

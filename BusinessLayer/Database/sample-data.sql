@@ -2,13 +2,17 @@
 -- Patients (hospital MH01):
 --   MH000001 plain outpatient, visit today with D001, pending lab/radiology/dressing request, one saved cash bill
 --   MH000002 admitted (IP000001, bed 101-A, Deluxe room), pending ward request
---   MH000003 insured outpatient (insurance 1, scheme SC01, customer CU02), visit today
---   MH000004 pharmacy due of 1500
+--   MH000003 insured outpatient (insurance 1, scheme SC01, customer CU02), visit today; insurance 3 (SC02, CU04) too
+--   MH000004 pharmacy due of 1500, a saved card bill (2) of the last financial year, a held bill (2)
 --   MH000005 blocked (billing stopped)
 --   MH000006 expired
 --   MH000007 employee E001 (staff credit)
 --   MH000008, MH000009 linked to each other; MH000009 is the wife of employee E001
 --   MH000010 discharged (IP000002, insured with insurance 2)
+--   MH000011 outpatient for the bill save tests: visit today, pending request 61 (blood count, chest X-ray),
+--            a blood count billed two days ago at counter CN02 (bill 61)
+--   MH000012 outpatient for the pending list tests: pending requests 71 (blood count, lipid profile) and 72 (chest X-ray)
+--            and a saved bill (71) of the last financial year, for the bill search test
 -- Users: U001 (all rights, authority DA01), U002 (no edit/cancel rights, authority DA02).
 INSERT INTO MH_HOSPITAL VALUES ('MH01', 'Sample General Hospital', 2, 'Y', 'N',
   'Y', 'Y', 'Y', 'Y', 'Y', 'Y', 'Y', 'N', 'N', 'N', 'N', 'Y', 'Y', 'N', 'Y', 'MH', 6, 'PT01');
@@ -64,6 +68,14 @@ INSERT INTO INS_INSURANCE VALUES
   (2, 'MH000010', NULL, 'MH01', 'CU02', 'SC01', 'POL-1002', date('now', 'localtime', '-1 year'),
    date('now', 'localtime', '+1 year'), 'Y', 'Y', 10, 5, 'G', 0, 0, NULL);
 INSERT INTO INS_CATCOPAY VALUES (1, 'PC01', 15, 10, 'N'), (1, 'PC02', 20, 15, 'Y');
+-- MH000003's second insurance (3, not primary): scheme SC02, which covers only the blood count,
+-- credited to a TPA with a small credit limit.
+INSERT INTO CU_CUSTOMER VALUES ('CU04', 'Sample TPA Services', 'MH01', 'Y', 'SC02', NULL, 200, 'N');
+INSERT INTO SC_SCHEME VALUES ('SC02', 'Basic Cover Scheme', 'MH01', 'CU04');
+INSERT INTO SC_PROCEDURE VALUES ('SC02', 'PD001', 'Y', 'CBC (basic cover)', 290, 340, 0, 0, 'N', NULL, NULL);
+INSERT INTO INS_INSURANCE VALUES
+  (3, 'MH000003', NULL, 'MH01', 'CU04', 'SC02', 'POL-1003', date('now', 'localtime', '-1 month'),
+   date('now', 'localtime', '+1 year'), 'N', 'Y', 25, 20, 'N', 0, 0, NULL);
 
 INSERT INTO CO_COMPANY VALUES ('CO01', 'Sample General Hospital');
 INSERT INTO DP_DEPT VALUES ('DP01', 'Nursing');
@@ -129,9 +141,49 @@ VALUES (1, '001', NULL, 'PD001', 'LB01', 1, 300, 0, 0, 300, 0, 0, 0, 0, 'N', 'D0
   (1, '002', NULL, 'PD006', NULL, 1, 400, 0, 0, 400, 0, 0, 0, 0, 'N', 'D001', 'N', 'TX02', 5, 20, 2.5, 20, 0, 10, 0, 10, 0, 0.5, 2, 2, 0);
 INSERT INTO BL_HOLD VALUES (1, 'MH000001', 'MH01', 'OU01', 'CN01', 'U001', datetime('now', 'localtime'), 'C', 'D001', NULL, NULL, NULL, 300, 'Waiting for sample');
 INSERT INTO BL_HOLDDETL VALUES (1, 1, NULL, 'PD001', 'LB01', 1, 300, 0, 0, 300, NULL, 'N', NULL, 'D001');
+-- A saved card bill of MH000004 from the last financial year (beyond the 7 back days a bill may still
+-- be changed), one line of package PK01; and a held bill of MH000004 with no lines.
+INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, BMD_DATE, MH_CODE, OU_CODE, CN_CODE, US_CODE, PT_NO, BMC_IPOP, BMC_CACR,
+  DO_CODE, SA_CODE, BMC_NAME, BMC_SEX, BMN_YEARAGE, BMC_PTCODE, BMN_GROAMT, BMN_DISAMT, BMN_NETAMT, BMN_TOTTAX,
+  BMN_TOTCESS, RPN_PTPAYABLE, BMN_NONINSURED, BMN_CASH, BMN_CARD, BMC_TAXONNET, BMC_CARDNO, BMC_BANKNAME)
+VALUES (2, 'LB/000001', datetime('now', 'localtime', '-400 days'), 'MH01', 'OU01', 'CN01', 'U001', 'MH000004', 'O', 'C',
+  'D001', 'SA03', 'Fathima Rasheed', 'F', 30, 'PT01', 250, 0, 250, 0, 0, 250, 250, 0, 250, 'N', '4111', 'State Bank');
+INSERT INTO BL_BILLDETL (BMC_SLNO, BMC_CNT, PD_CODE, LB_CODE, BDN_UNITS, BDN_RATE, BDN_NETAMT, BDC_INSURED, PK_CODE, BMC_DO_CODE, BMC_SCOLL)
+VALUES (2, '001', 'PD001', 'LB01', 1, 250, 250, 'N', 'PK01', 'D001', 'N');
+INSERT INTO BL_HOLD (HOLD_SLNO, PT_NO, MH_CODE, OU_CODE, CN_CODE, US_CODE, HDD_DATE, BMC_CACR, DO_CODE, HDN_NETAMT, HDC_REMARKS)
+VALUES (2, 'MH000004', 'MH01', 'OU01', 'CN01', 'U001', datetime('now', 'localtime'), 'C', 'D001', 0, 'Awaiting payment');
 
 INSERT INTO MH_BILLPARAM VALUES ('MH01', 'N', 'Y', 'N', 'Y', 'N', 'N', 7, '../PatientPhotos/');
 -- MH000001 has 800 of a 1000 advance left; MH000002 a 5000 advance for the admission.
 INSERT INTO AR_ADVANCE VALUES
   (1, 'AR/000001', 'MH000001', 'MH01', datetime('now', 'localtime', '-3 days'), 'Advance for tests', 1000, 200, 'N'),
   (2, 'AR/000002', 'MH000002', 'MH01', datetime('now', 'localtime', '-2 days'), 'Admission advance', 5000, 0, 'N');
+
+-- MH000011, the patient the bill save page tests bill, hold and cancel (see the list at the top).
+INSERT INTO PT_PATIENT (PT_NO, MH_CODE, SA_CODE, PTC_PTNAME, PTC_LOADD1, PTC_LOADD2, PTC_MOBILE, PTC_SEX, PTD_DOB,
+  PTN_YEARAGE, PTN_MONTHAGE, PTN_DAYAGE, PTC_NATIONALITY, PT_CODE, PTC_INHOUSE, PTC_TYPE, PTC_MLC, RC_CODE) VALUES
+  ('MH000011', 'MH01', 'SA03', 'Priya Menon', '7 Canal Road', 'Kochi', '9800000011', 'F', '1988-05-04', 38, 7, 11, 'Indian', 'PT01', 'N', 'C', 'N', 'RC01');
+INSERT INTO VS_VISIT (VSC_SLNO, PT_NO, MH_CODE, DO_CODE, VSD_DATE, VSC_BILLED, OPC_VISITCOMPLETION, VSC_REOPENED, VSC_CANCEL,
+  VSC_REFREQDOCODE, VSC_REFREQHOCODE, VSC_TAXREQD) VALUES (61, 'MH000011', 'MH01', 'D001', date('now', 'localtime'), 'N', 'N', 'N', 'N', 'D004', 'RH01', 'Y');
+INSERT INTO PR_REQUEST (PR_SLNO, PT_NO, MH_CODE, VSC_SLNO, DO_CODE, PRD_DATE, REFDO_CODE, RH_CODE, PRC_STATUS, PRC_PRIORITY)
+  VALUES (61, 'MH000011', 'MH01', 61, 'D001', datetime('now', 'localtime'), 'D004', 'RH01', 'P', 'N');
+INSERT INTO PR_DETAIL (PR_SLNO, PRN_ITEMSLNO, PD_CODE, PRN_QTY, PRN_DOCREQRATE, PRN_DOAPPROVEDQTY, PAC_REJECT, PRC_STATUS)
+  VALUES (61, 1, 'PD001', 1, 0, 0, 'N', 'P'), (61, 2, 'PD003', 1, 0, 0, 'N', 'P');
+INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, BMD_DATE, MH_CODE, OU_CODE, CN_CODE, US_CODE, PT_NO, BMC_IPOP, BMC_CACR, DO_CODE,
+  BMC_NAME, BMN_GROAMT, BMN_DISAMT, BMN_NETAMT, RPN_PTPAYABLE, BMN_CASH) VALUES
+  (61, 'LB/000001', datetime('now', 'localtime', '-2 days'), 'MH01', 'OU02', 'CN02', 'U001', 'MH000011', 'O', 'C', 'D001', 'Priya Menon', 300, 0, 300, 300, 300);
+INSERT INTO BL_BILLDETL (BMC_SLNO, BMC_CNT, PD_CODE, LB_CODE, BDN_UNITS, BDN_RATE, BDN_NETAMT, BDC_INSURED, BMC_DO_CODE, BMC_SCOLL)
+  VALUES (61, '001', 'PD001', 'LB01', 1, 300, 300, 'N', 'D001', 'N');
+
+-- MH000012, the patient whose pending list the pending list page tests change (see the list at the top).
+INSERT INTO PT_PATIENT (PT_NO, MH_CODE, SA_CODE, PTC_PTNAME, PTC_SEX, PTN_YEARAGE, PTC_NATIONALITY, PT_CODE, PTC_INHOUSE, PTC_TYPE, PTC_MLC, RC_CODE)
+  VALUES ('MH000012', 'MH01', 'SA01', 'Kiran Joseph', 'M', 29, 'Indian', 'PT01', 'N', 'C', 'N', 'RC01');
+INSERT INTO PR_REQUEST (PR_SLNO, PT_NO, MH_CODE, DO_CODE, PRD_DATE, PRC_STATUS, PRC_PRIORITY) VALUES
+  (71, 'MH000012', 'MH01', 'D001', datetime('now', 'localtime'), 'P', 'N'), (72, 'MH000012', 'MH01', 'D002', datetime('now', 'localtime'), 'P', 'N');
+INSERT INTO PR_DETAIL (PR_SLNO, PRN_ITEMSLNO, PD_CODE, PRN_QTY, PRN_DOCREQRATE, PRN_DOAPPROVEDQTY, PAC_REJECT, PRC_STATUS)
+  VALUES (71, 1, 'PD001', 1, 0, 0, 'N', 'P'), (71, 2, 'PD002', 1, 0, 0, 'N', 'P'), (72, 1, 'PD003', 1, 0, 0, 'N', 'P');
+INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, BMD_DATE, MH_CODE, OU_CODE, CN_CODE, US_CODE, PT_NO, BMC_IPOP, BMC_CACR, DO_CODE,
+  BMC_NAME, BMN_GROAMT, BMN_DISAMT, BMN_NETAMT, RPN_PTPAYABLE, BMN_CASH) VALUES
+  (71, 'LB/000071', datetime('now', 'localtime', '-400 days'), 'MH01', 'OU02', 'CN02', 'U001', 'MH000012', 'O', 'C', 'D001', 'Kiran Joseph', 650, 0, 650, 650, 650);
+INSERT INTO BL_BILLDETL (BMC_SLNO, BMC_CNT, PD_CODE, LB_CODE, BDN_UNITS, BDN_RATE, BDN_NETAMT, BDC_INSURED, BMC_DO_CODE, BMC_SCOLL)
+  VALUES (71, '001', 'PD002', 'LB02', 1, 650, 650, 'N', 'D001', 'N');

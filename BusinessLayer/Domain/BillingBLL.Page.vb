@@ -143,5 +143,11 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "WHERE D.PK_CODE = @p0 AND K.MH_CODE = @p1 ORDER BY D.rowid", pkCode, mhCode)
         End Function
 
+        ''' <summary>The hospital's scheme of that code or description (any case): SC_CODE, SCC_DESC, CU_CODE.</summary>
+        Public Function GetScheme(scheme As String, mhCode As String) As DataTable
+            Return SqlHelper.GetDataTable("SELECT SC_CODE, SCC_DESC, CU_CODE FROM SC_SCHEME WHERE MH_CODE = @p1 " &
+                "AND (SC_CODE = @p0 OR upper(SCC_DESC) = upper(trim(@p0)))", scheme, mhCode)
+        End Function
+
     End Class
 End Namespace

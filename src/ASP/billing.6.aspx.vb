@@ -1956,6 +1956,16 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
+        Private Function __BuildControlhdnHoldSlno() As HtmlInputHidden
+            Dim __ctrl As HtmlInputHidden = New HtmlInputHidden()
+            Me.hdnHoldSlno = __ctrl
+            __ctrl.TemplateControl = Me
+            CType(__ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
+            __ctrl.ID = "hdnHoldSlno"
+            Return __ctrl
+        End Function
+
+        <DebuggerNonUserCode()>
         Private Function __BuildControlhdfrom() As HtmlInputHidden
             Dim __ctrl As HtmlInputHidden = New HtmlInputHidden()
             Me.hdfrom = __ctrl
@@ -3646,6 +3656,9 @@ Namespace ASP
             __parser.AddParsedSubObject(New LiteralControl(vbCrLf))
             Dim __ctrl63 As HtmlInputHidden = Me.__BuildControlhdbmcslno()
             __parser.AddParsedSubObject(__ctrl63)
+            __parser.AddParsedSubObject(New LiteralControl(vbCrLf))
+            Dim __ctrl63a As HtmlInputHidden = Me.__BuildControlhdnHoldSlno()
+            __parser.AddParsedSubObject(__ctrl63a)
             __parser.AddParsedSubObject(New LiteralControl(vbCrLf))
             Dim __ctrl64 As HtmlInputHidden = Me.__BuildControlhdfrom()
             __parser.AddParsedSubObject(__ctrl64)

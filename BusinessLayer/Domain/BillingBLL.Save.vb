@@ -1,0 +1,124 @@
+Imports CylazaFx40.Sysatro.CAS.SqlDataLayer
+
+Namespace Cylaza.Mediware.CAS.Domain
+    ''' <summary>
+    ''' The bill's own life: saving, holding and cancelling it and releasing its lock. Header and
+    ''' lines come as column name and value pairs of BL_BILLMAST and BL_BILLDETL (names from the
+    ''' page's code, values as parameters); each write is one transaction.
+    ''' </summary>
+    Partial Public Class BillingBLL
+
+        ''' <summary>Inserts a row of the columns and values given and gives its rowid.</summary>
+        Private Shared Function InsertRow(run As Func(Of String, Object(), Object), table As String, values As Dictionary(Of String, Object)) As Long
+            Dim names As New List(Of String)(values.Keys)
+            run("INSERT INTO " & table & " (" & String.Join(", ", names) & ") VALUES (" &
+                String.Join(", ", names.Select(Function(n, i) "@p" & i)) & ")", values.Values.ToArray())
+            Return CLng(run("SELECT last_insert_rowid()", New Object() {}))
+        End Function
+
+        ''' <summary>
+        ''' Saves a bill. A new one (no savedSlno) takes the next number of the counter's series in the
+        ''' financial year of BMD_DATE (GetNextBillNo); a saved one keeps its number, date, user and
+        ''' counter, and its old lines give their request items back (pending) before they are
+        ''' replaced. Each line is numbered BMC_CNT 001, 002, ... and takes the lab of its
+        ''' procedure, and the request items the lines took are billed (B), a request once none of
+        ''' its items is pending. Gives BMC_SLNO.
+        ''' </summary>
+        Public Function SaveBill(bill As Dictionary(Of String, Object), lines As List(Of Dictionary(Of String, Object)), Optional savedSlno As String = "") As String
+            Dim bmcSlno As Long
+            SqlHelper.ExecuteInTransaction(
+                Sub(run)
+                    If savedSlno = "" Then
+                        bill("BM_NO") = GetNextBillNo(CStr(bill("CN_CODE")), SettingsBll.GetFinancialYear(CDate(bill("BMD_DATE"))))
+                        bmcSlno = InsertRow(run, "BL_BILLMAST", bill)
+                    Else
+                        bmcSlno = CLng(savedSlno)
+                        For Each kept As String In {"BMD_DATE", "US_CODE", "OU_CODE", "CN_CODE"}
+                            bill.Remove(kept)
+                        Next
+                        Dim names As New List(Of String)(bill.Keys)
+                        run("UPDATE BL_BILLMAST SET " & String.Join(", ", names.Select(Function(n, i) n & " = @p" & i)) & " WHERE BMC_SLNO = @p" & names.Count,
+                            bill.Values.Concat({CObj(bmcSlno)}).ToArray())
+                        ReopenRequests(run, bmcSlno)
+                        run("DELETE FROM BL_BILLDETL WHERE BMC_SLNO = @p0", New Object() {bmcSlno})
+                    End If
+                    For i As Integer = 0 To lines.Count - 1
+                        lines(i)("BMC_SLNO") = bmcSlno
+                        lines(i)("BMC_CNT") = (i + 1).ToString("000")
+                        lines(i)("LB_CODE") = run("SELECT LB_CODE FROM PD_PROCEDURE WHERE PD_CODE = @p0", New Object() {lines(i)("PD_CODE")})
+                        InsertRow(run, "BL_BILLDETL", lines(i))
+                        run("UPDATE PR_DETAIL SET PRC_STATUS = 'B' WHERE PR_SLNO = @p0 AND PD_CODE = @p1 AND PRC_STATUS = 'P'", New Object() {lines(i)("PR_SLNO"), lines(i)("PD_CODE")})
+                        run("UPDATE PR_REQUEST SET PRC_STATUS = 'B' WHERE PR_SLNO = @p0 AND NOT EXISTS (SELECT 1 FROM PR_DETAIL" &
+                            " WHERE PR_SLNO = @p0 AND PRC_STATUS = 'P')", New Object() {lines(i)("PR_SLNO")})
+                    Next
+                End Sub)
+            Return bmcSlno.ToString()
+        End Function
+
+        ''' <summary>
+        ''' Holds a bill in progress with its remarks: BL_HOLD gets the header, BL_HOLDDETL the lines
+        ''' (given as BL_BILLDETL columns). Gives HOLD_SLNO.
+        ''' </summary>
+        Public Function HoldBill(hold As Dictionary(Of String, Object), lines As List(Of Dictionary(Of String, Object))) As String
+            Dim holdSlno As Long
+            SqlHelper.ExecuteInTransaction(
+                Sub(run)
+                    holdSlno = InsertRow(run, "BL_HOLD", hold)
+                    For i As Integer = 0 To lines.Count - 1
+                        run("INSERT INTO BL_HOLDDETL (HOLD_SLNO, HDN_ITEMSLNO, PR_SLNO, PD_CODE, LB_CODE, HDN_UNITS, HDN_RATE, HDN_DISCPER," &
+                            " HDN_DISCAMT, HDN_NETAMT, DA_CODE, BDC_INSURED, PK_CODE, DO_CODE) SELECT @p0, @p1, @p2, @p3, LB_CODE, @p4, @p5, @p6," &
+                            " @p7, @p8, @p9, @p10, @p11, @p12 FROM PD_PROCEDURE WHERE PD_CODE = @p3",
+                            New Object() {holdSlno, i + 1, lines(i)("PR_SLNO"), lines(i)("PD_CODE"), lines(i)("BDN_UNITS"), lines(i)("BDN_RATE"),
+                            lines(i)("BDN_DISCPER"), lines(i)("BDN_DISCAMT"), lines(i)("BDN_NETAMT"), lines(i)("DA_CODE"), lines(i)("BDC_INSURED"),
+                            lines(i)("PK_CODE"), lines(i)("BMC_DO_CODE")})
+                    Next
+                End Sub)
+            Return holdSlno.ToString()
+        End Function
+
+        ''' <summary>The patient's held bills, latest first: HOLD_SLNO, HDD_DATE (dd/MM/yyyy HH:mm), HDN_NETAMT, HDC_REMARKS, USC_NAME.</summary>
+        Public Function GetHeldBills(ptNo As String, mhCode As String) As DataTable
+            Return SqlHelper.GetDataTable("SELECT H.HOLD_SLNO, strftime('%d/%m/%Y %H:%M', H.HDD_DATE) AS HDD_DATE, H.HDN_NETAMT, H.HDC_REMARKS, U.USC_NAME" &
+                " FROM BL_HOLD H LEFT JOIN US_USER U ON U.US_CODE = H.US_CODE WHERE H.PT_NO = @p0 AND H.MH_CODE = @p1" &
+                " ORDER BY H.HDD_DATE DESC, H.HOLD_SLNO DESC", ptNo, mhCode)
+        End Function
+
+        ''' <summary>The request items (PR_SLNO, PD_CODE) of a held bill of the patient, each once, in line order.</summary>
+        Public Function GetHeldBillItems(holdSlno As String, ptNo As String) As DataTable
+            Return SqlHelper.GetDataTable("SELECT D.PR_SLNO, D.PD_CODE FROM BL_HOLDDETL D JOIN BL_HOLD H ON H.HOLD_SLNO = D.HOLD_SLNO" &
+                " WHERE D.HOLD_SLNO = @p0 AND H.PT_NO = @p1 AND D.PR_SLNO IS NOT NULL GROUP BY D.PR_SLNO, D.PD_CODE ORDER BY MIN(D.HDN_ITEMSLNO)", holdSlno, ptNo)
+        End Function
+
+        ''' <summary>
+        ''' Cancels a saved bill with the remarks, when the user has the cancel right and the bill is
+        ''' not cancelled already nor locked by another user; its request items are pending again.
+        ''' False when it may not be cancelled.
+        ''' </summary>
+        Public Function CancelBill(bmcSlno As String, usCode As String, remarks As String) As Boolean
+            Dim done As Boolean
+            SqlHelper.ExecuteInTransaction(
+                Sub(run)
+                    run("UPDATE BL_BILLMAST SET BMC_CANCEL = 'C', BMC_CANCELREMARKS = @p2, BMC_CANCELUSER = @p1, BMD_CANCELDATE = @p3" &
+                        " WHERE BMC_SLNO = @p0 AND COALESCE(BMC_CANCEL, '') <> 'C'" &
+                        " AND EXISTS (SELECT 1 FROM US_USER WHERE US_CODE = @p1 AND USC_CANCELRIGHTS = 'Y')" &
+                        " AND NOT EXISTS (SELECT 1 FROM BL_BILLLOCK WHERE BMC_SLNO = @p0 AND US_CODE <> @p1)", New Object() {bmcSlno, usCode, remarks, DateTime.Now})
+                    done = CLng(run("SELECT changes()", New Object() {})) > 0
+                    If done Then ReopenRequests(run, bmcSlno)
+                End Sub)
+            Return done
+        End Function
+
+        ''' <summary>The request items of the bill's lines, and their requests, are pending again.</summary>
+        Private Shared Sub ReopenRequests(run As Func(Of String, Object(), Object), bmcSlno As Object)
+            run("UPDATE PR_DETAIL SET PRC_STATUS = 'P' WHERE PRC_STATUS = 'B' AND EXISTS (SELECT 1 FROM BL_BILLDETL D" &
+                " WHERE D.BMC_SLNO = @p0 AND D.PR_SLNO = PR_DETAIL.PR_SLNO AND D.PD_CODE = PR_DETAIL.PD_CODE)", New Object() {bmcSlno})
+            run("UPDATE PR_REQUEST SET PRC_STATUS = 'P' WHERE PR_SLNO IN (SELECT PR_SLNO FROM BL_BILLDETL WHERE BMC_SLNO = @p0)", New Object() {bmcSlno})
+        End Sub
+
+        ''' <summary>Releases the user's own lock of a saved bill; False when the user holds none.</summary>
+        Public Function ReleaseBillLock(bmcSlno As String, usCode As String) As Boolean
+            Return SqlHelper.ExecuteNonQuery("DELETE FROM BL_BILLLOCK WHERE BMC_SLNO = @p0 AND US_CODE = @p1", bmcSlno, usCode) > 0
+        End Function
+
+    End Class
+End Namespace
