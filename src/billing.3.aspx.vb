@@ -1217,4 +1217,99 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Line hfindex after its units changed. A lab or radiology line of more than one unit is split
+    ''' as LoadProcedureList splits them: one line per unit in its place, each of one unit at the
+    ''' line's rate, discount percentage and insurance, with the units asked for kept in ReqQty, and
+    ''' each priced again by CheckInsurance; the totals follow. Any other line is priced with its new
+    ''' units as btAmount prices it.
+    ''' </summary>
+    Protected Sub btSplitQty_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btSplitQty.ServerClick
+        Try
+            Dim index As Integer = Val(hfindex.Value) - 1
+            Dim units As Integer = Int(Val(CType(RptProcedReq.Items(index).FindControl("lblunits"), HtmlInputText).Value))
+            Dim pcType As String = _billingBLL.GetProcedureCategoryType(CType(RptProcedReq.Items(index).FindControl("hidProcdreCode"), HtmlInputHidden).Value, mhCode)
+            If (pcType <> "L" And pcType <> "R") Or units < 2 Then
+                btAmount_ServerClick(sender, e)
+                Exit Sub
+            End If
+            Dim dtLines As DataTable = LineTable()
+            Dim line As DataRow = dtLines.Rows(index)
+            line("Units") = "1.000"
+            line("ReqQty") = units
+            line("NetAmt") = line("Rate")
+            line("DiscAmt") = 0
+            line("Deduct") = 0
+            line("CoPayAmt") = 0
+            For i As Integer = 2 To units
+                Dim copy As DataRow = dtLines.NewRow
+                copy.ItemArray = line.ItemArray
+                dtLines.Rows.InsertAt(copy, index + 1)
+            Next
+            For i As Integer = 0 To dtLines.Rows.Count - 1
+                dtLines.Rows(i)("DataSlno") = i + 1
+                dtLines.Rows(i)("Slno") = i + 1
+            Next
+            RptProcedReq.DataSource = dtLines
+            RptProcedReq.DataBind()
+            For i As Integer = index To index + units - 1
+                CheckInsurance("R", i, "Y")
+            Next
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The bill lines as they stand in RptProcedReq, as a line table (NewLineTable) to bind again:
+    ''' the texts of the line's cells and the values of its boxes and hidden fields. Columns no
+    ''' control of the line keeps (CategoryCode, LabCode, pcc_type, ...) come back empty.
+    ''' </summary>
+    Private Function LineTable() As DataTable
+        Dim dtLines As DataTable = NewLineTable()
+        Dim fields As String() = ("Units=lblunits,Rate=lblRate,Disc%=lblDiscPercentage,DiscAmt=lbldiscamt,NetAmt=hidNtAmt,Ded%=lbldedperc,Deduct=lblDeduct," &
+            "Co%=lblCopayperc,CoPayAmt=lblcopayamt,DiscAuth=hidDcAuth,DiscAuthCode=hidDcAuthCode,DiscountCategory=hidDiscCtegory," &
+            "DiscountCategoryCode=hidDiscCtegoryCode,ProcedureCode=hidProcdreCode,ProMastSlNo=hidProMastSlNo,Removed=hidRemovd,ItemSlno=hidItemSlno," &
+            "BMC_CNT=hidBMCCNT,PAC_REJECT=hfRejectedStatus,approvalreqd=hfProcApprovalreqd,CreditExcludeProc=hidExcludeProc,PrPkcode=hidPrPkcode," &
+            "PrRemark=hidPrRemark,RateEdit=hidRateEdit,ToothNo=hidToothNo,InsConsult=hidinConsult,ProDoCode=hfProcDoCode,SH_DATE=hidShDate," &
+            "OPC_SLNO=hidprOpcSlno,Tax=hidTax,TaxCode=hidTaxCode,TaxSalePer=hidSalesperc,TaxAmt=hidtaxamt,Sgstper=hidSgstper,ChTax=hidChTax," &
+            "CrTax=hidCrTax,SgstCh=hidSgstCh,SgstCr=hidSgstCr,CgstCh=hidCgstCh,CgstCr=hidCgstCr,SchemeDisc%=hidSchemeDiscper,Orgrate=hidOrgrate," &
+            "Cessper=hidCessper,CessAmt=hidCessAmt,ChCess=hidChCess,CrCess=hidCrCess").Split(","c)
+        For Each item As RepeaterItem In RptProcedReq.Items
+            Dim dr As DataRow = dtLines.NewRow
+            Dim cells As HtmlTableCellCollection = CType(item.FindControl("rwSeleceted"), HtmlTableRow).Cells
+            dr("Category") = CType(cells(1).Controls(0), DataBoundLiteralControl).Text.Trim
+            dr("Procedure") = CType(cells(2).Controls(0), DataBoundLiteralControl).Text.Trim
+            dr("Lab") = CType(cells(3).Controls(0), DataBoundLiteralControl).Text.Trim
+            dr("PickUpBy") = CType(cells(18).Controls(0), DataBoundLiteralControl).Text.Trim
+            For Each field As String In fields
+                Dim ctrl As Control = item.FindControl(field.Split("="c)(1))
+                dr(field.Split("="c)(0)) = If(TypeOf ctrl Is HtmlInputText, CType(ctrl, HtmlInputText).Value, CType(ctrl, HtmlInputHidden).Value)
+            Next
+            dr("Insured") = IIf(CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked, "Y", "N")
+            dr("PK") = IIf(CType(item.FindControl("chkpk"), CheckBox).Checked, "Y", "N")
+            dr("ApprovalCode") = CType(item.FindControl("lblApprovalCode"), TextBox).Text
+            dtLines.Rows.Add(dr)
+        Next
+        Return dtLines
+    End Function
+
+    ''' <summary>
+    ''' Brings the items ticked in the pending list into the bill through LoadProcedureList, and
+    ''' closes the list.
+    ''' </summary>
+    Protected Sub btSelectItem_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btSelectItem.ServerClick
+        Try
+            Dim prlst As List(Of InvestigationDto) = PendingItemsTicked()
+            If prlst.Count = 0 Then
+                _genfun.RunScript(Me, "ShowError('Warning','Select the items to bill');", False)
+                Exit Sub
+            End If
+            LoadProcedureList(prlst)
+            RunScript("$('#divPendingList:ui-dialog').dialog('close');", False)
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
 End Class

@@ -859,4 +859,42 @@ Partial Public Class BL_Billing
         End Try
     End Function
 
+    ''' <summary>
+    ''' The patient bill search: the patient's saved bills that are not cancelled, listed in
+    ''' rptPtBillSearch with the bill number in the row's box and the bill's serial in hidpdcpde.
+    ''' </summary>
+    Private Sub PatientBillSearch(ByVal ptno As String)
+        Try
+            rptPtBillSearch.DataSource = _billingBLL.GetPatientBills(ptno, mhCode)
+            rptPtBillSearch.DataBind()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens the bill chosen in the patient bill search, the row whose approval code is entered,
+    ''' once the reason (txtreason) and the authority (DdlAuthority) are given: the bill opens as by
+    ''' bmcslno, under its lock (CheckExistingOfLock, which loads it with LoadBilledDeatils).
+    ''' </summary>
+    Protected Sub btOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btOK.Click
+        Try
+            Dim bmcslno As String = ""
+            For Each item As System.Web.UI.WebControls.RepeaterItem In rptPtBillSearch.Items
+                If CType(item.FindControl("txtApprovalCode"), System.Web.UI.HtmlControls.HtmlInputText).Value.Trim <> "" Then
+                    bmcslno = CType(item.FindControl("hidpdcpde"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                End If
+            Next
+            If bmcslno = "" Then
+                _genfun.RunScript(Me, "ShowError('Warning','Choose the bill to open');", False)
+            ElseIf txtreason.Text.Trim = "" Or DdlAuthority.SelectedValue = "" Then
+                _genfun.RunScript(Me, "ShowError('Warning','Enter the reason and the authority');", False)
+            ElseIf CheckExistingOfLock(bmcslno) Then
+                _genfun.RunScript(Me, "$('#divPatientBillSerach:ui-dialog').dialog('close');", False)
+            End If
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
 End Class

@@ -1183,4 +1183,96 @@ Partial Class BL_Billing
         End Try
     End Function
 
+    ''' <summary>
+    ''' Sets a bound line's controls from its row beyond what the template binds (units, rate,
+    ''' insured and package boxes): the rate box opens for a zero rate, or under the rate-edit
+    ''' parameter N for a user with the rate-edit right on a procedure whose rate may be edited, as
+    ''' CheckInsurance opens it; a removed line is hidden; the row shows a rejected, insured or
+    ''' approval-required line, and the approval code is open and mandatory only where approval is
+    ''' required.
+    ''' </summary>
+    Protected Sub RptProcedReq_ItemDataBound(ByVal sender As Object, ByVal e As RepeaterItemEventArgs) Handles RptProcedReq.ItemDataBound
+        Try
+            If e.Item.ItemType <> ListItemType.Item And e.Item.ItemType <> ListItemType.AlternatingItem Then Exit Sub
+            Dim line As DataRowView = CType(e.Item.DataItem, DataRowView)
+            Dim row As HtmlTableRow = CType(e.Item.FindControl("rwSeleceted"), HtmlTableRow)
+            Dim approval As TextBox = CType(e.Item.FindControl("lblApprovalCode"), TextBox)
+            If Val(line("Rate") & "") = 0 Or Val(line("Orgrate") & "") = 0 Or (hidrateedit.Value = "N" And hidrateeditrights.Value = "yes" And line("RateEdit") & "" = "Y") Then
+                CType(e.Item.FindControl("lblRate"), HtmlInputText).Attributes.Remove("disabled")
+            Else
+                CType(e.Item.FindControl("lblRate"), HtmlInputText).Attributes.Add("disabled", "disabled")
+            End If
+            If Val(line("Removed") & "") = 1 Then row.Style("display") = "none"
+            If line("PAC_REJECT") & "" = "Y" Then
+                row.Attributes("class") = "InsuredReject"
+            ElseIf line("approvalreqd") & "" = "Y" Then
+                row.Attributes("class") = "InsuredApp"
+            Else
+                row.Attributes("class") = IIf(line("Insured") & "" = "Y", "InsuredNonApp", "Normal")
+            End If
+            If line("approvalreqd") & "" = "Y" And line("PAC_REJECT") & "" <> "Y" Then
+                approval.Attributes.Add("class", "Mandatory")
+            Else
+                approval.Attributes.Add("disabled", "disabled")
+            End If
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Line hfindex after its units, rate or discount changed: the rate and discount percentage
+    ''' typed in the line's boxes become the ones CheckInsurance prices it from (hidrte,
+    ''' hiddiscprc), and CheckInsurance "R" prices the line again and totals the bill.
+    ''' </summary>
+    Protected Sub btAmount_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btAmount.ServerClick
+        Try
+            Dim item As RepeaterItem = RptProcedReq.Items(Val(hfindex.Value) - 1)
+            CType(item.FindControl("hidrte"), HtmlInputHidden).Value = CType(item.FindControl("lblRate"), HtmlInputText).Value
+            CType(item.FindControl("hiddiscprc"), HtmlInputHidden).Value = CType(item.FindControl("lblDiscPercentage"), HtmlInputText).Value
+            CheckInsurance("R")
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Checks the insurance of line hfindex again (CheckInsurance "C"): the scheme decides whether
+    ''' the line is insured, at the line's own rate and discount, and the totals follow.
+    ''' </summary>
+    Protected Sub btCheckInsurance_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btCheckInsurance.ServerClick
+        Try
+            CheckInsurance("C")
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Removes line hfindex: it is marked removed (hidRemovd 1), which every total and check
+    ''' skips, and hidden; the totals are worked out again.
+    ''' </summary>
+    Protected Sub btDeleteBillDetl_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btDeleteBillDetl.ServerClick
+        Try
+            Dim item As RepeaterItem = RptProcedReq.Items(Val(hfindex.Value) - 1)
+            CType(item.FindControl("hidRemovd"), HtmlInputHidden).Value = "1"
+            CType(item.FindControl("rwSeleceted"), HtmlTableRow).Style("display") = "none"
+            CalculateSummaryAmount()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Clears every bill line (FillRepeater leaves only the entry row) and totals the empty bill.
+    ''' </summary>
+    Protected Sub btClearGrid_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btClearGrid.ServerClick
+        Try
+            FillRepeater("")
+            CalculateSummaryAmount()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
 End Class

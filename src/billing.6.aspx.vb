@@ -413,6 +413,108 @@ Partial Class BL_Billing
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The scheme named in txtScheme (its code or description) becomes the bill's, or an empty box
+    ''' takes the scheme off; every line is then checked again under it.
+    ''' </summary>
+    Protected Sub btnScheme_ServerClick(sender As Object, e As EventArgs) Handles btnScheme.ServerClick
+        Try
+            If txtScheme.Value.Trim = "" Then
+                hfSchemeCode.Value = ""
+            Else
+                Dim dtScheme As DataTable = _billingBLL.GetScheme(txtScheme.Value, hfmhcode.Value)
+                If dtScheme.Rows.Count = 0 Then
+                    _genfun.RunScript(Me, "ShowError('Warning','No such scheme.');", False)
+                    Exit Sub
+                End If
+                hfSchemeCode.Value = dtScheme.Rows(0)("SC_CODE").ToString
+                txtScheme.Value = dtScheme.Rows(0)("SCC_DESC").ToString
+            End If
+            hidScheme.Value = hfSchemeCode.Value
+            chkScheme.Checked = hfSchemeCode.Value <> ""
+            btnChangeScheme_ServerClick(sender, e)
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows what the bill's scheme gives: each line's cover, co-payment and deduction as the
+    ''' insurance check worked them out, and the bill's totals of them.
+    ''' </summary>
+    Protected Sub btSchemeDetails_ServerClick(sender As Object, e As EventArgs) Handles btSchemeDetails.ServerClick
+        Try
+            If hfSchemeCode.Value = "" Then
+                _genfun.RunScript(Me, "ShowError('Warning','The bill has no scheme.');", False)
+                Exit Sub
+            End If
+            Dim sb As New StringBuilder("<table><tr><th>Procedure</th><th>Covered</th><th>Co-pay %</th><th>Co-payment</th><th>Deduction</th></tr>")
+            For Each item As RepeaterItem In RptProcedReq.Items
+                If CType(item.FindControl("hidRemovd"), HtmlInputHidden).Value <> 1 Then
+                    sb.Append("<tr><td>" & HttpUtility.HtmlEncode(CType(item.FindControl("tddesc"), HtmlTableCell).InnerText.Trim) & "</td><td>" & IIf(CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked, "Yes", "No") & "</td><td>" & CType(item.FindControl("lblCopayperc"), HtmlInputText).Value & "</td><td>" & CType(item.FindControl("lblcopayamt"), HtmlInputText).Value & "</td><td>" & CType(item.FindControl("lblDeduct"), HtmlInputText).Value & "</td></tr>")
+                End If
+            Next
+            sb.Append("</table>Covered " & lblCreditAmount.InnerText & ", co-payment " & lblCoPayment.InnerText & ", deduction " & lblDuduct.InnerText)
+            _genfun.RunScript(Me, "ShowError('" & HttpUtility.JavaScriptStringEncode(txtScheme.Value) & "','" & HttpUtility.JavaScriptStringEncode(sb.ToString) & "');", False)
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The insurance ticked in the insurance list becomes the bill's: its serial, scheme, customer,
+    ''' co-payment and deduction. The list is bound again with it ticked, every line is checked
+    ''' again under it, and the customer's credit limit is shown.
+    ''' </summary>
+    Protected Sub btnInsSelect_ServerClick(sender As Object, e As EventArgs) Handles btnInsSelect.ServerClick
+        Try
+            Dim insslno As String = ""
+            For Each item As RepeaterItem In rptinsurancelist.Items
+                If CType(item.FindControl("chkSelect"), HtmlInputCheckBox).Checked Then insslno = CType(item.FindControl("hdninsslno1"), HtmlInputHidden).Value
+            Next
+            Dim dtins As DataTable = New Cylaza.Mediware.CAS.Domain.PharmacyBLL().GetInsuranceList(txtPatientID.Value, Session("HoCode"), hfInNo.Value, insslno, "", "")
+            If insslno = "" Or dtins.Rows.Count = 0 Then
+                _genfun.RunScript(Me, "ShowError('Warning','Select an insurance.');", False)
+                Exit Sub
+            End If
+            hidinsslno.Value = insslno
+            hfinsslno.Value = insslno
+            hfSchemeCode.Value = dtins.Rows(0)("SC_CODE").ToString
+            txtScheme.Value = dtins.Rows(0)("SCC_DESC").ToString
+            chkScheme.Checked = hfSchemeCode.Value <> ""
+            hidCustCode.Value = dtins.Rows(0)("CU_CODE").ToString
+            txtCustomer.Value = dtins.Rows(0)("CUC_NAME").ToString
+            hfcopabased.Value = dtins.Rows(0)("COPAY_BASEDON").ToString
+            hfcopay.Value = dtins.Rows(0)(IIf(lblBillMode.InnerText = "IP", "INS_IPCOPAYPER", "INS_OPCOPAYPER")).ToString
+            hfdeductperc.Value = dtins.Rows(0)("OPN_PRODEDUCTPER").ToString
+            hfDeductamt.Value = dtins.Rows(0)("OPN_PRODEDUCTAMT").ToString
+            GetInsurancelist(txtPatientID.Value, Session("HoCode"))
+            btnChangeScheme_ServerClick(sender, e)
+            GetCreditLimit()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The bill's credit amount checked against the customer's credit limit
+    ''' (PatientCreditLimitChecking): a warning when it goes over, and the limit and what is left
+    ''' of it shown.
+    ''' </summary>
+    Protected Sub btCreditlimit_Click(sender As Object, e As EventArgs) Handles btCreditlimit.Click
+        Try
+            Dim dicRes As Dictionary(Of String, String) = PatientCreditLimitChecking(New Dictionary(Of String, String) From {
+                {"ptno", txtPatientID.Value}, {"visitdate", lblBillDate.InnerText}, {"cucode", hidCustCode.Value},
+                {"cramount", Val(lblCreditAmount.InnerText.Replace(",", "")).ToString}, {"prvCramount", Val(hidPrevCredit.Value).ToString}})
+            If dicRes("msg") <> "" Then
+                _genfun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(dicRes("msg")) & "');", False)
+            End If
+            GetCreditLimit()
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
+        End Try
+    End Sub
+
 
     ''' <summary>
     ''' A change of bill type: the customer box becomes the complimentary type (M), a mandatory

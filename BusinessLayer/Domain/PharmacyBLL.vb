@@ -5,11 +5,12 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>
         ''' Active insurances of the patient (or, without a patient, those entered under the
-        ''' unique number inNo), optionally one of them, primary first.
+        ''' unique number inNo), optionally one of them, primary first. TPA_NAME, which the list
+        ''' shows, is the name of the customer the insurance is credited to.
         ''' </summary>
         Public Function GetInsuranceList(ptNo As String, mhCode As String, inNo As String, insSlno As String, cuCode As String, scCode As String) As DataTable
             Return SqlHelper.GetDataTable(
-                "SELECT i.INS_SLNO, i.PT_NO, i.CU_CODE, c.CUC_NAME, i.SC_CODE, s.SCC_DESC, i.INC_POLICYNO," &
+                "SELECT i.INS_SLNO, i.PT_NO, i.CU_CODE, c.CUC_NAME, c.CUC_NAME AS TPA_NAME, i.SC_CODE, s.SCC_DESC, i.INC_POLICYNO," &
                 " strftime('%d/%m/%Y', i.INS_VALIDFROM) AS INS_VALIDFROM, strftime('%d/%m/%Y', i.INS_VALIDTO) AS INS_VALIDTO," &
                 " i.INC_PRIMARY, i.INS_OPCOPAYPER, i.INS_IPCOPAYPER, i.COPAY_BASEDON, i.OPN_PRODEDUCTPER, i.OPN_PRODEDUCTAMT, i.INS_APPROVALCODE" &
                 " FROM INS_INSURANCE i LEFT JOIN CU_CUSTOMER c ON c.CU_CODE = i.CU_CODE LEFT JOIN SC_SCHEME s ON s.SC_CODE = i.SC_CODE" &

@@ -1761,6 +1761,7 @@ Partial Public Class billing_billing_aspx
         Dim __ctrl As New HtmlInputText()
         CType(__ctrl, IAttributeAccessor).SetAttribute("type", "text")
         __ctrl.ID = "txtNetAmount"
+        __ctrl.Value = "0.00"
         CType(__ctrl, IAttributeAccessor).SetAttribute("readonly", "")
         CType(__ctrl, IAttributeAccessor).SetAttribute("autocomplete", "off")
         Return __ctrl
@@ -1853,6 +1854,7 @@ Partial Public Class billing_billing_aspx
         Dim __ctrl As New HtmlInputText()
         CType(__ctrl, IAttributeAccessor).SetAttribute("type", "text")
         __ctrl.ID = "txtDeduct"
+        __ctrl.Value = "0.00"
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "InsFoottxt")
         CType(__ctrl, IAttributeAccessor).SetAttribute("autocomplete", "off")
         Return __ctrl
@@ -1945,6 +1947,7 @@ Partial Public Class billing_billing_aspx
         Dim __ctrl As New HtmlInputText()
         CType(__ctrl, IAttributeAccessor).SetAttribute("type", "text")
         __ctrl.ID = "txtCopaymentAmount"
+        __ctrl.Value = "0.00"
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "InsFoottxt")
         CType(__ctrl, IAttributeAccessor).SetAttribute("autocomplete", "off")
         Return __ctrl

@@ -42,7 +42,7 @@ Public Class PageClient
     ''' <summary>Full postback with __EVENTTARGET; extra fields are added or override.</summary>
     Public Function PostBack(eventTarget As String, Optional extra As IDictionary(Of String, String) = Nothing,
                              Optional eventArgument As String = "") As String
-        Return Load(Send(HttpMethod.Post, FormUrl, New FormUrlEncodedContent(Merge(eventTarget, eventArgument, extra))))
+        Return Load(Send(HttpMethod.Post, FormUrl, Form(Merge(eventTarget, eventArgument, extra))))
     End Function
 
     ''' <summary>UpdatePanel postback (as the page's script manager sends it); Html is the delta.</summary>
@@ -51,7 +51,7 @@ Public Class PageClient
         Dim f = Merge(eventTarget, eventArgument, extra)
         f(scriptManagerId) = panelId & "|" & eventTarget
         f("__ASYNCPOST") = "true"
-        Dim req As New HttpRequestMessage(HttpMethod.Post, FormUrl) With {.Content = New FormUrlEncodedContent(f)}
+        Dim req As New HttpRequestMessage(HttpMethod.Post, FormUrl) With {.Content = Form(f)}
         req.Headers.Add("X-MicrosoftAjax", "Delta=true")
         Dim resp = Http.SendAsync(req).GetAwaiter().GetResult()
         Status = resp.StatusCode
@@ -78,6 +78,11 @@ Public Class PageClient
         Dim resp = Http.PostAsync(New Uri(Http.BaseAddress, page & "/" & name), content).GetAwaiter().GetResult()
         Status = resp.StatusCode
         Return resp.Content.ReadAsStringAsync().GetAwaiter().GetResult()
+    End Function
+
+    ''' <summary>A form body; FormUrlEncodedContent of Mono refuses a value over 65519 characters (a large view state).</summary>
+    Private Shared Function Form(f As Dictionary(Of String, String)) As HttpContent
+        Return New StringContent(String.Join("&", f.Select(Function(kv) WebUtility.UrlEncode(kv.Key) & "=" & WebUtility.UrlEncode(kv.Value))), Encoding.UTF8, "application/x-www-form-urlencoded")
     End Function
 
     Private Function Send(method As HttpMethod, url As Uri, content As HttpContent) As HttpResponseMessage
