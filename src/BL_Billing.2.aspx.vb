@@ -278,6 +278,7 @@ Partial Class BL_Billing
             EnableEditting(False)
 
             linkedPatient(txtPatientID.Value)
+            PatientBillSearch(txtPatientID.Value)
 
             Dim strAdmissionNo As String = ""
 
@@ -318,8 +319,8 @@ Partial Class BL_Billing
             Else
 
                 ' The NS module bills only admitted patients, so a patient who is not admitted is
-                ' rejected here.
-                If (Request.Item("module") = "NS") Then
+                ' rejected here (opened as Cmodule=NS too, which fixes the bill type to InPatient).
+                If (Request.Item("module") = "NS") Or (Request.Item("Cmodule") = "NS") Then
                     _genfun.RunScript(Me, "ShowError('Warning','Patient not admitted');", False)
                     txtPatientID.Focus()
                     DisableControlsOnLoad()
@@ -664,6 +665,68 @@ Partial Class BL_Billing
                 LoadProcedureByPackage(mhCode, hidPackage.Value.Trim, "N", "", "", "N")
                 txtPackage.Disabled = True
             End If
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The items ticked in the pending list (each request's rptPendingDetail), by request and procedure.
+    ''' </summary>
+    Private Function PendingItemsTicked() As List(Of InvestigationDto)
+        Dim items As New List(Of InvestigationDto)
+        For Each head As WebControls.RepeaterItem In rptPendingHead.Items
+            For Each detail As WebControls.RepeaterItem In CType(head.FindControl("rptPendingDetail"), WebControls.Repeater).Items
+                If CType(detail.FindControl("chkIndItem"), HtmlInputCheckBox).Checked Then
+                    items.Add(New InvestigationDto With {.PRSlno = CType(detail.FindControl("hdnItemPrSlno"), HtmlInputHidden).Value, .ProcedureCode = CType(detail.FindControl("hdnPendingprocedure_PdCode"), HtmlInputHidden).Value})
+                End If
+            Next
+        Next
+        Return items
+    End Function
+
+    ''' <summary>
+    ''' Removes the items ticked in the pending list from their requests and reads the list again.
+    ''' </summary>
+    Protected Sub btDeleteItem_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btDeleteItem.ServerClick
+        Try
+            For Each item As InvestigationDto In PendingItemsTicked()
+                _billingBLL.DeleteRequestItem(item.PRSlno, item.ProcedureCode)
+            Next
+            SearchPatient(hdptno.Value, hdptype.Value)
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Cancels the requests ticked in the pending list (chkAllitem) and reads the list again.
+    ''' </summary>
+    Protected Sub btDeleteRequest_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btDeleteRequest.ServerClick
+        Try
+            For Each head As WebControls.RepeaterItem In rptPendingHead.Items
+                If CType(head.FindControl("chkAllitem"), HtmlInputCheckBox).Checked Then _billingBLL.CancelRequest(CType(head.FindControl("hdnPrSlno"), HtmlInputHidden).Value)
+            Next
+            SearchPatient(hdptno.Value, hdptype.Value)
+        Catch ex As Exception
+            _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Makes the patient ticked in the linked patients (rptlinkedpatient) the bill's patient: the
+    ''' number goes to txtPatientID and the patient is searched as btSearch searches one.
+    ''' </summary>
+    Protected Sub btlinked_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btlinked.ServerClick
+        Try
+            For Each item As WebControls.RepeaterItem In rptlinkedpatient.Items
+                If CType(item.FindControl("chkcheck"), WebControls.CheckBox).Checked Then
+                    txtPatientID.Value = CType(item.FindControl("hdnptno"), HtmlInputHidden).Value
+                    btSearch_ServerClick(sender, e)
+                    Exit Sub
+                End If
+            Next
+            _genfun.RunScript(Me, "ShowError('Warning','Select a linked patient');", False)
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try

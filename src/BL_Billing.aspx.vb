@@ -127,6 +127,9 @@ Partial Class BL_Billing
                         _genfun.RunScript(Me, "window.parent.$('#CallingPageDiv').dialog('close');", False)
                     End If
                     oucode = Session("OutletCode").ToString()
+                    ' The labour room bills at the session's counter (checked just above).
+                    counterCode = Session("CounterCode") & ""
+                    hfCounter.Value = counterCode
                     lblBillMode.InnerText = "IP"
                 ElseIf Request("from") = "disbill" Then
                     lblBillMode.InnerText = "IP"

@@ -333,7 +333,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 " m.BMN_CRRECVD AS Crrecvd, COALESCE(m.BMN_ADVAMOUNT, 0.0) AS BMN_ADVAMOUNT, m.BMN_BALANCECASHRETURN, m.BMN_REFUND AS bmn_refund," &
                 " m.BMC_TAXONNET, m.BMC_COPERBASEDON, m.BMC_REMARKS, m.BMC_CANCEL AS bmc_cancel, m.BMC_STAFFCREDIT AS Bmc_Staffcredit," &
                 " m.BMC_EMPCODE AS Bmc_Empcode, em.EMC_NAME AS EmpName, m.BMC_CARDNO, m.BMC_CARDNAME, m.BMC_CARDAPPCODE, m.BMC_CCAUTHCODE," &
-                " m.BKC_CODE, m.SW_CODE, m.BMC_CHQNO, m.BMD_CHQDATE, m.BMD_EXPDATE, m.BMC_ACCNO, m.DMC_SLNO, m.BIC_CLAIM AS Bic_Claim," &
+                " m.BKC_CODE, m.SW_CODE, m.BMC_CHQNO, m.BMD_CHQDATE, m.BMD_EXPDATE, m.BMC_ACCNO, m.DMC_SLNO, m.BIC_CLAIM AS Bic_Claim, m.BMC_BANKNAME AS BMC_NAME," &
                 " d.BMC_CNT, c.PCC_DESC AS Category, c.PC_CODE AS CategoryCode, p.PDC_ALIAS AS Alias, p.PDC_DESC AS Procedure," &
                 " d.PD_CODE AS ProcedureCode, l.LBC_DESC AS Lab, d.LB_CODE AS LabCode, COALESCE(d.BDN_UNITS, 0.0) AS Units," &
                 " COALESCE(d.BDN_RATE, 0.0) AS Rate, COALESCE(d.BDN_DISCPER, 0.0) AS Disc, COALESCE(d.BDN_DISCAMT, 0.0) AS DiscAmt," &
@@ -341,7 +341,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 " COALESCE(d.BDN_COPAYPER, 0.0) AS Co, COALESCE(d.BDN_COPAYAMT, 0.0) AS CoPayAmt, da.DAC_DESC AS DiscAuth, d.DA_CODE AS DiscAuthCode," &
                 " dc.DCC_DESC AS DiscountCategory, d.DC_CODE AS DiscountCategoryCode, d.BDC_INSURED AS Insured, '1' AS Saved, '0' AS Removed," &
                 " '0' AS Edited, d.PR_SLNO, c.PCC_TYPE AS pcc_type, p.PDC_DEDCONS, p.PDC_RATEDIT, p.ALLOWZERORATE, p.PDN_MINRATE AS Minrate," &
-                " p.PDN_MAXRATE AS Maxrate, sp.SCC_SCHEMEDESC AS Scheme_Desc, d.PK_CODE AS Pkcode, d.PK_CODE AS packagecode, d.BMC_DO_CODE," &
+                " p.PDN_MAXRATE AS Maxrate, sp.SCC_SCHEMEDESC AS Scheme_Desc, d.PK_CODE AS Pkcode, d.PK_CODE AS packagecode, CASE WHEN COALESCE(d.PK_CODE, '') <> '' THEN 'Y' ELSE 'N' END AS PK, d.BMC_DO_CODE," &
                 " d.BDC_PICKUPBY, d.BDC_PICKUPDATE, d.BDC_REMARKS, d.BDC_TOOTHNO, d.BDC_RADACCEPTED, d.BMC_SCOLL AS bmc_scoll, d.BMC_APPROVALREQ," &
                 " d.INS_APPROVALCODE, d.OPC_SLNO AS opc_slno, d.PPC_CODE AS Pp_Code, tx.TXC_DESC AS Tax, d.TX_CODE AS TaxCode," &
                 " COALESCE(d.BDN_TAXSALEPER, 0.0) AS Taxsaleper, COALESCE(d.BDN_TAXAMT, 0.0) AS Taxamt, COALESCE(d.Bdn_Taxsplitper, 0.0) AS Bdn_Taxsplitper," &

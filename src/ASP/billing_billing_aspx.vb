@@ -302,6 +302,9 @@ Namespace ASP
             Dim button As Button
             Dim parser As IParserAccessor = div
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5769, 909, True))
+            ' That static block renders nothing (no string resource), so the element the closing div
+            ' below pairs with is opened here; else that div ends UpdatePanel1 early in the browser.
+            parser.AddParsedSubObject(New LiteralControl("<div>"))
             repeater = __BuildControlrptPtBillSearch()
             parser.AddParsedSubObject(repeater)
             ' The leading closing div tag pairs with an element opened in the static block

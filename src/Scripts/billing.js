@@ -82,10 +82,18 @@ function ShowVisitConfirmation(visitDate) {
     ]);
 }
 
-// Opens the pending procedure requests (#Divproced, holding grdproced and btSelect).
+// Opens the pending procedure requests (#Divproced, holding grdproced and btSelect): Select bills the ticked
+// requests (btSelect); its Detail View button (btnDetailView) lists their items (btDetailView).
 function LoadProcedure() {
-    openDialog('Divproced', 'Pending procedures', [closeButton('Close')]);
+    openDialog('Divproced', 'Pending procedures', [{ text: 'Select', click: function () { clickButton('btSelect'); } }, closeButton('Close')]);
 }
+$(document).on('click', '#btnDetailView', function () { clickButton('btDetailView'); });
+// The package and doctor boxes have no pickers here and take a code: a package code typed in txtPackage is the
+// package Load Package loads (hidPackage); a doctor code typed in txtDoctor is the bill's doctor (hidDocCode),
+// whose visit btGenerateVisit checks.
+$(document)
+    .on('change', '#txtPackage', function () { $('#hidPackage').val($.trim(this.value)); })
+    .on('change', '#txtDoctor', function () { $('#hidDocCode').val($.trim(this.value)); clickButton('btGenerateVisit'); });
 
 // Opens the patient's employee details (#divEmpDepMain, filled by the server).
 function ShowPatientEmpDetail() {
@@ -189,4 +197,62 @@ function ValidAlphabet(e) {
 $(document)
     .on('click', 'input.lockedInput', function () { return false; })
     .on('change', '#txtPatientID', function () { clickButton('btSearch'); })
-    .on('keydown', '#txtPatientID', function (e) { if (e.which === 13) { e.preventDefault(); this.blur(); } });
+    .on('keydown', '#txtPatientID', function (e) { if (e.which === 13) { e.preventDefault(); this.blur(); } })
+    .on('click', '#btSave', function () { clickButton('btValidate'); return false; })
+    .on('click', '#btCancel', function () {
+        openDialog('DivCancel', 'Cancel bill', [{ text: 'Cancel Bill', click: function () { $(this).dialog('close'); clickButton('btDeleteBill'); } }, closeButton('Close')]);
+        return false;
+    });
+
+// Asks whether to save a bill the server warned about (msg, HTML); Yes goes on through btnContinueSave.
+function ConfirmSave(msg) {
+    var $d = $('<div/>').html(msg).appendTo(document.body);
+    if (!$.fn.dialog) { if (confirm($d.text())) { clickButton('btnContinueSave'); } $d.remove(); return; }
+    $d.dialog({ modal: true, title: 'Warning', close: function () { $d.dialog('destroy').remove(); },
+        buttons: [{ text: 'Yes', click: function () { $(this).dialog('close'); clickButton('btnContinueSave'); } }, closeButton('No')] });
+}
+
+// Asks for the remarks of the bill being held (kept in #txtRemarks), then holds it through btnHoldSave.
+function HoldBill() {
+    var r = prompt('Remarks for the held bill', $('#txtRemarks').val() || '');
+    if (r !== null) { $('#txtRemarks').val(r); clickButton('btnHoldSave'); }
+}
+
+// Lists the patient's held bills (rows of HOLD_SLNO, HDD_DATE, HDN_NETAMT, HDC_REMARKS, USC_NAME); choosing one loads it back through btnHoldDetails.
+function ShowHeldBills(rows) {
+    var $t = $('<table/>').append('<tr><th>Date</th><th>Amount</th><th>Remarks</th><th>User</th></tr>');
+    $.each(rows, function (i, r) {
+        $('<tr style="cursor: pointer"/>').append($('<td/>').text(r.HDD_DATE), $('<td/>').text(r.HDN_NETAMT), $('<td/>').text(r.HDC_REMARKS), $('<td/>').text(r.USC_NAME))
+            .on('click', function () { $('#divHeldBills').dialog('close'); $('#hdnHoldSlno').val(r.HOLD_SLNO); clickButton('btnHoldDetails'); $('#hdnHoldSlno').val(''); })
+            .appendTo($t);
+    });
+    ensureDiv('divHeldBills').empty().append(rows.length ? $t : $('<p/>').text('No held bills'));
+    openDialog('divHeldBills', 'Held bills', [closeButton('Close')]);
+}
+
+// A bill line (row with data-slno) asks the server through hfindex, its number: new units split a lab or radiology
+// line or price it again (btSplitQty), a new rate or discount prices it again (btAmount), the insured box checks its
+// insurance again (btCheckInsurance) and the delete image removes it (btDeleteBillDetl).
+function lineButton(el, id) {
+    $('#hfindex').val($(el).closest('tr[data-slno]').attr('data-slno'));
+    clickButton(id);
+    return false;
+}
+$(document)
+    .on('change', 'tr[data-slno] input[id*="_lblunits_"]', function () { lineButton(this, 'btSplitQty'); })
+    .on('change', 'tr[data-slno] input[id*="_lblRate_"], tr[data-slno] input[id*="_lblDiscPercentage_"], tr[data-slno] input[id*="_lbldiscamt_"]', function () { lineButton(this, 'btAmount'); })
+    .on('change', 'tr[data-slno] input[id*="_chkInsured_"]', function () { lineButton(this, 'btCheckInsurance'); })
+    .on('click', 'tr[data-slno] input[id*="_imgDelete_"]', function () { return lineButton(this, 'btDeleteBillDetl'); })
+    // Linked Patients lists the linked patients (DivLinkPatient); OK makes the ticked one the bill's patient (btlinked).
+    .on('click', '#btnlnkdpatient', function () {
+        openDialog('DivLinkPatient', 'Linked Patients', [{ text: 'OK', click: function () { $(this).dialog('close'); clickButton('btlinked'); } }, closeButton('Close')]);
+        return false;
+    })
+    // The pending list (divPendingList) stays in the form, so its ticks post back, and gets its buttons: bill the
+    // ticked items (btSelectItem), remove them from their requests (btDeleteItem), cancel the ticked requests (btDeleteRequest).
+    .on('dialogopen', '#divPendingList', function () {
+        $(this).dialog('option', { appendTo: 'form', buttons: [
+            { text: 'Bill items', click: function () { clickButton('btSelectItem'); } },
+            { text: 'Remove items', click: function () { clickButton('btDeleteItem'); } },
+            { text: 'Cancel requests', click: function () { clickButton('btDeleteRequest'); } }, closeButton('Close')] });
+    });
