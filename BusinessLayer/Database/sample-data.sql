@@ -27,10 +27,10 @@ INSERT INTO OP_PARAM VALUES ('MH01', 'Y', 'C', 'Y', 'CU01');
 INSERT INTO MANDATORY VALUES ('BILLING', 'BMC_DOCODE', 'Y'), ('BILLING', 'RH_CODE', 'N');
 
 INSERT INTO SP_SPECIALITY VALUES ('SP01', 'General Medicine', 'GM'), ('SP02', 'Radiology', 'RAD'), ('SP03', 'Emergency', 'EM');
-INSERT INTO DO_DOCTOR VALUES ('D001', 'Dr. Anil Kumar', 'Anil', 'SP01', 'MH01', 'N', 'U001'),
-  ('D002', 'Dr. Meera Nair', 'Meera', 'SP02', 'MH01', 'N', NULL),
-  ('D003', 'Dr. Joseph Mathew', 'Joseph', 'SP03', 'MH01', 'Y', NULL),
-  ('D004', 'Dr. Ravi Menon', 'Ravi', 'SP01', 'MH01', 'N', NULL);
+INSERT INTO DO_DOCTOR VALUES ('D001', 'Anil Kumar', 'Anil', 'SP01', 'MH01', 'N', 'U001'),
+  ('D002', 'Meera Nair', 'Meera', 'SP02', 'MH01', 'N', NULL),
+  ('D003', 'Joseph Mathew', 'Joseph', 'SP03', 'MH01', 'Y', NULL),
+  ('D004', 'Ravi Menon', 'Ravi', 'SP01', 'MH01', 'N', NULL);
 INSERT INTO RH_REFHOSPITAL VALUES ('RH01', 'Lakeside Clinic');
 INSERT INTO CU_CUSTOMER VALUES ('CU01', 'Staff Credit', 'MH01', 'N', NULL, NULL, 20000, 'N'),
   ('CU02', 'Star Health Insurance', 'MH01', 'Y', 'SC01', 'RH01', 100000, 'N'),

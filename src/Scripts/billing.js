@@ -193,10 +193,9 @@ function ValidAlphabet(e) {
     if (document.body) { make(); } else { $(make); }
 }());
 
-// Locked checkboxes ignore clicks; a new patient number asks the server for the patient (hidden btSearch); Enter there only commits the number.
+// Locked checkboxes ignore clicks; Enter in the patient number box only commits the number (its change clicks btSearch).
 $(document)
     .on('click', 'input.lockedInput', function () { return false; })
-    .on('change', '#txtPatientID', function () { clickButton('btSearch'); })
     .on('keydown', '#txtPatientID', function (e) { if (e.which === 13) { e.preventDefault(); this.blur(); } })
     .on('click', '#btSave', function () { clickButton('btValidate'); return false; })
     .on('click', '#btCancel', function () {

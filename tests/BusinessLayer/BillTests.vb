@@ -36,7 +36,7 @@ Public Class BillTests
     <Fact> Public Sub SavedBillWithItsLines()
         Dim dt As DataTable = bill.BL_BilledDetails("1", "N")
         Assert.Equal(2, dt.Rows.Count)
-        Assert.Equal({"LB/000001", Date.Today.AddDays(-1).ToString("dd/MM/yyyy"), "C", "Dr. Ravi Menon", "Rahul Sharma"},
+        Assert.Equal({"LB/000001", Date.Today.AddDays(-1).ToString("dd/MM/yyyy"), "C", "Ravi Menon", "Rahul Sharma"},
                      {dt.Rows(0)("BM_NO"), dt.Rows(0)("BMD_DATE"), dt.Rows(0)("BMC_CACR"), dt.Rows(0)("refDOC_NAME"), dt.Rows(0)("PTC_NAME")})
         Assert.Equal({"CBC", "Laboratory", "300"}, {dt.Rows(0)("Alias"), dt.Rows(0)("Category"), dt.Rows(0)("NetAmt").ToString()})
         Assert.Equal({"GST 5%", "20", "2"}, {dt.Rows(1)("Tax"), dt.Rows(1)("Taxamt").ToString(), dt.Rows(1)("Bdn_Totcess").ToString()})

@@ -23,7 +23,7 @@ Public Class RateTests
         Dim op As DataTable = bill.BL_Procedure("1", "MH01", "", "N", "")
         Assert.Equal({"PD001", "PD003", "PD004"}, op.Rows.Cast(Of DataRow)().Select(Function(r) r("ProcedureCode").ToString()).ToArray())
         Assert.Equal({"L", "2", "600", "False"}, {op.Rows(0)("PCC_TYPE"), op.Rows(0)("Units").ToString(), op.Rows(0)("NetAmt").ToString(), op.Rows(0)("PK")})
-        Assert.Equal("Dr. Ravi Menon", op.Rows(0)("RefDoctor"))
+        Assert.Equal("Ravi Menon", op.Rows(0)("RefDoctor"))
         Assert.Equal(1, bill.BL_Procedure("1", "MH01", "", "N", "R").Rows.Count) ' radiology only (RD module)
         Dim ip As DataRow = bill.BL_Procedure("2", "MH01", "PD001", "N", "").Rows(0)  ' deluxe room (shifted) rate
         Assert.Equal({"IP000001", "101-A", "Deluxe", "450"}, {ip("IP_NO"), ip("BDC_NO"), ip("Rtc_Desc"), ip("Rate").ToString()})
@@ -37,7 +37,7 @@ Public Class RateTests
         Assert.Equal(3, bill.Billing_GetProcedureByPackage("MH01", "PK01", "", "", "", "", "").Rows.Count)
         Dim one As DataRow = bill.Billing_GetProcedureByPackage("MH01", "PK01", "", "SC01", "", "PD002", "").Rows(0)
         Assert.Equal({"500", ""}, {one("Rate").ToString(), one("SC_CODE")})
-        Assert.Equal("Dr. Joseph Mathew", bill.GetDoctorListForPackage("D003", "").Rows(0)("Doc_Name"))
+        Assert.Equal("Joseph Mathew", bill.GetDoctorListForPackage("D003", "").Rows(0)("Doc_Name"))
     End Sub
 
     <Fact> Public Sub CoPayLookups()

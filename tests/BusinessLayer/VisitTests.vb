@@ -29,7 +29,7 @@ Public Class VisitTests
         Assert.Equal({"1", "SC01", "Corporate Health Scheme"}, {ins("INS_SLNO").ToString(), ins("SC_CODE"), ins("SCC_DESC")})
         Assert.Equal(0, bill.GetRPInsslno(Date.Today, "MH000001", "MH01", "1", "").Rows.Count)
         Dim byVisit As DataRow = bill.GetRefhospitaldoctor("1", "MH01", "MH000001", "").Rows(0)
-        Assert.Equal({"Dr. Ravi Menon", "D004", "Lakeside Clinic", "RH01"}, {byVisit("DOC_NAME"), byVisit("VSC_REFREQDOCODE"), byVisit("RHC_DESC"), byVisit("VSC_REFREQHOCODE")})
+        Assert.Equal({"Ravi Menon", "D004", "Lakeside Clinic", "RH01"}, {byVisit("DOC_NAME"), byVisit("VSC_REFREQDOCODE"), byVisit("RHC_DESC"), byVisit("VSC_REFREQHOCODE")})
         Assert.Equal("D004", bill.GetRefhospitaldoctor("", "MH01", "MH000001", "D001").Rows(0)("VSC_REFREQDOCODE"))
         Assert.Equal(0, bill.GetRefhospitaldoctor("", "MH01", "MH000001", "D002").Rows.Count)
     End Sub

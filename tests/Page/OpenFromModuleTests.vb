@@ -10,7 +10,7 @@ Public Class OpenFromModuleTests
             ' OP console: counter from the query string, OP credit, the console's patient locked.
             client.SignIn("U001", "MH01", "OU01", "CN01")
             Dim html = client.GetPage("billing.aspx?from=op&ptno=MH000001&ptype=OP&OutletCode=OU01&CounterCode=CN02&opno=1&opcslno=1" &
-                "&visitslno=1&editmode=N&doccode=D001&docname=Dr.%20Anil%20Kumar&visitdate=" & Date.Today.ToString("dd/MM/yyyy"))
+                "&visitslno=1&editmode=N&doccode=D001&docname=Anil%20Kumar&visitdate=" & Date.Today.ToString("dd/MM/yyyy"))
             Assert.Equal("CN02", client.Fields("hfCounter"))
             Assert.Equal("OP", Mode(html))
             Assert.Equal("O", client.Fields("ddlBill"))

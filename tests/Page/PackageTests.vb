@@ -19,8 +19,8 @@ Public Class PackageTests
             Dim lists = Regex.Matches(html, "<select name=""rptPackageDoctor\$ctl\d+\$cmbDoctor""[^>]*>(.*?)</select>", RegexOptions.Singleline)
             Assert.Equal(3, lists.Count)
             For Each list As Match In lists
-                Assert.Contains("<option selected=""selected"" value=""D001"">Dr. Anil Kumar</option>", list.Value)
-                Assert.Contains(">Dr. Meera Nair</option>", list.Value)
+                Assert.Contains("<option selected=""selected"" value=""D001"">Anil Kumar</option>", list.Value)
+                Assert.Contains(">Meera Nair</option>", list.Value)
             Next
         End Using
     End Sub

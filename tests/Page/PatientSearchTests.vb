@@ -13,8 +13,8 @@ Public Class PatientSearchTests
             Assert.Equal("Rahul Sharma", client.Fields("txtPatientName"))
             Assert.Equal("12 MG Road", client.Fields("txtAddress1"))
             Assert.Equal("M", client.Fields("cmbGender"))
-            Assert.Equal("Dr. Anil Kumar", client.Fields("txtDoctor"))
-            Assert.Equal("Dr. Ravi Menon", client.Fields("txtRefDoctor"))
+            Assert.Equal("Anil Kumar", client.Fields("txtDoctor"))
+            Assert.Equal("Ravi Menon", client.Fields("txtRefDoctor"))
             Assert.Contains("id=""lblBillMode"">OP<", delta)
             Assert.DoesNotContain("ShowError(", delta)
 

@@ -7,16 +7,16 @@ Public Class VisitCheckTests
             client.PostBack("btSearch", New Dictionary(Of String, String) From {{"txtPatientID", "MH000001"}})
             client.PostBack("ddlBill", New Dictionary(Of String, String) From {{"ddlBill", "O"}})
 
-            Dim html = client.PostBack("btGenerateVisit", New Dictionary(Of String, String) From {{"hidDocCode", "D002"}, {"txtDoctor", "Dr. Meera Nair"}})
-            Assert.Contains("ShowError('Warning','No visit for the doctor Dr. Meera Nair');", html)
+            Dim html = client.PostBack("btGenerateVisit", New Dictionary(Of String, String) From {{"hidDocCode", "D002"}, {"txtDoctor", "Meera Nair"}})
+            Assert.Contains("ShowError('Warning','No visit for the doctor Meera Nair');", html)
             Assert.Equal("3", client.Fields("hidVisit"))
 
-            html = client.PostBack("btGenerateVisit", New Dictionary(Of String, String) From {{"hidDocCode", "D001"}, {"txtDoctor", "Dr. Anil Kumar"}})
+            html = client.PostBack("btGenerateVisit", New Dictionary(Of String, String) From {{"hidDocCode", "D001"}, {"txtDoctor", "Anil Kumar"}})
             Assert.DoesNotContain("ShowError(", html)
             Assert.Equal("0", client.Fields("hidVisit"))
             Assert.Equal("1", client.Fields("hdvisitslno"))
             Assert.Equal("D004", client.Fields("hidRefDoctor"))
-            Assert.Equal("Dr. Ravi Menon", client.Fields("txtRefDoctor"))
+            Assert.Equal("Ravi Menon", client.Fields("txtRefDoctor"))
             Assert.Equal("Lakeside Clinic", client.Fields("txtRefHospital"))
         End Using
     End Sub
