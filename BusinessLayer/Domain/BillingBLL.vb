@@ -137,7 +137,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' <summary>
         ''' The pending lines of procedure request prSlno (optionally one procedure, or one category
         ''' type/code): rate for an admission from its room category, else the OP rate; package
-        ''' lines at the package rate. PK is "True"/"False".
+        ''' lines at the package rate. PK is "True"/"False"; PDN_TAXSPLITPER is the first split's share of the tax in percent.
         ''' </summary>
         Public Function BL_Procedure(prSlno As String, mhCode As String, pdCode As String, aliasBased As String, pcType As String) As DataTable
             Return SqlHelper.GetDataTable(
@@ -153,7 +153,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 " r.USC_PICKUPUSERCODE, r.USD_PICKUPDATE, r.DO_CODE, doc.DOC_NAME, ref.DOC_NAME AS RefDoctor, r.REFDO_CODE AS RefDoctorCode," &
                 " h.RHC_DESC AS RefHospital, r.RH_CODE AS RefHospitalCode, b.BDC_NO, a.BD_CODE, rc.RTC_DESC AS Rtc_Desc," &
                 " t.TXC_DESC AS Tax, p.TX_CODE AS Taxcode, COALESCE(t.TXN_SALEPER, 0.0) AS TaxSalePer," &
-                " COALESCE(t.TXN_SPLITPER, 0.0) AS PDN_TAXSPLITPER, COALESCE(t.Txn_Cessper, 0.0) AS Txn_Cessper" &
+                " CASE WHEN t.TXN_SALEPER > 0 THEN t.TXN_SPLITPER * 100.0 / t.TXN_SALEPER ELSE 0.0 END AS PDN_TAXSPLITPER, COALESCE(t.Txn_Cessper, 0.0) AS Txn_Cessper" &
                 " FROM PR_REQUEST r JOIN PR_DETAIL d ON d.PR_SLNO = r.PR_SLNO JOIN PD_PROCEDURE p ON p.PD_CODE = d.PD_CODE" &
                 " LEFT JOIN PC_CATEGORY c ON c.PC_CODE = p.PC_CODE LEFT JOIN LB_LAB l ON l.LB_CODE = p.LB_CODE" &
                 " LEFT JOIN TX_TAX t ON t.TX_CODE = p.TX_CODE LEFT JOIN DO_DOCTOR doc ON doc.DO_CODE = r.DO_CODE" &
@@ -209,7 +209,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "SELECT k.PK_CODE, k.PKC_DESC, k.PKN_AMOUNT, d.PD_CODE AS ProcedureCode, p.PDC_DESC AS Procedure, c.PC_CODE AS CategoryCode," &
                 " c.PCC_DESC AS Category, c.PCC_TYPE, p.PDC_ALIAS, p.LB_CODE AS LabCode, l.LBC_DESC AS Lab, d.PKN_QTY AS Units," &
                 " d.PKN_RATE AS Rate, COALESCE(d.SC_CODE, '') AS SC_CODE, p.TX_CODE AS Taxcode, COALESCE(t.TXN_SALEPER, 0.0) AS TaxSalePer," &
-                " COALESCE(t.TXN_SPLITPER, 0.0) AS PDN_TAXSPLITPER, COALESCE(t.Txn_Cessper, 0.0) AS Txn_Cessper" &
+                " CASE WHEN t.TXN_SALEPER > 0 THEN t.TXN_SPLITPER * 100.0 / t.TXN_SALEPER ELSE 0.0 END AS PDN_TAXSPLITPER, COALESCE(t.Txn_Cessper, 0.0) AS Txn_Cessper" &
                 " FROM PK_PACKAGE k JOIN PK_DETAIL d ON d.PK_CODE = k.PK_CODE JOIN PD_PROCEDURE p ON p.PD_CODE = d.PD_CODE" &
                 " LEFT JOIN PC_CATEGORY c ON c.PC_CODE = p.PC_CODE LEFT JOIN LB_LAB l ON l.LB_CODE = p.LB_CODE" &
                 " LEFT JOIN TX_TAX t ON t.TX_CODE = p.TX_CODE WHERE k.MH_CODE = @p0 AND k.PK_CODE = @p1" &

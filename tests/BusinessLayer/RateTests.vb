@@ -28,7 +28,7 @@ Public Class RateTests
         Dim ip As DataRow = bill.BL_Procedure("2", "MH01", "PD001", "N", "").Rows(0)  ' deluxe room (shifted) rate
         Assert.Equal({"IP000001", "101-A", "Deluxe", "450"}, {ip("IP_NO"), ip("BDC_NO"), ip("Rtc_Desc"), ip("Rate").ToString()})
         Dim taxed As DataRow = bill.BL_Procedure("2", "MH01", "PD005", "N", "").Rows(0)
-        Assert.Equal({18.0, 9.0, 1.0}, {taxed("TaxSalePer"), taxed("PDN_TAXSPLITPER"), taxed("Txn_Cessper")})
+        Assert.Equal({18.0, 50.0, 1.0}, {taxed("TaxSalePer"), taxed("PDN_TAXSPLITPER"), taxed("Txn_Cessper")})
         Dim pk As DataRow = bill.BL_Procedure("4", "MH01", "", "N", "").Rows(0)
         Assert.Equal({"True", "PK01", "250"}, {pk("PK"), pk("PK_CODE"), pk("Rate").ToString()})
     End Sub
