@@ -15,7 +15,7 @@
 --            and a saved bill (71) of the last financial year, for the bill search test
 -- Users: U001 (all rights, authority DA01), U002 (no edit/cancel rights, authority DA02).
 INSERT INTO MH_HOSPITAL VALUES ('MH01', 'Sample General Hospital', 2, 'Y', 'N',
-  'Y', 'Y', 'Y', 'Y', 'Y', 'Y', 'Y', 'N', 'N', 'N', 'N', 'Y', 'Y', 'N', 'Y', 'MH', 6, 'PT01');
+  'Y', 'Y', 'Y', 'Y', 'Y', 'Y', 'Y', 'N', 'N', 'Y', 'N', 'Y', 'Y', 'N', 'Y', 'MH', 6, 'PT01');
 INSERT INTO OU_OUTLET VALUES ('OU01', 'Main Laboratory', 'MH01'), ('OU02', 'Radiology', 'MH01');
 INSERT INTO CN_COUNTER VALUES ('CN01', 'Lab Counter 1', 'OU01'), ('CN02', 'Radiology Counter', 'OU02');
 INSERT INTO NS_STATION VALUES ('NS01', 'Ward 3 Nursing Station', 'OU01', 'CN01', 'Y');

@@ -18,7 +18,7 @@ function openDialog(id, title, buttons, onClose) {
     var $d = ensureDiv(id);
     if (!$.fn.dialog) { $d.show(); return $d; }
     if ($d.dialog('instance')) { if (!$d.dialog('isOpen')) { $d.dialog('open'); } return $d; }
-    $d.dialog({
+    $d.toggleClass('panelDialog', $d.closest('[id^="UpdatePanel"]').length > 0).dialog({
         modal: true,
         width: 'auto',
         title: title || '',
@@ -28,6 +28,10 @@ function openDialog(id, title, buttons, onClose) {
     });
     return $d;
 }
+// Before a partial update rewrites the panels, a dialog opened on a div of a panel goes back into it, so no second copy of its fields stays.
+$(function () {
+    if (window.Sys && Sys.WebForms) { Sys.WebForms.PageRequestManager.getInstance().add_pageLoading(function () { $('.panelDialog:ui-dialog').dialog('destroy'); }); }
+});
 
 // A dialog button that just closes its dialog.
 function closeButton(text) {
@@ -40,7 +44,7 @@ function lockInputs($els) {
     $els.not(':checkbox, :radio').prop('disabled', true);
 }
 
-// ShowError(title, message) or ShowError(message): shows the message (HTML) in a dialog made on the fly, or in an alert without jQuery UI.
+// ShowError(title, message) or ShowError(message): shows the message (HTML) in a dialog made on the fly, once while it is open, or in an alert without jQuery UI.
 function ShowError(title, msg) {
     if (arguments.length < 2) { msg = title; title = 'Message'; }
     msg = (msg === undefined || msg === null) ? '' : String(msg);
@@ -48,8 +52,9 @@ function ShowError(title, msg) {
         alert($('<div/>').html(msg.replace(/<br\s*\/?>/gi, '\n')).text());
         return;
     }
-    var $d = $('<div/>').html(msg).appendTo(document.body);
-    $d.dialog({
+    var $d = $('<div/>').html(msg);
+    if ($('.ui-dialog-content:visible').filter(function () { return $(this).html() === $d.html(); }).length) { return; }
+    $d.appendTo(document.body).dialog({
         modal: true,
         title: title,
         buttons: [closeButton('OK')],
@@ -90,9 +95,10 @@ function LoadProcedure() {
 $(document).on('click', '#btnDetailView', function () { clickButton('btDetailView'); });
 // The package and doctor boxes have no pickers here and take a code: a package code typed in txtPackage is the
 // package Load Package loads (hidPackage); a doctor code typed in txtDoctor is the bill's doctor (hidDocCode),
-// whose visit btGenerateVisit checks.
+// whose visit btGenerateVisit checks; one typed in txtRefDoctor is the referral doctor (hidRefDoctor).
 $(document)
     .on('change', '#txtPackage', function () { $('#hidPackage').val($.trim(this.value)); })
+    .on('change', '#txtRefDoctor', function () { $('#hidRefDoctor').val($.trim(this.value)); })
     .on('change', '#txtDoctor', function () { $('#hidDocCode').val($.trim(this.value)); clickButton('btGenerateVisit'); });
 
 // Opens the patient's employee details (#divEmpDepMain, filled by the server).
@@ -149,9 +155,9 @@ function FocusChange(ctrl) {
     try { el.focus(); if (el.select && $(el).is(':text')) { el.select(); } } catch (e) { }
 }
 
-// Disables the page's entry fields (text boxes, lists, text areas, checkboxes); buttons are left to the server.
+// Disables the page's entry fields (text boxes, lists, text areas, checkboxes) outside the bill lines (#tbl1item, which the server locks itself); buttons are left to the server.
 function disablecontrols() {
-    lockInputs($('form').find('input:text, input:checkbox, input:radio, select, textarea'));
+    lockInputs($('form').find('input:text, input:checkbox, input:radio, select, textarea').not('#tbl1item *'));
 }
 
 // While a bill is being edited, the patient number, bill type and patient search cannot change.
@@ -193,10 +199,10 @@ function ValidAlphabet(e) {
     if (document.body) { make(); } else { $(make); }
 }());
 
-// Locked checkboxes ignore clicks; Enter in the patient number box only commits the number (its change clicks btSearch).
+// Locked checkboxes ignore clicks; Enter in a text box only commits its value (the patient number's change clicks btSearch) and submits nothing.
 $(document)
     .on('click', 'input.lockedInput', function () { return false; })
-    .on('keydown', '#txtPatientID', function (e) { if (e.which === 13) { e.preventDefault(); this.blur(); } })
+    .on('keydown', 'input:text', function (e) { if (e.which === 13) { e.preventDefault(); this.blur(); } })
     .on('click', '#btSave', function () { clickButton('btValidate'); return false; })
     .on('click', '#btCancel', function () {
         openDialog('DivCancel', 'Cancel bill', [{ text: 'Cancel Bill', click: function () { $(this).dialog('close'); clickButton('btDeleteBill'); } }, closeButton('Close')]);
@@ -247,6 +253,8 @@ $(document)
         openDialog('DivLinkPatient', 'Linked Patients', [{ text: 'OK', click: function () { $(this).dialog('close'); clickButton('btlinked'); } }, closeButton('Close')]);
         return false;
     })
+    // Search Patient lists the patient's saved bills (divPatientBillSerach); its OK (btOK) opens the one given an approval code, with the reason and authority.
+    .on('click', '#btnSearchPatient', function () { openDialog('divPatientBillSerach', 'Patient Bill Details', [closeButton('Close')]); return false; })
     // The pending list (divPendingList) stays in the form, so its ticks post back, and gets its buttons: bill the
     // ticked items (btSelectItem), remove them from their requests (btDeleteItem), cancel the ticked requests (btDeleteRequest).
     .on('dialogopen', '#divPendingList', function () {

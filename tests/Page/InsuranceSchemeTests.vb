@@ -36,6 +36,7 @@ Public Class InsuranceSchemeTests
     Public Sub InsuranceListAndChangeOfSchemeRecheckTheLines()
         Using client = OpenBill("MH000003")
             Assert.Equal({"280.00", "600.00"}, Lines(client, "hidrte")) ' SC01's rates
+            Assert.Contains("$('#btnInsurance').css('visibility','visible')", client.Html) ' a credit bill at the diagnostic centre shows it
             Dim html = client.PostBack("btnInsurance")
             Assert.Contains("Insurance();", html)
             Assert.Contains("<label id=""lbltpa"">Sample TPA Services</label>", html)
