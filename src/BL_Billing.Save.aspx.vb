@@ -7,9 +7,10 @@ Partial Class BL_Billing
     Inherits System.Web.UI.Page
 
     ''' <summary>
-    ''' Checks the bill before saving; a failure is shown and stops. A new bill with a procedure
-    ''' billed again within its repeat duration (GetDuplicateProcedure) asks to go on
-    ''' (ConfirmSave, then btnContinueSave); any other bill that passes is saved.
+    ''' Checks the bill before saving; a failure is shown and stops. When the hospital checks
+    ''' duplicates (hdnDuplicateItem Y), a new bill with a procedure billed again within its repeat
+    ''' duration (GetDuplicateProcedure) asks to go on (ConfirmSave, then btnContinueSave); any
+    ''' other bill that passes is saved.
     ''' </summary>
     Protected Sub btValidate_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btValidate.ServerClick
         Try
@@ -114,23 +115,27 @@ Partial Class BL_Billing
         End If
     End Sub
 
+    ''' <summary>The value trimmed, or Nothing (a null column) when it is blank.</summary>
+    Private Shared Function BlankAsNothing(ByVal value As String) As String
+        Return If(value.Trim() = "", Nothing, value.Trim())
+    End Function
+
     ''' <summary>The lines of RptProcedReq that are not removed, as BL_BILLDETL columns.</summary>
     Private Function BillLines() As List(Of Dictionary(Of String, Object))
         Dim lines As New List(Of Dictionary(Of String, Object))
         Dim hid = Function(item As RepeaterItem, id As String) CType(item.FindControl(id), HtmlInputHidden).Value
         Dim num = Function(item As RepeaterItem, id As String) CDec(Val(If(TryCast(item.FindControl(id), HtmlInputText)?.Value, hid(item, id)).Replace(",", "")))
-        Dim code = Function(value As String) If(value.Trim() = "", Nothing, value.Trim())
         For Each item As RepeaterItem In RptProcedReq.Items
             If num(item, "hidRemovd") = 1 Then Continue For
             lines.Add(New Dictionary(Of String, Object) From {
-                {"PR_SLNO", code(hid(item, "hidProMastSlNo"))}, {"PD_CODE", hid(item, "hidProcdreCode")}, {"BDN_UNITS", num(item, "lblunits")},
+                {"PR_SLNO", BlankAsNothing(hid(item, "hidProMastSlNo"))}, {"PD_CODE", hid(item, "hidProcdreCode")}, {"BDN_UNITS", num(item, "lblunits")},
                 {"BDN_RATE", num(item, "lblRate")}, {"BDN_DISCPER", num(item, "lblDiscPercentage")}, {"BDN_DISCAMT", num(item, "hiddiscamt")},
                 {"BDN_NETAMT", num(item, "hidNtAmt")}, {"BDN_DEDPER", num(item, "lbldedperc")}, {"BDN_DEDUCT", num(item, "hidDduct")},
-                {"BDN_COPAYPER", num(item, "lblCopayperc")}, {"BDN_COPAYAMT", num(item, "hidCoPAmt")}, {"DA_CODE", code(hid(item, "hidDcAuthCode"))},
-                {"DC_CODE", code(hid(item, "hidDiscCtegoryCode"))}, {"BDC_INSURED", IIf(CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked, "Y", "N")},
-                {"PK_CODE", IIf(CType(item.FindControl("chkpk"), CheckBox).Checked, code(hidPackage.Value), Nothing)},
-                {"BMC_DO_CODE", code(hidDocCode.Value)}, {"BMC_SCOLL", "N"}, {"BMC_APPROVALREQ", hid(item, "hfProcApprovalreqd")},
-                {"INS_APPROVALCODE", code(CType(item.FindControl("lblApprovalCode"), TextBox).Text)}, {"TX_CODE", code(hid(item, "hidTaxCode"))},
+                {"BDN_COPAYPER", num(item, "lblCopayperc")}, {"BDN_COPAYAMT", num(item, "hidCoPAmt")}, {"DA_CODE", BlankAsNothing(hid(item, "hidDcAuthCode"))},
+                {"DC_CODE", BlankAsNothing(hid(item, "hidDiscCtegoryCode"))}, {"BDC_INSURED", IIf(CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked, "Y", "N")},
+                {"PK_CODE", IIf(CType(item.FindControl("chkpk"), CheckBox).Checked, BlankAsNothing(hidPackage.Value), Nothing)},
+                {"BMC_DO_CODE", BlankAsNothing(hidDocCode.Value)}, {"BMC_SCOLL", "N"}, {"BMC_APPROVALREQ", hid(item, "hfProcApprovalreqd")},
+                {"INS_APPROVALCODE", BlankAsNothing(CType(item.FindControl("lblApprovalCode"), TextBox).Text)}, {"TX_CODE", BlankAsNothing(hid(item, "hidTaxCode"))},
                 {"BDN_TAXSALEPER", num(item, "hidSalesperc")}, {"BDN_TAXAMT", num(item, "hidtaxamt")},
                 {"Bdn_Taxsplitper", num(item, "hidSgstper") * num(item, "hidSalesperc") / 100}, {"Bdn_Tottaxch", num(item, "hidChTax")},
                 {"Bdn_Tottaxcr", num(item, "hidCrTax")}, {"Bdn_Taxsplit1ch", num(item, "hidSgstCh")}, {"Bdn_Taxsplit1cr", num(item, "hidSgstCr")},
@@ -148,22 +153,21 @@ Partial Class BL_Billing
     Private Sub SaveBill()
         Dim cash, credit As Decimal
         BillPayment(cash, credit)
-        Dim code = Function(value As String) If(value.Trim() = "", Nothing, value.Trim())
         Dim bill As New Dictionary(Of String, Object) From {
-            {"BMD_DATE", DateTime.Now}, {"MH_CODE", mhCode}, {"OU_CODE", code(hfoucode.Value)}, {"CN_CODE", hfCounter.Value}, {"US_CODE", userCode},
-            {"PT_NO", txtPatientID.Value.Trim()}, {"IP_NO", code(hdipno.Value)}, {"VSC_SLNO", code(hdvisitslno.Value)},
-            {"BMC_IPOP", IIf(lblBillMode.InnerText = "IP", "I", "O")}, {"BMC_CACR", ddlBill.SelectedValue}, {"DO_CODE", code(hidDocCode.Value)},
-            {"BMC_DOCODE", code(hidRefDoctor.Value)}, {"RH_CODE", code(hidRefHospital.Value)}, {IIf(ddlBill.SelectedValue = "M", "CMT_CODE", "CU_CODE"), code(hidCustCode.Value)},
-            {"SC_CODE", code(hfSchemeCode.Value)}, {"INS_SLNO", code(hfinsslno.Value)}, {"PK_CODE", code(hidPackage.Value)}, {"RC_CODE", code(hfrccode.Value)},
-            {"BD_CODE", code(hfbdcode.Value)}, {"SA_CODE", code(hidSalutation.Value)}, {"BMC_NAME", txtPatientName.Value}, {"BMC_LOADD1", txtAddress1.Value},
+            {"BMD_DATE", DateTime.Now}, {"MH_CODE", mhCode}, {"OU_CODE", BlankAsNothing(hfoucode.Value)}, {"CN_CODE", hfCounter.Value}, {"US_CODE", userCode},
+            {"PT_NO", txtPatientID.Value.Trim()}, {"IP_NO", BlankAsNothing(hdipno.Value)}, {"VSC_SLNO", BlankAsNothing(hdvisitslno.Value)},
+            {"BMC_IPOP", IIf(lblBillMode.InnerText = "IP", "I", "O")}, {"BMC_CACR", ddlBill.SelectedValue}, {"DO_CODE", BlankAsNothing(hidDocCode.Value)},
+            {"BMC_DOCODE", BlankAsNothing(hidRefDoctor.Value)}, {"RH_CODE", BlankAsNothing(hidRefHospital.Value)}, {IIf(ddlBill.SelectedValue = "M", "CMT_CODE", "CU_CODE"), BlankAsNothing(hidCustCode.Value)},
+            {"SC_CODE", BlankAsNothing(hfSchemeCode.Value)}, {"INS_SLNO", BlankAsNothing(hfinsslno.Value)}, {"PK_CODE", BlankAsNothing(hidPackage.Value)}, {"RC_CODE", BlankAsNothing(hfrccode.Value)},
+            {"BD_CODE", BlankAsNothing(hfbdcode.Value)}, {"SA_CODE", BlankAsNothing(hidSalutation.Value)}, {"BMC_NAME", txtPatientName.Value}, {"BMC_LOADD1", txtAddress1.Value},
             {"BMC_LOADD2", txtAddress2.Value}, {"BMC_MOBILENO", txtMobile.Value}, {"BMC_EMAIL", txtEmail.Value}, {"BMC_NATIONALITY", txtNationality.Value},
-            {"BMC_PTCODE", code(hidPatientType.Value)}, {"BMC_SEX", cmbGender.SelectedValue}, {"BMN_YEARAGE", Val(txtAge.Value)},
+            {"BMC_PTCODE", BlankAsNothing(hidPatientType.Value)}, {"BMC_SEX", cmbGender.SelectedValue}, {"BMN_YEARAGE", Val(txtAge.Value)},
             {"BMN_MONTHAGE", Val(txtMonths.Value)}, {"BMN_DAYAGE", Val(txtDays.Value)}, {"BMN_GROAMT", Val(lblGross.InnerText)},
             {"BMN_DISAMT", Val(lblDiscount.InnerText)}, {"BMN_NETAMT", Val(lblNet.InnerText)}, {"BMN_TOTTAX", Val(lblTax.InnerText)},
             {"BMN_TOTCESS", Val(lblCess.InnerText)}, {"RPN_PTPAYABLE", Val(lblPatientPay.InnerText)}, {"BMN_NONINSURED", Val(lblNonInsured.InnerText)},
             {"BMN_CASH", cash}, {"BMN_CARD", 0}, {"BMN_CHEQUE", 0}, {"BMN_CREDIT", credit}, {"BMN_CRRECVD", 0}, {"BMN_ADVAMOUNT", Val(hidadvance.Value)},
-            {"BMN_BALANCECASHRETURN", 0}, {"BMN_REFUND", 0}, {"BMC_TAXONNET", IIf(hidTaxOnNet.Value = "Y", "Y", "N")}, {"BMC_COPERBASEDON", code(hfcopabased.Value)},
-            {"BMC_REMARKS", txtRemarks.Value}, {"BMC_STAFFCREDIT", IIf(chkStaff.Checked, "Y", "N")}, {"BMC_EMPCODE", IIf(chkStaff.Checked, code(hidStaff.Value), Nothing)}}
+            {"BMN_BALANCECASHRETURN", 0}, {"BMN_REFUND", 0}, {"BMC_TAXONNET", IIf(hidTaxOnNet.Value = "Y", "Y", "N")}, {"BMC_COPERBASEDON", BlankAsNothing(hfcopabased.Value)},
+            {"BMC_REMARKS", txtRemarks.Value}, {"BMC_STAFFCREDIT", IIf(chkStaff.Checked, "Y", "N")}, {"BMC_EMPCODE", IIf(chkStaff.Checked, BlankAsNothing(hidStaff.Value), Nothing)}}
         Dim bmcslno As String = _billingBLL.SaveBill(bill, BillLines(), hdbmcslno.Value)
         If Me.ViewState("HoldSlno") & "" <> "" Then
             DeleteHoldDetails(Me.ViewState("HoldSlno"), txtPatientID.Value.Trim())
@@ -189,11 +193,10 @@ Partial Class BL_Billing
         Try
             If Not CheckPatientAndLines() Then Exit Sub
             CalculateSummaryAmount()
-            Dim code = Function(value As String) If(value.Trim() = "", Nothing, value.Trim())
             _billingBLL.HoldBill(New Dictionary(Of String, Object) From {
-                {"PT_NO", txtPatientID.Value.Trim()}, {"MH_CODE", mhCode}, {"OU_CODE", code(hfoucode.Value)}, {"CN_CODE", hfCounter.Value},
-                {"US_CODE", userCode}, {"HDD_DATE", DateTime.Now}, {"BMC_CACR", ddlBill.SelectedValue}, {"DO_CODE", code(hidDocCode.Value)},
-                {"CU_CODE", code(hidCustCode.Value)}, {"SC_CODE", code(hfSchemeCode.Value)}, {"IP_NO", code(hdipno.Value)},
+                {"PT_NO", txtPatientID.Value.Trim()}, {"MH_CODE", mhCode}, {"OU_CODE", BlankAsNothing(hfoucode.Value)}, {"CN_CODE", hfCounter.Value},
+                {"US_CODE", userCode}, {"HDD_DATE", DateTime.Now}, {"BMC_CACR", ddlBill.SelectedValue}, {"DO_CODE", BlankAsNothing(hidDocCode.Value)},
+                {"CU_CODE", BlankAsNothing(hidCustCode.Value)}, {"SC_CODE", BlankAsNothing(hfSchemeCode.Value)}, {"IP_NO", BlankAsNothing(hdipno.Value)},
                 {"HDN_NETAMT", Val(lblNet.InnerText)}, {"HDC_REMARKS", txtRemarks.Value}}, BillLines())
             FillRepeater("")
             CalculateSummaryAmount()

@@ -41,8 +41,8 @@ Partial Public Class BL_Billing
     ''' <summary>
     ''' Emits a client script through _genfun.
     ''' </summary>
-    Private Sub RunScript(ByVal script As String, ByVal addScriptTags As Boolean)
-        _genfun.RunScript(Me, script, addScriptTags)
+    Private Sub RunScript(ByVal script As String, ByVal onReady As Boolean)
+        _genfun.RunScript(Me, script, onReady)
     End Sub
 
     Protected Sub grdproced_RowDataBound(sender As Object, e As GridViewRowEventArgs) Handles grdproced.RowDataBound

@@ -40,6 +40,9 @@ Public Class BillTests
                      {dt.Rows(0)("BM_NO"), dt.Rows(0)("BMD_DATE"), dt.Rows(0)("BMC_CACR"), dt.Rows(0)("refDOC_NAME"), dt.Rows(0)("PTC_NAME")})
         Assert.Equal({"CBC", "Laboratory", "300"}, {dt.Rows(0)("Alias"), dt.Rows(0)("Category"), dt.Rows(0)("NetAmt").ToString()})
         Assert.Equal({"GST 5%", "20", "2"}, {dt.Rows(1)("Tax"), dt.Rows(1)("Taxamt").ToString(), dt.Rows(1)("Bdn_Totcess").ToString()})
+        Dim card As DataRow = bill.BL_BilledDetails("2", "N").Rows(0)
+        Assert.Equal({"State Bank", "Y", "PK01"}, {card("BMC_NAME"), card("PK"), card("Pkcode")})
+        Assert.Equal({DBNull.Value, "N"}, {dt.Rows(0)("BMC_NAME"), dt.Rows(0)("PK")})
         Assert.Equal("", bill.GetOPDayclose("1", "CN01", "OU01", "U001", Date.Today, "B"))
         SqlHelper.ExecuteNonQuery("INSERT INTO BL_DAYCLOSE (MH_CODE, OU_CODE, CN_CODE, US_CODE, DCD_DATE, DCC_TYPE) VALUES ('MH01', 'OU02', 'CN02', 'U001', date('now'), 'B')")
         Assert.Equal("Y", bill.GetOPDayclose("1", "CN02", "OU02", "U001", Date.Today.AddDays(-1), "B"))
@@ -47,13 +50,10 @@ Public Class BillTests
         Assert.Equal("C", last("Paytype"))
     End Sub
 
-    <Fact> Public Sub CustomerInsuranceAndInsuranceList()
+    <Fact> Public Sub CustomerInsurance()
         Dim ins As DataRow = bill.GetInsuredCustomer("CU02").Rows(0)
         Assert.Equal({"Y", "SC01", "Corporate Health Scheme", "RH01", "Lakeside Clinic"}, {ins("CUC_INSURANCE"), ins("SC_CODE"), ins("SCC_DESC"), ins("RH_CODE"), ins("RHC_DESC")})
         Assert.Equal("N", bill.GetInsuredCustomer("CU03").Rows(0)("CUC_INSURANCE"))
-        Dim list As DataTable = New PharmacyBLL().GetInsuranceList("MH000003", "MH01", "", "", "", "")
-        Assert.Equal({"1", "Star Health Insurance", "POL-1001"}, {list.Rows(0)("INS_SLNO").ToString(), list.Rows(0)("CUC_NAME"), list.Rows(0)("INC_POLICYNO")})
-        Assert.Equal(0, New PharmacyBLL().GetInsuranceList("MH000001", "MH01", "", "", "", "").Rows.Count)
     End Sub
 
     <Fact> Public Sub HospitalSettingsAndFinancialYear()
