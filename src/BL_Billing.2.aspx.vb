@@ -260,7 +260,7 @@ Partial Class BL_Billing
             If hfinsslno.Value = "" Then
                 Dim strDiscountAvail As String = ""
                 strDiscountAvail = objBIllingBLL.GetAvailablePatientAvailableDiscount(txtPatientID.Value)
-                If IsDBNull(strDiscountAvail) Then
+                If strDiscountAvail = "0" Then
                     strDiscountAvail = "0"
                     lblAvailableDiscount.Visible = False
                 End If
@@ -662,8 +662,7 @@ Partial Class BL_Billing
             ElseIf hdipno.Value <> "" And hdipno.Value <> "N" Then
                 _genfun.RunScript(Me, "ShowError('Warning','Package cannot be given for an admitted patient');", False)
             Else
-                LoadProcedureByPackage(mhCode, hidPackage.Value.Trim, "N", "", "", "N")
-                txtPackage.Disabled = True
+                If LoadProcedureByPackage(mhCode, hidPackage.Value.Trim, "N", "", "", "N") Then txtPackage.Disabled = True
             End If
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")

@@ -256,6 +256,7 @@ Partial Public Class BL_Billing
 
             If lblBillMode.InnerText <> "IP" Then
                 Dim retVal As Integer = OnPatientNumberEntry()
+                If retVal = 2 Or retVal = 3 Then hdvisitslno.Value = ""
 
                 If retVal = 3 Then
                     _genfun.RunScript(Me, "ShowError('Warning','No visit for the doctor " & System.Web.HttpUtility.JavaScriptStringEncode(txtDoctor.Value) & "');", False)

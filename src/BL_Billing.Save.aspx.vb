@@ -148,11 +148,13 @@ Partial Class BL_Billing
     ''' <summary>
     ''' Saves the bill (a new one, or the open saved bill hdbmcslno) from the page's fields, its
     ''' lines and the totals of CalculateSummaryAmount, deletes the held bill it was loaded from (DeleteHoldDetails), then shows the saved bill as
-    ''' opening it by bmcslno does, with Print enabled.
+    ''' opening it by bmcslno does, with Print enabled. The card and cheque amounts of an opened bill (hfbmncard, hfbmncheque, as
+    ''' LoadBilledDeatils read them) stay; the cash is what is left of the patient's payable.
     ''' </summary>
     Private Sub SaveBill()
         Dim cash, credit As Decimal
         BillPayment(cash, credit)
+        Dim card As Decimal = Val(hfbmncard.Value), cheque As Decimal = Val(hfbmncheque.Value)
         Dim bill As New Dictionary(Of String, Object) From {
             {"BMD_DATE", DateTime.Now}, {"MH_CODE", mhCode}, {"OU_CODE", BlankAsNothing(hfoucode.Value)}, {"CN_CODE", hfCounter.Value}, {"US_CODE", userCode},
             {"PT_NO", txtPatientID.Value.Trim()}, {"IP_NO", BlankAsNothing(hdipno.Value)}, {"VSC_SLNO", BlankAsNothing(hdvisitslno.Value)},
@@ -165,7 +167,7 @@ Partial Class BL_Billing
             {"BMN_MONTHAGE", Val(txtMonths.Value)}, {"BMN_DAYAGE", Val(txtDays.Value)}, {"BMN_GROAMT", Val(lblGross.InnerText)},
             {"BMN_DISAMT", Val(lblDiscount.InnerText)}, {"BMN_NETAMT", Val(lblNet.InnerText)}, {"BMN_TOTTAX", Val(lblTax.InnerText)},
             {"BMN_TOTCESS", Val(lblCess.InnerText)}, {"RPN_PTPAYABLE", Val(lblPatientPay.InnerText)}, {"BMN_NONINSURED", Val(lblNonInsured.InnerText)},
-            {"BMN_CASH", cash}, {"BMN_CARD", 0}, {"BMN_CHEQUE", 0}, {"BMN_CREDIT", credit}, {"BMN_CRRECVD", 0}, {"BMN_ADVAMOUNT", Val(hidadvance.Value)},
+            {"BMN_CASH", cash - card - cheque}, {"BMN_CARD", card}, {"BMN_CHEQUE", cheque}, {"BMN_CREDIT", credit}, {"BMN_CRRECVD", 0}, {"BMN_ADVAMOUNT", Val(hidadvance.Value)},
             {"BMN_BALANCECASHRETURN", 0}, {"BMN_REFUND", 0}, {"BMC_TAXONNET", IIf(hidTaxOnNet.Value = "Y", "Y", "N")}, {"BMC_COPERBASEDON", BlankAsNothing(hfcopabased.Value)},
             {"BMC_REMARKS", txtRemarks.Value}, {"BMC_STAFFCREDIT", IIf(chkStaff.Checked, "Y", "N")}, {"BMC_EMPCODE", IIf(chkStaff.Checked, BlankAsNothing(hidStaff.Value), Nothing)}}
         Dim bmcslno As String = _billingBLL.SaveBill(bill, BillLines(), hdbmcslno.Value)
@@ -208,8 +210,9 @@ Partial Class BL_Billing
 
     ''' <summary>
     ''' Without a held bill chosen (hdnHoldSlno), lists the patient's held bills (ShowHeldBills);
-    ''' with one, loads its request items back into the bill lines (LoadProcedureList) and keeps
-    ''' its number (ViewState "HoldSlno") so that the hold is deleted once the bill is saved.
+    ''' with one, makes its held lines the bill lines as they were held (NewLine), with their package,
+    ''' totals them and keeps its number (ViewState "HoldSlno") so that the hold is deleted once the
+    ''' bill is saved.
     ''' </summary>
     Protected Sub btnHoldDetails_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnHoldDetails.ServerClick
         Try
@@ -220,11 +223,13 @@ Partial Class BL_Billing
                 Next
                 _genfun.RunScript(Me, "ShowHeldBills(" & New System.Web.Script.Serialization.JavaScriptSerializer().Serialize(held) & ");", True)
             Else
-                Dim items As New List(Of InvestigationDto)
+                Dim dtLines As DataTable = NewLineTable()
                 For Each dr As DataRow In _billingBLL.GetHeldBillItems(hdnHoldSlno.Value, txtPatientID.Value.Trim()).Rows
-                    items.Add(New InvestigationDto With {.PRSlno = dr("PR_SLNO").ToString(), .ProcedureCode = dr("PD_CODE").ToString()})
+                    If NewLine(dtLines, dr)("PK") = "Y" Then hidPackage.Value = dr("PrPkcode")
                 Next
-                LoadProcedureList(items)
+                RptProcedReq.DataSource = dtLines
+                RptProcedReq.DataBind()
+                CalculateSummaryAmount()
                 Me.ViewState("HoldSlno") = hdnHoldSlno.Value
                 hdnHoldSlno.Value = ""
             End If

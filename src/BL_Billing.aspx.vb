@@ -483,10 +483,16 @@ Partial Class BL_Billing
     ''' <summary>
     ''' A saved bill is locked to the user who opens it. When the bill has no lock, or the lock is the
     ''' user's own, the lock is taken and the bill is loaded; otherwise a warning names the user who
-    ''' holds it and False stops the load.
+    ''' holds it and False stops the load. A number that is no saved bill is refused with a warning,
+    ''' and the page goes on as a new bill.
     ''' </summary>
     Private Function CheckExistingOfLock(ByVal bmcslno As String) As Boolean
         Try
+            If _billingBLL.BL_BilledDetails(bmcslno, hidaliasbased.Value).Rows.Count = 0 Then
+                hdbmcslno.Value = ""
+                _genfun.RunScript(Me, "ShowError('Warning','No such bill');", True)
+                Return True
+            End If
             Dim dtLock As DataTable = _billingBLL.GetBillLock(bmcslno)
             If dtLock.Rows.Count > 0 AndAlso dtLock.Rows(0)("US_CODE").ToString <> userCode Then
                 _genfun.RunScript(Me, "ShowError('Warning','Bill is locked by " & HttpUtility.JavaScriptStringEncode(dtLock.Rows(0)("USC_NAME").ToString) & "');", True)

@@ -1163,47 +1163,29 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
 
 
     ''' <summary>
-    ''' Makes the procedures of package pkCode the bill lines, each at its package rate and units,
-    ''' linked to request prSlno when the package comes from a request. The package rules of
+    ''' Makes the procedures of package pkCode the bill lines (NewLine), each at its package rate and
+    ''' units, linked to request prSlno when the package comes from a request. The package rules of
     ''' CheckInsurance ("P") then price each line against hidPackage, the scheme and the admission,
-    ''' which is why ipNo, scCode and fromRequest (as LoadProcedureList passes them) need no use
-    ''' here; the summary is totalled last.
+    ''' which is why fromRequest (as LoadProcedureList passes it) needs no use here; the summary is
+    ''' totalled last. A code that is no package of the hospital is refused with a warning, leaves
+    ''' the lines as they are and no package chosen, and gives False.
     ''' </summary>
-    Private Sub LoadProcedureByPackage(ByVal procMhCode As String, ByVal pkCode As String, ByVal ipNo As String, ByVal scCode As String, ByVal prSlno As String, ByVal fromRequest As String)
+    Private Function LoadProcedureByPackage(ByVal procMhCode As String, ByVal pkCode As String, ByVal ipNo As String, ByVal scCode As String, ByVal prSlno As String, ByVal fromRequest As String) As Boolean
         Try
-            Dim dtPack As DataTable = _billingBLL.GetPackageProcedures(pkCode, procMhCode)
+            Dim dtPack As DataTable = _billingBLL.Billing_GetProcedureByPackage(procMhCode, pkCode, ipNo, scCode, "", "", "")
+            If dtPack.Rows.Count = 0 Then
+                hidPackage.Value = ""
+                _genfun.RunScript(Me, "ShowError('Warning','No such package');", False)
+                Return False
+            End If
             Dim dtLines As DataTable = NewLineTable()
             For Each dr As DataRow In dtPack.Rows
-                Dim rRow As DataRow = dtLines.NewRow
-                rRow("DataSlno") = dtLines.Rows.Count + 1
-                rRow("Slno") = dtLines.Rows.Count + 1
-                rRow("ItemSlno") = rRow("Slno")
-                rRow("BMC_CNT") = (dtLines.Rows.Count + 1).ToString().PadLeft(3, "0")
-                If hidaliasbased.Value = "N" And (hidcatselectstatatus.Value = "Y" Or hidcatselectstatatus.Value = "N") Then
-                    rRow("Category") = dr("Category").ToString()
-                    rRow("CategoryCode") = dr("CategoryCode").ToString()
-                Else
-                    rRow("Category") = dr("PDC_ALIAS").ToString()
-                    rRow("CategoryCode") = dr("PDC_ALIAS").ToString()
-                End If
-                For Each colName As String In New String() {"Procedure", "ProcedureCode", "Lab", "LabCode", "Tax", "TaxCode", "TaxSalePer", "AllowZeroRate", "Minrate", "Maxrate", "Cessper", "pcc_type"}
-                    rRow(colName) = dr(colName).ToString()
-                Next
-                rRow("Units") = FormatNumber(dr("Units").ToString(), 3, , , TriState.False)
-                rRow("Rate") = FormatNumber(dr("Rate").ToString(), decimalCount, , , TriState.False)
-                rRow("Orgrate") = rRow("Rate")
-                rRow("NetAmt") = FormatNumber(Val(dr("Rate").ToString()) * Val(dr("Units").ToString()), decimalCount, , , TriState.False)
-                For Each colName As String In New String() {"Disc%", "DiscAmt", "Ded%", "Deduct", "Co%", "CoPayAmt", "SchemeDisc%", "TaxAmt", "ChTax", "CrTax", "SgstCh", "SgstCr", "CgstCh", "CgstCr", "CessAmt", "ChCess", "CrCess", "ReqQty", "Saved", "Removed", "Edited"}
-                    rRow(colName) = 0
-                Next
+                Dim rRow As DataRow = NewLine(dtLines, dr)
                 rRow("Sgstper") = dr("PDN_TAXSPLITPER").ToString()
-                rRow("RateEdit") = dr("PDC_RATEDIT").ToString()
-                rRow("InsConsult") = dr("PDC_DEDCONS").ToString()
-                rRow("Insured") = "N"
+                rRow("Cessper") = dr("Txn_Cessper").ToString()
                 rRow("PK") = "Y"
                 rRow("PrPkcode") = pkCode
                 rRow("ProMastSlNo") = prSlno
-                dtLines.Rows.Add(rRow)
             Next
             hidPackage.Value = pkCode
             RptProcedReq.DataSource = dtLines
@@ -1212,10 +1194,46 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                 CheckInsurance("P", i, "N")
             Next
             CalculateSummaryAmount()
+            Return True
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Return False
         End Try
-    End Sub
+    End Function
+
+    ''' <summary>
+    ''' Adds to dtLines (a NewLineTable) a line made from dr, whose columns of the line table's
+    ''' names it takes: numbered after the lines before it, with the procedure's alias as its
+    ''' category where the hospital shows aliases, the amounts dr does not give 0, units, rate and
+    ''' amounts formatted, insured only for Insured Y, and in the package for a package code
+    ''' (PrPkcode).
+    ''' </summary>
+    Private Function NewLine(ByVal dtLines As DataTable, ByVal dr As DataRow) As DataRow
+        Dim rRow As DataRow = dtLines.NewRow
+        For Each col As DataColumn In dr.Table.Columns
+            If dtLines.Columns.Contains(col.ColumnName) Then rRow(col.ColumnName) = dr(col).ToString()
+        Next
+        rRow("DataSlno") = dtLines.Rows.Count + 1
+        rRow("Slno") = rRow("DataSlno")
+        rRow("ItemSlno") = rRow("DataSlno")
+        rRow("BMC_CNT") = (dtLines.Rows.Count + 1).ToString("000")
+        If Not (hidaliasbased.Value = "N" And (hidcatselectstatatus.Value = "Y" Or hidcatselectstatatus.Value = "N")) Then
+            rRow("Category") = dr("PDC_ALIAS").ToString()
+            rRow("CategoryCode") = rRow("Category")
+        End If
+        For Each colName As String In New String() {"Disc%", "DiscAmt", "NetAmt", "Ded%", "Deduct", "Co%", "CoPayAmt", "SchemeDisc%", "TaxAmt", "ChTax", "CrTax", "SgstCh", "SgstCr", "CgstCh", "CgstCr", "CessAmt", "ChCess", "CrCess", "ReqQty", "Saved", "Removed", "Edited"}
+            If rRow(colName) & "" = "" Then rRow(colName) = 0
+        Next
+        rRow("Units") = FormatNumber(Val(rRow("Units") & ""), 3, , , TriState.False)
+        For Each colName As String In New String() {"Rate", "DiscAmt", "NetAmt"}
+            rRow(colName) = FormatNumber(Val(rRow(colName) & ""), decimalCount, , , TriState.False)
+        Next
+        rRow("Orgrate") = rRow("Rate")
+        rRow("Insured") = IIf(rRow("Insured") & "" = "Y", "Y", "N")
+        rRow("PK") = IIf(rRow("PrPkcode") & "" = "", "N", "Y")
+        dtLines.Rows.Add(rRow)
+        Return rRow
+    End Function
 
     ''' <summary>
     ''' Line hfindex after its units changed. A lab or radiology line of more than one unit is split

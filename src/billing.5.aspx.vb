@@ -1095,11 +1095,11 @@ Partial Class BL_Billing
     ''' <summary>
     ''' Totals the lines that are not removed into the summary. Gross is net plus discount. On a
     ''' bill with insurance or a scheme the insured lines' net less deduction and co-payment is the
-    ''' credit part and the other lines are the non-insured part; a credit or complimentary bill
-    ''' without insurance is credit whole. The patient pays the rest with the tax and cess charged
-    ''' to the patient (hidChTax, hidChCess); the credit part takes the remaining tax and cess. The
-    ''' final amount is net plus tax plus cess, and the advance adjusted (hidadvance) comes off what
-    ''' the patient still has to pay.
+    ''' credit part (none on a cash bill, which the patient pays whole) and the other lines are the
+    ''' non-insured part; a credit or complimentary bill without insurance is credit whole. The
+    ''' patient pays the rest with the tax and cess charged to the patient (hidChTax, hidChCess);
+    ''' the credit part takes the remaining tax and cess. The final amount is net plus tax plus
+    ''' cess, and the advance adjusted (hidadvance) comes off what the patient still has to pay.
     ''' </summary>
     Public Sub CalculateSummaryAmount()
         Try
@@ -1116,7 +1116,7 @@ Partial Class BL_Billing
                     If insuredBill And CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked Then
                         deduct += amount(item, "hidDduct")
                         copay += amount(item, "hidCoPAmt")
-                        credit += lineNet - amount(item, "hidDduct") - amount(item, "hidCoPAmt")
+                        If ddlBill.SelectedValue <> "C" Then credit += lineNet - amount(item, "hidDduct") - amount(item, "hidCoPAmt")
                     Else
                         If insuredBill Then nonInsured += lineNet
                         If Not insuredBill And (ddlBill.SelectedValue = "R" Or ddlBill.SelectedValue = "M") Then credit += lineNet

@@ -127,22 +127,6 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return Val(SqlHelper.ExecuteScalar("SELECT A.DAN_MAXPER FROM US_USER U JOIN DA_AUTHORITY A ON A.DA_CODE = U.DA_CODE WHERE U.US_CODE = @p0", usCode) & "")
         End Function
 
-        ''' <summary>
-        ''' The procedures of a package as bill lines: package units and rate, category, lab and tax
-        ''' (PDN_TAXSPLITPER is the first split's share of the tax in percent).
-        ''' </summary>
-        Public Function GetPackageProcedures(pkCode As String, mhCode As String) As DataTable
-            Return SqlHelper.GetDataTable("SELECT D.PD_CODE AS ProcedureCode, P.PDC_DESC AS [Procedure], P.PDC_ALIAS, COALESCE(C.PCC_DESC, '') AS Category, " &
-                "COALESCE(P.PC_CODE, '') AS CategoryCode, COALESCE(L.LBC_DESC, '') AS Lab, COALESCE(P.LB_CODE, '') AS LabCode, D.PKN_QTY AS Units, " &
-                "D.PKN_RATE AS Rate, COALESCE(C.PCC_TYPE, '') AS pcc_type, P.PDC_RATEDIT, P.PDC_DEDCONS, COALESCE(T.TXC_DESC, '') AS Tax, " &
-                "COALESCE(P.TX_CODE, '') AS TaxCode, COALESCE(T.TXN_SALEPER, 0) AS TaxSalePer, " &
-                "CASE WHEN T.TXN_SALEPER > 0 THEN T.TXN_SPLITPER * 100.0 / T.TXN_SALEPER ELSE 0 END AS PDN_TAXSPLITPER, " &
-                "COALESCE(T.Txn_Cessper, 0) AS Cessper, P.ALLOWZERORATE AS AllowZeroRate, P.PDN_MINRATE AS Minrate, P.PDN_MAXRATE AS Maxrate " &
-                "FROM PK_DETAIL D JOIN PK_PACKAGE K ON K.PK_CODE = D.PK_CODE JOIN PD_PROCEDURE P ON P.PD_CODE = D.PD_CODE " &
-                "LEFT JOIN PC_CATEGORY C ON C.PC_CODE = P.PC_CODE LEFT JOIN LB_LAB L ON L.LB_CODE = P.LB_CODE LEFT JOIN TX_TAX T ON T.TX_CODE = P.TX_CODE " &
-                "WHERE D.PK_CODE = @p0 AND K.MH_CODE = @p1 ORDER BY D.rowid", pkCode, mhCode)
-        End Function
-
         ''' <summary>The hospital's scheme of that code or description (any case): SC_CODE, SCC_DESC, CU_CODE.</summary>
         Public Function GetScheme(scheme As String, mhCode As String) As DataTable
             Return SqlHelper.GetDataTable("SELECT SC_CODE, SCC_DESC, CU_CODE FROM SC_SCHEME WHERE MH_CODE = @p1 " &

@@ -83,10 +83,20 @@ Namespace Cylaza.Mediware.CAS.Domain
                 " ORDER BY H.HDD_DATE DESC, H.HOLD_SLNO DESC", ptNo, mhCode)
         End Function
 
-        ''' <summary>The request items (PR_SLNO, PD_CODE) of a held bill of the patient, each once, in line order.</summary>
+        ''' <summary>
+        ''' The lines of a held bill of the patient, in line order, under the names of the page's line
+        ''' table: request, procedure with its category, alias and lab, units, rate, discount, net,
+        ''' discount authority, insured flag, package and doctor, and the procedure's rate settings.
+        ''' </summary>
         Public Function GetHeldBillItems(holdSlno As String, ptNo As String) As DataTable
-            Return SqlHelper.GetDataTable("SELECT D.PR_SLNO, D.PD_CODE FROM BL_HOLDDETL D JOIN BL_HOLD H ON H.HOLD_SLNO = D.HOLD_SLNO" &
-                " WHERE D.HOLD_SLNO = @p0 AND H.PT_NO = @p1 AND D.PR_SLNO IS NOT NULL GROUP BY D.PR_SLNO, D.PD_CODE ORDER BY MIN(D.HDN_ITEMSLNO)", holdSlno, ptNo)
+            Return SqlHelper.GetDataTable("SELECT D.PR_SLNO AS ProMastSlNo, D.PD_CODE AS ProcedureCode, P.PDC_DESC AS [Procedure], P.PDC_ALIAS," &
+                " C.PCC_DESC AS Category, P.PC_CODE AS CategoryCode, C.PCC_TYPE AS pcc_type, L.LBC_DESC AS Lab, D.LB_CODE AS LabCode, D.HDN_UNITS AS Units," &
+                " D.HDN_RATE AS Rate, D.HDN_DISCPER AS [Disc%], D.HDN_DISCAMT AS DiscAmt, D.HDN_NETAMT AS NetAmt, A.DAC_DESC AS DiscAuth, D.DA_CODE AS DiscAuthCode," &
+                " D.BDC_INSURED AS Insured, D.PK_CODE AS PrPkcode, D.DO_CODE AS ProDoCode, P.PDC_RATEDIT AS RateEdit, P.PDC_DEDCONS AS InsConsult," &
+                " P.ALLOWZERORATE AS AllowZeroRate, P.PDN_MINRATE AS Minrate, P.PDN_MAXRATE AS Maxrate FROM BL_HOLDDETL D" &
+                " JOIN BL_HOLD H ON H.HOLD_SLNO = D.HOLD_SLNO JOIN PD_PROCEDURE P ON P.PD_CODE = D.PD_CODE LEFT JOIN PC_CATEGORY C ON C.PC_CODE = P.PC_CODE" &
+                " LEFT JOIN LB_LAB L ON L.LB_CODE = D.LB_CODE LEFT JOIN DA_AUTHORITY A ON A.DA_CODE = D.DA_CODE" &
+                " WHERE D.HOLD_SLNO = @p0 AND H.PT_NO = @p1 ORDER BY D.HDN_ITEMSLNO", holdSlno, ptNo)
         End Function
 
         ''' <summary>

@@ -203,12 +203,14 @@ Namespace Cylaza.Mediware.CAS.Domain
                 rcCode, pdCode, mhCode)
         End Function
 
-        ''' <summary>The procedures of a package (or one of them) with their package rate; a line of the scheme comes first.</summary>
+        ''' <summary>The procedures of a package (or one of them) as bill lines at their package units and rate, with tax and rate settings; a line of the scheme comes first.</summary>
         Public Function Billing_GetProcedureByPackage(mhCode As String, pkCode As String, ipNo As String, scCode As String, rcCode As String, pdCode As String, doCode As String) As DataTable
             Return SqlHelper.GetDataTable(
                 "SELECT k.PK_CODE, k.PKC_DESC, k.PKN_AMOUNT, d.PD_CODE AS ProcedureCode, p.PDC_DESC AS Procedure, c.PC_CODE AS CategoryCode," &
                 " c.PCC_DESC AS Category, c.PCC_TYPE, p.PDC_ALIAS, p.LB_CODE AS LabCode, l.LBC_DESC AS Lab, d.PKN_QTY AS Units," &
-                " d.PKN_RATE AS Rate, COALESCE(d.SC_CODE, '') AS SC_CODE, p.TX_CODE AS Taxcode, COALESCE(t.TXN_SALEPER, 0.0) AS TaxSalePer," &
+                " d.PKN_RATE AS Rate, d.PKN_QTY * d.PKN_RATE AS NetAmt, COALESCE(d.SC_CODE, '') AS SC_CODE, t.TXC_DESC AS Tax, p.TX_CODE AS Taxcode," &
+                " COALESCE(t.TXN_SALEPER, 0.0) AS TaxSalePer, p.PDC_RATEDIT AS RateEdit, p.PDC_DEDCONS AS InsConsult, p.ALLOWZERORATE AS AllowZeroRate," &
+                " p.PDN_MINRATE AS Minrate, p.PDN_MAXRATE AS Maxrate," &
                 " CASE WHEN t.TXN_SALEPER > 0 THEN t.TXN_SPLITPER * 100.0 / t.TXN_SALEPER ELSE 0.0 END AS PDN_TAXSPLITPER, COALESCE(t.Txn_Cessper, 0.0) AS Txn_Cessper" &
                 " FROM PK_PACKAGE k JOIN PK_DETAIL d ON d.PK_CODE = k.PK_CODE JOIN PD_PROCEDURE p ON p.PD_CODE = d.PD_CODE" &
                 " LEFT JOIN PC_CATEGORY c ON c.PC_CODE = p.PC_CODE LEFT JOIN LB_LAB l ON l.LB_CODE = p.LB_CODE" &

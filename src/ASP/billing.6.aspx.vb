@@ -1445,6 +1445,7 @@ Namespace ASP
             CType(__ctrl, IAttributeAccessor).SetAttribute("type", "button")
             __ctrl.ID = "btnHoldSave"
             __ctrl.Value = "Save Hold"
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "display:none")
             Return __ctrl
         End Function
 

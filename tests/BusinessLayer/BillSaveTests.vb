@@ -55,4 +55,16 @@ Public Class BillSaveRulesTests
         Assert.Equal("P P", Status(962)) ' the request can be billed again
         Assert.False(bill.CancelBill(bmcSlno, "U001", "Again"))
     End Sub
+
+    <Fact> Public Sub AHeldBillGivesBackEveryLineAsItWasHeld()
+        Dim line = Function(prSlno As Object, pd As String, rate As Decimal, discPer As Decimal, disc As Decimal, pk As String, doctor As String) New Dictionary(Of String, Object) From {
+            {"PR_SLNO", prSlno}, {"PD_CODE", pd}, {"BDN_UNITS", 1}, {"BDN_RATE", rate}, {"BDN_DISCPER", discPer}, {"BDN_DISCAMT", disc}, {"BDN_NETAMT", rate - disc},
+            {"DA_CODE", If(disc > 0, "DA02", Nothing)}, {"BDC_INSURED", "N"}, {"PK_CODE", pk}, {"BMC_DO_CODE", doctor}}
+        Dim holdSlno = bill.HoldBill(New Dictionary(Of String, Object) From {{"PT_NO", "MH000961"}, {"MH_CODE", "MH01"}, {"HDN_NETAMT", 670}},
+            New List(Of Dictionary(Of String, Object)) From {line(963, "PD001", 300, 10, 30, Nothing, "D001"), line(Nothing, "PD003", 400, 0, 0, "PK01", "D002")})
+        Dim held = bill.GetHeldBillItems(holdSlno, "MH000961")
+        Assert.Equal({"963 PD001 Complete Blood Count 300 10 30 270 DA02 Billing Supervisor  D001", " PD003 Chest X-Ray 400 0 0 400   PK01 D002"},
+                     held.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"ProMastSlNo", "ProcedureCode", "Procedure", "Rate", "Disc%", "DiscAmt", "NetAmt", "DiscAuthCode", "DiscAuth", "PrPkcode", "ProDoCode"}.Select(Function(c) r(c).ToString()))))
+        Assert.Equal(0, bill.GetHeldBillItems(holdSlno, "MH000001").Rows.Count) ' only the patient's own hold
+    End Sub
 End Class

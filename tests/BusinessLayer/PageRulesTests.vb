@@ -79,11 +79,4 @@ Public Class PageRulesTests
         Assert.Equal("Accepted", bill.GetBilledProcedureStatus("931", "PD003", "002"))
         Assert.Equal("", bill.GetBilledProcedureStatus("931", "PD004", "003"))
     End Sub
-
-    <Fact> Public Sub APackageGivesItsProceduresAtPackageRates()
-        Dim lines As DataTable = bill.GetPackageProcedures("PK01", "MH01")
-        Assert.Equal({"PD001", "PD002", "PD003"}, Column(lines, "ProcedureCode"))
-        Assert.Equal({"250", "500", "400"}, Column(lines, "Rate"))
-        Assert.Equal(0, bill.GetPackageProcedures("PK01", "MH02").Rows.Count)
-    End Sub
 End Class

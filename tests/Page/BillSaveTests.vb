@@ -52,6 +52,10 @@ Public Class BillSaveTests
             Assert.Contains("id=""lblBillNo"">" & billNo & "<", html)
             Assert.Contains("id=""lblNet"">800.00<", html)
             Assert.Equal({"PD001", "PD003"}, Regex.Matches(html, "hidProcdreCode""[^>]*value=""([^""]*)""").Cast(Of Match)().Select(Function(m) m.Groups(1).Value))
+            ' Saved again, a bill keeps what was paid by card on it; the cash is the rest.
+            client.PostBack("btValidate", New Dictionary(Of String, String) From {{"hfbmncard", "300.00"}})
+            client.GetPage("billing.aspx?bmcslno=" & bmcslno)
+            Assert.Equal({"300.00", "500.00"}, {client.Fields("hfbmncard"), client.Fields("hfbmncash")})
             Cancel(client)
         End Using
     End Sub
@@ -59,13 +63,15 @@ Public Class BillSaveTests
     <Fact>
     Public Sub HeldBillLoadsBackAndGoesOnceBilled()
         Using client = WithLines()
+            client.PostBack("btAmount", New Dictionary(Of String, String) From {{"hfindex", "1"}, {"RptProcedReq$ctl01$lblDiscPercentage", "10"}})
             Assert.Contains("HoldBill();", client.PostBack("btnHold"))
             Assert.Contains("ShowError('Information','Bill held')", client.PostBack("btnHoldSave", New Dictionary(Of String, String) From {{"txtRemarks", "Patient went for cash"}}))
             Assert.DoesNotContain("hidProcdreCode", client.Html)
             Dim holdSlno = Regex.Match(client.PostBack("btnHoldDetails"), """HOLD_SLNO"":(\d+),[^}]*""HDC_REMARKS"":""Patient went for cash""").Groups(1).Value
             Assert.NotEqual("", holdSlno)
             client.PostBack("btnHoldDetails", New Dictionary(Of String, String) From {{"hdnHoldSlno", holdSlno}})
-            Assert.Contains("id=""lblNet"">800.00<", client.Html)
+            Assert.Contains("id=""lblNet"">770.00<", client.Html) ' as held, with 10% off the blood count
+            Assert.Equal({"10", "270.00"}, {client.Fields("RptProcedReq$ctl01$lblDiscPercentage"), client.Fields("RptProcedReq$ctl01$hidNtAmt")})
             Save(client)
             Assert.DoesNotContain("""HOLD_SLNO"":" & holdSlno & ",", client.PostBack("btnHoldDetails"))
             Cancel(client)

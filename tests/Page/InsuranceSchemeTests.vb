@@ -81,8 +81,9 @@ Public Class InsuranceSchemeTests
     Public Sub SchemeNamedIsAppliedToEveryLine()
         Using client = OpenBill("MH000001") ' cash patient without a scheme
             Assert.Equal({"300.00", "300.00"}, Lines(client, "hidrte"))
-            client.PostBack("btnScheme", New Dictionary(Of String, String) From {{"txtScheme", "corporate health scheme"}})
+            Dim html = client.PostBack("btnScheme", New Dictionary(Of String, String) From {{"txtScheme", "corporate health scheme"}})
             Assert.Equal({"SC01", "Corporate Health Scheme"}, {client.Fields("hfSchemeCode"), client.Fields("txtScheme")})
+            Assert.Equal({"0.00", "1204.00"}, {Total(html, "lblCreditAmount"), Total(html, "lblPatientPay")}) ' a cash bill is the patient's to pay
             Assert.Equal({"252.00", "252.00"}, Lines(client, "hidNtAmt")) ' 280 less SC01's 10% on both blood count lines
             Assert.Equal({"Y", "Y"}, Lines(client, "hidInsur"))
             Assert.Contains("ShowError('Warning','No such scheme.')", client.PostBack("btnScheme", New Dictionary(Of String, String) From {{"txtScheme", "No Such"}}))

@@ -24,6 +24,9 @@ Public Class PatientSearchTests
             delta = Search(client, "MH000004")
             Assert.Contains("due of Rs.  1500.00", delta)
             Assert.Contains("PatientDue('N')", delta)
+            Assert.Contains("id=""lblAvailableDiscount"">250<", delta)
+            ' The next patient, with no available discount, does not show the previous one's.
+            Assert.DoesNotContain("lblAvailableDiscount", client.AsyncPostBack("UpdatePanel1", "btSearch", New Dictionary(Of String, String) From {{"txtPatientID", "MH000001"}}))
         End Using
     End Sub
 End Class

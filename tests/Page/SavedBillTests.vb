@@ -29,12 +29,16 @@ Public Class SavedBillTests
     End Sub
 
     <Fact>
-    Public Sub ABillOlderThanTheBackDaysCannotBeChanged()
+    Public Sub AnOldBillCannotBeChangedAndANumberOfNoBillOpensANewOne()
         Using client As New PageClient()
             client.SignIn("U001", "MH01", "OU01", "CN01")
             Dim html = client.GetPage("billing.aspx?bmcslno=2")
             Assert.Contains("A bill older than 7 days cannot be modified", html)
             Assert.Matches("<input[^>]*name=""btSave""[^>]*disabled", html)
+            html = client.GetPage("billing.aspx?bmcslno=999")
+            Assert.Contains("ShowError('Warning','No such bill')", html)
+            Assert.Equal("", client.Fields("hdbmcslno"))
+            Assert.DoesNotMatch("<input[^>]*name=""btSave""[^>]*disabled", html)
         End Using
     End Sub
 End Class

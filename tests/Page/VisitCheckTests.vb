@@ -18,6 +18,9 @@ Public Class VisitCheckTests
             Assert.Equal("D004", client.Fields("hidRefDoctor"))
             Assert.Equal("Ravi Menon", client.Fields("txtRefDoctor"))
             Assert.Equal("Lakeside Clinic", client.Fields("txtRefHospital"))
+
+            client.PostBack("btGenerateVisit", New Dictionary(Of String, String) From {{"hidDocCode", "D002"}, {"txtDoctor", "Meera Nair"}})
+            Assert.Equal("", client.Fields("hdvisitslno")) ' a failed check keeps no visit of another doctor
         End Using
     End Sub
 End Class
