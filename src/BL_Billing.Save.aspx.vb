@@ -120,7 +120,7 @@ Partial Class BL_Billing
         Return If(value.Trim() = "", Nothing, value.Trim())
     End Function
 
-    ''' <summary>The lines of RptProcedReq that are not removed, as BL_BILLDETL columns.</summary>
+    ''' <summary>The lines of RptProcedReq that are not removed, as BL_BILLDETL columns; a line without its own doctor (hfProcDoCode) takes the bill's.</summary>
     Private Function BillLines() As List(Of Dictionary(Of String, Object))
         Dim lines As New List(Of Dictionary(Of String, Object))
         Dim hid = Function(item As RepeaterItem, id As String) CType(item.FindControl(id), HtmlInputHidden).Value
@@ -134,7 +134,7 @@ Partial Class BL_Billing
                 {"BDN_COPAYPER", num(item, "lblCopayperc")}, {"BDN_COPAYAMT", num(item, "hidCoPAmt")}, {"DA_CODE", BlankAsNothing(hid(item, "hidDcAuthCode"))},
                 {"DC_CODE", BlankAsNothing(hid(item, "hidDiscCtegoryCode"))}, {"BDC_INSURED", IIf(CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked, "Y", "N")},
                 {"PK_CODE", IIf(CType(item.FindControl("chkpk"), CheckBox).Checked, BlankAsNothing(hidPackage.Value), Nothing)},
-                {"BMC_DO_CODE", BlankAsNothing(hidDocCode.Value)}, {"BMC_SCOLL", "N"}, {"BMC_APPROVALREQ", hid(item, "hfProcApprovalreqd")},
+                {"BMC_DO_CODE", If(BlankAsNothing(hid(item, "hfProcDoCode")), BlankAsNothing(hidDocCode.Value))}, {"BMC_SCOLL", "N"}, {"BMC_APPROVALREQ", hid(item, "hfProcApprovalreqd")},
                 {"INS_APPROVALCODE", BlankAsNothing(CType(item.FindControl("lblApprovalCode"), TextBox).Text)}, {"TX_CODE", BlankAsNothing(hid(item, "hidTaxCode"))},
                 {"BDN_TAXSALEPER", num(item, "hidSalesperc")}, {"BDN_TAXAMT", num(item, "hidtaxamt")},
                 {"Bdn_Taxsplitper", num(item, "hidSgstper") * num(item, "hidSalesperc") / 100}, {"Bdn_Tottaxch", num(item, "hidChTax")},

@@ -548,11 +548,25 @@ Partial Class BL_Billing
     End Sub
 
     ''' <summary>
-    ''' Copies the tax of line hfindex (1-based) to the other lines of the same procedure.
+    ''' Line hfindex (1-based) takes the tax whose code was typed in its tax box (GetTax): its
+    ''' description, code, sale and cess percentages; TaxSplitting then copies that tax to the other
+    ''' lines of the same procedure and prices the lines again. An unknown code is refused, and the
+    ''' line keeps its tax.
     ''' </summary>
     Protected Sub btGetTax_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btGetTax.ServerClick
         Try
             Dim ri As RepeaterItem = RptProcedReq.Items(Val(hfindex.Value) - 1)
+            Dim dtTax As DataTable = _billingBLL.GetTax(CType(ri.FindControl("lblTax"), HtmlInputText).Value.Trim)
+            If dtTax.Rows.Count = 0 Then
+                CType(ri.FindControl("lblTax"), HtmlInputText).Value = CType(ri.FindControl("hidTax"), HtmlInputHidden).Value
+                _genfun.RunScript(Me, "ShowError('Warning','No such tax');", False)
+                Exit Sub
+            End If
+            CType(ri.FindControl("lblTax"), HtmlInputText).Value = dtTax.Rows(0)("TXC_DESC").ToString
+            CType(ri.FindControl("hidTax"), HtmlInputHidden).Value = dtTax.Rows(0)("TXC_DESC").ToString
+            CType(ri.FindControl("hidTaxCode"), HtmlInputHidden).Value = dtTax.Rows(0)("TX_CODE").ToString
+            CType(ri.FindControl("hidSalesperc"), HtmlInputHidden).Value = dtTax.Rows(0)("TXN_SALEPER").ToString
+            CType(ri.FindControl("hidCessper"), HtmlInputHidden).Value = dtTax.Rows(0)("Txn_Cessper").ToString
             TaxSplitting(CType(ri.FindControl("hidTax"), HtmlInputHidden).Value, CType(ri.FindControl("hidTaxCode"), HtmlInputHidden).Value, CType(ri.FindControl("hidProcdreCode"), HtmlInputHidden).Value, Val(CType(ri.FindControl("hidSalesperc"), HtmlInputHidden).Value.Replace(",", "")), Val(CType(ri.FindControl("hidCessper"), HtmlInputHidden).Value.Replace(",", "")))
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")

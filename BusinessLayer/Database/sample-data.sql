@@ -153,7 +153,7 @@ VALUES (2, '001', 'PD001', 'LB01', 1, 250, 250, 'N', 'PK01', 'D001', 'N');
 INSERT INTO BL_HOLD (HOLD_SLNO, PT_NO, MH_CODE, OU_CODE, CN_CODE, US_CODE, HDD_DATE, BMC_CACR, DO_CODE, HDN_NETAMT, HDC_REMARKS)
 VALUES (2, 'MH000004', 'MH01', 'OU01', 'CN01', 'U001', datetime('now', 'localtime'), 'C', 'D001', 0, 'Awaiting payment');
 
-INSERT INTO MH_BILLPARAM VALUES ('MH01', 'N', 'Y', 'N', 'Y', 'N', 'N', 7, '../PatientPhotos/');
+INSERT INTO MH_BILLPARAM VALUES ('MH01', 'N', 'Y', 'N', 'Y', 'N', 'Y', 7, '../PatientPhotos/');
 -- MH000001 has 800 of a 1000 advance left; MH000002 a 5000 advance for the admission.
 INSERT INTO AR_ADVANCE VALUES
   (1, 'AR/000001', 'MH000001', 'MH01', datetime('now', 'localtime', '-3 days'), 'Advance for tests', 1000, 200, 'N'),

@@ -127,6 +127,11 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return Val(SqlHelper.ExecuteScalar("SELECT A.DAN_MAXPER FROM US_USER U JOIN DA_AUTHORITY A ON A.DA_CODE = U.DA_CODE WHERE U.US_CODE = @p0", usCode) & "")
         End Function
 
+        ''' <summary>The tax of that code: TX_CODE, TXC_DESC, TXN_SALEPER, Txn_Cessper (no row for an unknown code).</summary>
+        Public Function GetTax(txCode As String) As DataTable
+            Return SqlHelper.GetDataTable("SELECT TX_CODE, TXC_DESC, TXN_SALEPER, COALESCE(Txn_Cessper, 0) AS Txn_Cessper FROM TX_TAX WHERE TX_CODE = @p0", txCode)
+        End Function
+
         ''' <summary>The hospital's scheme of that code or description (any case): SC_CODE, SCC_DESC, CU_CODE.</summary>
         Public Function GetScheme(scheme As String, mhCode As String) As DataTable
             Return SqlHelper.GetDataTable("SELECT SC_CODE, SCC_DESC, CU_CODE FROM SC_SCHEME WHERE MH_CODE = @p1 " &

@@ -93,12 +93,31 @@ function LoadProcedure() {
     openDialog('Divproced', 'Pending procedures', [{ text: 'Select', click: function () { clickButton('btSelect'); } }, closeButton('Close')]);
 }
 $(document).on('click', '#btnDetailView', function () { clickButton('btDetailView'); });
-// The package and doctor boxes have no pickers here and take a code: a package code typed in txtPackage is the
-// package Load Package loads (hidPackage); a doctor code typed in txtDoctor is the bill's doctor (hidDocCode),
-// whose visit btGenerateVisit checks; one typed in txtRefDoctor is the referral doctor (hidRefDoctor).
+// Calls the page method name of billing.aspx with args (JSON) and hands its answer (d) to done.
+function pageMethod(name, args, done) {
+    $.ajax({ type: 'POST', url: location.pathname + '/' + name, data: JSON.stringify(args), contentType: 'application/json; charset=utf-8',
+        dataType: 'json', success: function (r) { done(r.d); }, error: function () { ShowError('Warning', 'The server did not answer'); } });
+}
+// The package, doctor, customer and hospital boxes have no pickers here and take a code: a package code typed in
+// txtPackage is the package Load Package loads (hidPackage); a doctor code typed in txtDoctor is the bill's doctor
+// (hidDocCode), whose visit btGenerateVisit checks; one typed in txtRefDoctor is the referral doctor (hidRefDoctor),
+// a hospital code in txtRefHospital the referral hospital (hidRefHospital). A code typed in txtCustomer is the
+// customer, or on a Complimentary bill the complimentary type (hidCustCode); a Credit bill's customer brings its
+// scheme into the scheme box, checked by btnScheme, and its referral hospital (GetCustomerInsurance).
 $(document)
     .on('change', '#txtPackage', function () { $('#hidPackage').val($.trim(this.value)); })
     .on('change', '#txtRefDoctor', function () { $('#hidRefDoctor').val($.trim(this.value)); })
+    .on('change', '#txtRefHospital', function () { $('#hidRefHospital').val($.trim(this.value)); })
+    .on('change', '#txtCustomer', function () {
+        var code = $.trim(this.value);
+        $('#hidCustCode').val(code);
+        if ($('#ddlBill').val() !== 'R' || !code) { return; }
+        pageMethod('GetCustomerInsurance', { paramData: { custcode: code } }, function (r) {
+            if (r.RefHospCode) { $('#hidRefHospital').val(r.RefHospCode); $('#txtRefHospital').val(r.RefHospital); }
+            $('#txtScheme').val(r.sccode);
+            clickButton('btnScheme');
+        });
+    })
     .on('change', '#txtDoctor', function () { $('#hidDocCode').val($.trim(this.value)); clickButton('btGenerateVisit'); });
 
 // Opens the patient's employee details (#divEmpDepMain, filled by the server).
@@ -106,10 +125,17 @@ function ShowPatientEmpDetail() {
     openDialog('divEmpDepMain', 'Employee details', [closeButton('OK')]);
 }
 
-// Opens the package doctor settings (#divPkDoctor, holding rptPackageDoctor).
+// Opens the package doctor settings (#divPkDoctor, holding rptPackageDoctor). Its Apply (applyBTN) gives each bill
+// line that is not removed, in order as the rows list them, the doctor chosen in its row (hfProcDoCode), and closes it.
 function DoctorSetting() {
     openDialog('divPkDoctor', 'Package doctors', [closeButton('Close')]);
 }
+$(document).on('click', '#applyBTN', function () {
+    var $lines = $('tr[data-slno]').filter(function () { return $(this).find('input[id*="_hidRemovd"]').val() !== '1'; });
+    $('#divPkDoctor select[id*="_cmbDoctor"]').each(function (i) { $lines.eq(i).find('input[id*="_hfProcDoCode"]').val(this.value); });
+    $('#divPkDoctor').dialog('close');
+    return false;
+});
 
 // Opens the patient's insurance list (#divInsuranceOpen, holding rptinsurancelist).
 function Insurance() {
@@ -223,11 +249,18 @@ function HoldBill() {
     if (r !== null) { $('#txtRemarks').val(r); clickButton('btnHoldSave'); }
 }
 
-// Lists the patient's held bills (rows of HOLD_SLNO, HDD_DATE, HDN_NETAMT, HDC_REMARKS, USC_NAME); choosing one loads it back through btnHoldDetails.
+// Lists the patient's held bills (rows of HOLD_SLNO, HDD_DATE, HDN_NETAMT, HDC_REMARKS, USC_NAME); choosing one loads it back through btnHoldDetails,
+// and its Delete deletes it (DeleteHoldDetails).
 function ShowHeldBills(rows) {
-    var $t = $('<table/>').append('<tr><th>Date</th><th>Amount</th><th>Remarks</th><th>User</th></tr>');
+    var $t = $('<table/>').append('<tr><th>Date</th><th>Amount</th><th>Remarks</th><th>User</th><th></th></tr>');
     $.each(rows, function (i, r) {
-        $('<tr style="cursor: pointer"/>').append($('<td/>').text(r.HDD_DATE), $('<td/>').text(r.HDN_NETAMT), $('<td/>').text(r.HDC_REMARKS), $('<td/>').text(r.USC_NAME))
+        var $del = $('<input type="button" value="Delete"/>').on('click', function (e) {
+            e.stopPropagation();
+            pageMethod('DeleteHoldDetails', { holdslno: String(r.HOLD_SLNO), ptno: $('#txtPatientID').val() }, function (d) {
+                if (d && d.success === 'True') { $del.closest('tr').remove(); } else { ShowError('Warning', 'The held bill could not be deleted'); }
+            });
+        });
+        $('<tr style="cursor: pointer"/>').append($('<td/>').text(r.HDD_DATE), $('<td/>').text(r.HDN_NETAMT), $('<td/>').text(r.HDC_REMARKS), $('<td/>').text(r.USC_NAME), $('<td/>').append($del))
             .on('click', function () { $('#divHeldBills').dialog('close'); $('#hdnHoldSlno').val(r.HOLD_SLNO); clickButton('btnHoldDetails'); $('#hdnHoldSlno').val(''); })
             .appendTo($t);
     });
@@ -237,7 +270,8 @@ function ShowHeldBills(rows) {
 
 // A bill line (row with data-slno) asks the server through hfindex, its number: new units split a lab or radiology
 // line or price it again (btSplitQty), a new rate or discount prices it again (btAmount), the insured box checks its
-// insurance again (btCheckInsurance) and the delete image removes it (btDeleteBillDetl).
+// insurance again (btCheckInsurance), a tax code typed in its tax box gives it and its procedure's lines that tax
+// (btGetTax) and the delete image removes it (btDeleteBillDetl).
 function lineButton(el, id) {
     $('#hfindex').val($(el).closest('tr[data-slno]').attr('data-slno'));
     clickButton(id);
@@ -247,6 +281,7 @@ $(document)
     .on('change', 'tr[data-slno] input[id*="_lblunits_"]', function () { lineButton(this, 'btSplitQty'); })
     .on('change', 'tr[data-slno] input[id*="_lblRate_"], tr[data-slno] input[id*="_lblDiscPercentage_"], tr[data-slno] input[id*="_lbldiscamt_"]', function () { lineButton(this, 'btAmount'); })
     .on('change', 'tr[data-slno] input[id*="_chkInsured_"]', function () { lineButton(this, 'btCheckInsurance'); })
+    .on('change', 'tr[data-slno] input[id*="_lblTax_"]', function () { lineButton(this, 'btGetTax'); })
     .on('click', 'tr[data-slno] input[id*="_imgDelete_"]', function () { return lineButton(this, 'btDeleteBillDetl'); })
     // Linked Patients lists the linked patients (DivLinkPatient); OK makes the ticked one the bill's patient (btlinked).
     .on('click', '#btnlnkdpatient', function () {

@@ -19,6 +19,12 @@ Public Class RateTests
         Assert.Equal({5.0, 10.0, 620.0}, {sc("SCN_DISCOUNTPER"), sc("SCN_COPAYPER"), sc("SCN_IPRATE")})
     End Sub
 
+    <Fact> Public Sub ATaxIsReadByItsCode()
+        Dim tax As DataRow = bill.GetTax("TX02").Rows(0)
+        Assert.Equal(New Object() {"GST 5%", 5.0, 0.5}, {tax("TXC_DESC"), tax("TXN_SALEPER"), tax("Txn_Cessper")})
+        Assert.Equal(0, bill.GetTax("TX99").Rows.Count)
+    End Sub
+
     <Fact> Public Sub PendingRequestLines()
         Dim op As DataTable = bill.BL_Procedure("1", "MH01", "", "N", "")
         Assert.Equal({"PD001", "PD003", "PD004"}, op.Rows.Cast(Of DataRow)().Select(Function(r) r("ProcedureCode").ToString()).ToArray())

@@ -41,6 +41,19 @@ Public Class BillLineTests
     End Sub
 
     <Fact>
+    Public Sub TaxTypedInALineGoesToTheLinesOfItsProcedure()
+        Using client = Searched("MH000001")
+            client.PostBack("btSelect")
+            Dim tax = Function(id As String) New Dictionary(Of String, String) From {{"hfindex", "1"}, {"RptProcedReq$ctl01$lblTax", id}}
+            Assert.Contains("ShowError('Warning','No such tax')", client.PostBack("btGetTax", tax("TX99")))
+            Dim html = client.PostBack("btGetTax", tax("TX02"))
+            Assert.Equal({"GST 5%", "GST 5%", "", ""}, PendingProcedureTests.Values(html, "lblTax"))
+            Assert.Equal({"TX02", "TX02", "", ""}, PendingProcedureTests.Values(html, "hidTaxCode"))
+            Assert.Equal({"15.00", "15.00", "0.00", "0.00"}, PendingProcedureTests.Values(html, "hidtaxamt"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InsuranceCheckOfALineFollowsTheScheme()
         Using client = Searched("MH000003")
             client.PostBack("btSelect")

@@ -37,7 +37,11 @@ Public Class BillSaveTests
             client.Fields("hidRefDoctor") = ""
             Assert.Contains("ShowError('Warning','Select the referral doctor')", client.PostBack("btValidate"))
             client.Fields("hidRefDoctor") = "D004"
+            client.PostBack("ddlBill", New Dictionary(Of String, String) From {{"ddlBill", "R"}})
+            Assert.Contains("ShowError('Warning','Select the customer')", client.PostBack("btValidate"))
+            client.Fields("hidCustCode") = "CU03" ' typed in the customer box
             Save(client)
+            Assert.Equal({"CU03", "City Corporate Ltd"}, {client.Fields("hidCustCode"), client.Fields("txtCustomer")})
             Cancel(client)
         End Using
     End Sub
@@ -45,6 +49,8 @@ Public Class BillSaveTests
     <Fact>
     Public Sub SavedBillOpensByItsNumber()
         Using client = WithLines()
+            client.Fields("RptProcedReq$ctl01$hfProcDoCode") = "D002" ' the package doctors' Apply
+            client.Fields("RptProcedReq$ctl02$hfProcDoCode") = ""
             Dim bmcslno = Save(client)
             Dim billNo = Regex.Match(client.Html, "id=""lblBillNo"">([^<]+)<").Groups(1).Value
             Assert.DoesNotMatch("id=""btnPrint""[^>]*disabled", client.Html)
@@ -52,6 +58,7 @@ Public Class BillSaveTests
             Assert.Contains("id=""lblBillNo"">" & billNo & "<", html)
             Assert.Contains("id=""lblNet"">800.00<", html)
             Assert.Equal({"PD001", "PD003"}, Regex.Matches(html, "hidProcdreCode""[^>]*value=""([^""]*)""").Cast(Of Match)().Select(Function(m) m.Groups(1).Value))
+            Assert.Equal({"D002", "D001"}, {client.Fields("RptProcedReq$ctl01$hfProcDoCode"), client.Fields("RptProcedReq$ctl02$hfProcDoCode")}) ' the line's own doctor, else the bill's
             ' Saved again, a bill keeps what was paid by card on it; the cash is the rest.
             client.PostBack("btValidate", New Dictionary(Of String, String) From {{"hfbmncard", "300.00"}})
             client.GetPage("billing.aspx?bmcslno=" & bmcslno)
