@@ -100,18 +100,16 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
 
         ''' <summary>
-        ''' Cancels a saved bill with the remarks, when the user has the cancel right and the bill is
-        ''' not cancelled already nor locked by another user; its request items are pending again.
-        ''' False when it may not be cancelled.
+        ''' Cancels a saved bill with the remarks and the user (btDeleteBill has checked the user's
+        ''' cancel right and the lock); its request items are pending again. False when the bill is
+        ''' cancelled already.
         ''' </summary>
         Public Function CancelBill(bmcSlno As String, usCode As String, remarks As String) As Boolean
             Dim done As Boolean
             SqlHelper.ExecuteInTransaction(
                 Sub(run)
                     run("UPDATE BL_BILLMAST SET BMC_CANCEL = 'C', BMC_CANCELREMARKS = @p2, BMC_CANCELUSER = @p1, BMD_CANCELDATE = @p3" &
-                        " WHERE BMC_SLNO = @p0 AND COALESCE(BMC_CANCEL, '') <> 'C'" &
-                        " AND EXISTS (SELECT 1 FROM US_USER WHERE US_CODE = @p1 AND USC_CANCELRIGHTS = 'Y')" &
-                        " AND NOT EXISTS (SELECT 1 FROM BL_BILLLOCK WHERE BMC_SLNO = @p0 AND US_CODE <> @p1)", New Object() {bmcSlno, usCode, remarks, DateTime.Now})
+                        " WHERE BMC_SLNO = @p0 AND COALESCE(BMC_CANCEL, '') <> 'C'", New Object() {bmcSlno, usCode, remarks, DateTime.Now})
                     done = CLng(run("SELECT changes()", New Object() {})) > 0
                     If done Then ReopenRequests(run, bmcSlno)
                 End Sub)

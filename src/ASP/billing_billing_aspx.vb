@@ -307,9 +307,8 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl("<div>"))
             repeater = __BuildControlrptPtBillSearch()
             parser.AddParsedSubObject(repeater)
-            ' The leading closing div tag pairs with an element opened in the static block
-            ' rendered before the repeater. Changing one side without the other breaks the popup
-            ' layout.
+            ' The leading closing div tag pairs with the <div> literal added above the repeater.
+            ' Changing one side without the other breaks the popup layout.
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & vbCrLf & "                            </div>" & vbCrLf & "                            <div style=""width: 98%;"">" & vbCrLf & "                                "))
             button = __BuildControlbtOK()
             parser.AddParsedSubObject(button)

@@ -1,7 +1,7 @@
 Imports Cylaza.Mediware.CAS.Domain
 Imports CylazaFx40.Sysatro.CAS.SqlDataLayer
 
-''' <summary>Issue 6's rules of saving and cancelling a bill and of its lock (counters CN06, CN07; requests 961, 962 of MH000961).</summary>
+''' <summary>Issue 6's rules of saving, cancelling and holding a bill (counters CN06, CN07; requests 961, 962 of MH000961).</summary>
 <Collection("Database")>
 Public Class BillSaveRulesTests
     Private ReadOnly bill As New BillingBLL
@@ -42,14 +42,9 @@ Public Class BillSaveRulesTests
         Assert.Equal("LB/000001", lastYear.Rows(0)("BM_NO")) ' each financial year starts again
     End Sub
 
-    <Fact> Public Sub OnlyAUserWithTheCancelRightCancelsABillNotLockedByAnotherAndOnlyTheHolderReleasesTheLock()
+    <Fact> Public Sub ABillIsCancelledOnceAndGivesItsRequestBack()
         AddRequest(962, "PD001")
         Dim bmcSlno = Save("CN06", Date.Now, 962, "PD001")
-        Assert.False(bill.CancelBill(bmcSlno, "U002", "Wrong patient")) ' no cancel right
-        Assert.True(bill.LockBill(bmcSlno, "U002"))
-        Assert.False(bill.CancelBill(bmcSlno, "U001", "Wrong patient"))
-        Assert.False(bill.ReleaseBillLock(bmcSlno, "U001"))
-        Assert.True(bill.ReleaseBillLock(bmcSlno, "U002"))
         Assert.True(bill.CancelBill(bmcSlno, "U001", "Wrong patient"))
         Assert.Equal("C Wrong patient U001", SqlHelper.ExecuteScalar("SELECT BMC_CANCEL || ' ' || BMC_CANCELREMARKS || ' ' || BMC_CANCELUSER FROM BL_BILLMAST WHERE BMC_SLNO = @p0", bmcSlno))
         Assert.Equal("P P", Status(962)) ' the request can be billed again

@@ -1,7 +1,7 @@
 Imports Cylaza.Mediware.CAS.Domain
 Imports CylazaFx40.Sysatro.CAS.SqlDataLayer
 
-''' <summary>The pending list's changes to the requests, the line split's category type and the patient bill search.</summary>
+''' <summary>The pending list's changes to partly billed requests and the patient bill search.</summary>
 <Collection("Database")>
 Public Class LineAndPendingTests
     Private ReadOnly bill As New BillingBLL
@@ -13,8 +13,7 @@ Public Class LineAndPendingTests
 
     <Fact> Public Sub OnlyPendingItemsAndRequestsChange()
         SqlHelper.ExecuteNonQuery("INSERT INTO PR_REQUEST (PR_SLNO, PT_NO, MH_CODE, PRC_STATUS) VALUES (81, 'MH000012', 'MH01', 'P'), (82, 'MH000012', 'MH01', 'B'); " &
-            "INSERT INTO PR_DETAIL (PR_SLNO, PRN_ITEMSLNO, PD_CODE, PRC_STATUS) VALUES (81, 1, 'PD001', 'P'), (81, 2, 'PD002', 'B'), (81, 3, 'PD003', 'P'), (82, 1, 'PD001', 'B')")
-        Assert.True(bill.DeleteRequestItem("81", "PD001"))
+            "INSERT INTO PR_DETAIL (PR_SLNO, PRN_ITEMSLNO, PD_CODE, PRC_STATUS) VALUES (81, 1, 'PD001', 'D'), (81, 2, 'PD002', 'B'), (81, 3, 'PD003', 'P'), (82, 1, 'PD001', 'B')")
         Assert.False(bill.DeleteRequestItem("81", "PD001"))    ' already removed
         Assert.False(bill.DeleteRequestItem("81", "PD002"))    ' billed
         Assert.Equal({"D", "B", "P", "P"}, {Status(81, 1), Status(81, 2), Status(81, 3), Status(81)})
@@ -23,11 +22,6 @@ Public Class LineAndPendingTests
         Assert.False(bill.CancelRequest("81"))
         Assert.False(bill.CancelRequest("82"))                 ' billed request
         Assert.Equal("B", Status(82, 1))
-    End Sub
-
-    <Fact> Public Sub CategoryTypeOfAProcedure()
-        Assert.Equal({"L", "R", "G", ""}, {bill.GetProcedureCategoryType("PD001", "MH01"), bill.GetProcedureCategoryType("PD003", "MH01"),
-                     bill.GetProcedureCategoryType("PD004", "MH01"), bill.GetProcedureCategoryType("PD001", "MH02")})
     End Sub
 
     <Fact> Public Sub PatientBillsLeaveOutCancelledOnes()

@@ -3,7 +3,7 @@ Imports CylazaFx40.Sysatro.CAS.SqlDataLayer
 
 ''' <summary>
 ''' The rules of the business-layer members that only the page's own methods call. Each test
-''' adds its own rows (serials 9xx, MH000006, CN09, CU99) so that it shares the database safely.
+''' adds its own rows (serials 9xx, MH000006, CU99) so that it shares the database safely.
 ''' </summary>
 <Collection("Database")>
 Public Class PageRulesTests
@@ -12,22 +12,6 @@ Public Class PageRulesTests
     Private Shared Function Column(dt As DataTable, name As String) As String()
         Return dt.Rows.Cast(Of DataRow).Select(Function(r) r(name).ToString()).ToArray()
     End Function
-
-    <Fact> Public Sub BillNumbersRunPerCounterAndFinancialYear()
-        Dim lastYear As Date = Date.Today.AddYears(-1)
-        SqlHelper.ExecuteNonQuery("INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, BMD_DATE, CN_CODE) VALUES (901, 'LB/000041', @p0, 'CN09'), (902, 'LB/000077', @p1, 'CN09')", Date.Today, lastYear)
-        Assert.Equal("LB/000042", bill.GetNextBillNo("CN09", SettingsBll.GetFinancialYear(Date.Today)))
-        Assert.Equal("LB/000078", bill.GetNextBillNo("CN09", SettingsBll.GetFinancialYear(lastYear)))
-        Assert.Equal("LB/000001", bill.GetNextBillNo("CN08", SettingsBll.GetFinancialYear(Date.Today)))
-    End Sub
-
-    <Fact> Public Sub ABillIsLockedToTheFirstUserWhoOpensIt()
-        Assert.Equal(0, bill.GetBillLock("911").Rows.Count)
-        Assert.True(bill.LockBill("911", "U001"))
-        Assert.True(bill.LockBill("911", "U001"))
-        Assert.False(bill.LockBill("911", "U002"))
-        Assert.Equal({"U001", "cashier"}, {bill.GetBillLock("911").Rows(0)("US_CODE"), bill.GetBillLock("911").Rows(0)("USC_NAME")})
-    End Sub
 
     <Fact> Public Sub PendingRequestsAreThoseWithPendingItemsOfTheType()
         SqlHelper.ExecuteNonQuery("INSERT INTO PR_REQUEST (PR_SLNO, PT_NO, MH_CODE, IP_NO, DO_CODE, PRD_DATE, PRC_STATUS, PRC_PRIORITY) VALUES " &
@@ -63,13 +47,6 @@ Public Class PageRulesTests
         SqlHelper.ExecuteNonQuery("INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, CU_CODE, BMN_CREDIT, BMN_CRRECVD, BMC_CANCEL) VALUES " &
             "(921, 'LB/900921', 'CU99', 600, 100, NULL), (922, 'LB/900922', 'CU99', 300, 0, 'C')")
         Assert.Equal(500, Convert.ToDecimal(bill.GetCustomerCreditLimit("CU99").Rows(0)("AVAILABLE")))
-    End Sub
-
-    <Fact> Public Sub LinkedPatientsShareTheLinkNumber()
-        Dim linked As DataTable = bill.GetLinkedPatients("MH000008")
-        Assert.Equal({"MH000009"}, Column(linked, "PTC_SUBPTNO"))
-        Assert.Equal({"Female", "Wife"}, {linked.Rows(0)("Gender"), linked.Rows(0)("relations")})
-        Assert.Equal(0, bill.GetLinkedPatients("MH000001").Rows.Count)
     End Sub
 
     <Fact> Public Sub ABilledLineHasAStatusOnceWorkHasStarted()

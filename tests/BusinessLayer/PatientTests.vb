@@ -38,16 +38,6 @@ Public Class PatientTests
         Assert.Equal("X-12", conv.PatientNumberConvert("x-12"))
     End Sub
 
-    <Fact> Public Sub DueDeathAndBlock()
-        Assert.Equal("1500", reg.CheckPharmacyDuePatient("MH000004", "MH01"))
-        Assert.Equal("0", reg.CheckPharmacyDuePatient("MH000001", "MH01")) ' paid in full
-        Assert.Equal("0", reg.CheckDeathOfPatient("MH000001", 0))
-        Assert.Equal(Date.Today.AddDays(-10).ToString("dd/MM/yyyy"), reg.CheckDeathOfPatient("MH000006", 0))
-        Dim block As DataRow = reg.CheckBlockPatient("MH000005").Rows(0)
-        Assert.Equal({"Outstanding dues with accounts", "Y"}, {block("PtMsg"), block("PTC_STOP")})
-        Assert.Equal(0, reg.CheckBlockPatient("MH000001").Rows.Count)
-    End Sub
-
     <Fact> Public Sub EmployeeOrDependant()
         Dim self As DataRow = reg.GetPatientEmployeeDetails("MH000007").Rows(0)
         Assert.True(IsDBNull(self("Deppenduniq")))

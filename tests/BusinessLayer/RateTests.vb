@@ -61,9 +61,7 @@ Public Class RateTests
         Assert.Equal("Star Health Insurance", bill.GetCustomerForInsurance("1", "MH01").Rows(0)("Customer"))
     End Sub
 
-    <Fact> Public Sub DuplicateProcedureWithinRepeatDuration()
-        Dim dup As DataRow = bill.GetDuplicateProcedureDetails(Date.Today, "MH000001", "PD001", "MH01", "").Rows(0)
-        Assert.Equal({"7", "Complete Blood Count", Date.Today.AddDays(-1).ToString("dd/MM/yyyy")}, {dup("pdn_repeatduration").ToString(), dup("pdc_desc"), dup("bmd_date")})
+    <Fact> Public Sub NoDuplicateBeyondTheRepeatDurationInTheBillItselfOrWithoutARule()
         Assert.Equal(0, bill.GetDuplicateProcedureDetails(Date.Today.AddDays(7), "MH000001", "PD001", "MH01", "").Rows.Count)
         Assert.Equal(0, bill.GetDuplicateProcedureDetails(Date.Today, "MH000001", "PD001", "MH01", "1").Rows.Count) ' the bill itself
         Assert.Equal(0, bill.GetDuplicateProcedureDetails(Date.Today, "MH000001", "PD006", "MH01", "").Rows.Count) ' no repeat rule

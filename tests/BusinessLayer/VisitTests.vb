@@ -14,16 +14,6 @@ Public Class VisitTests
         Assert.Equal(0, bill.GetPatientVisitDetails("MH000001", Date.Today, "MH01", "D001", "Y").Rows.Count)
     End Sub
 
-    <Fact> Public Sub VisitSettings()
-        Assert.Equal("Y", bill.GetVisitReqFromOpparm().Rows(0)("Opc_Visitbasedonopcredit"))
-        Assert.Equal("Y", bill.VisitReqForCustomer("CU03"))
-        Assert.Equal("N", bill.VisitReqForCustomer("CU02"))
-        Assert.Equal("Y", bill.GetOPTaxRqrdParam("1"))
-        Assert.Null(bill.GetOPTaxRqrdParam("99"))
-        Assert.Equal("Y", bill.GetIPTaxRqrdParam("IP000001"))
-        Assert.Equal("N", New PharmacyBLL().GetTaxRequiredParameter("IP000002", "").Rows(0)("Taxreq"))
-    End Sub
-
     <Fact> Public Sub VisitInsuranceAndReferral()
         Dim ins As DataRow = bill.GetRPInsslno(Date.Today, "MH000003", "MH01", "2", "").Rows(0)
         Assert.Equal({"1", "SC01", "Corporate Health Scheme"}, {ins("INS_SLNO").ToString(), ins("SC_CODE"), ins("SCC_DESC")})

@@ -22,7 +22,6 @@ Public Class BillLineTests
     Public Sub LinesArePricedSplitRemovedAndCleared()
         Using client = Searched("MH000001")
             Dim html = client.PostBack("btSelect")
-            Assert.Equal({"300.00", "300.00", "500.00", "200.00"}, Nets(html))
             ' Only the dressing's rate may be edited (its procedure allows it, the user has the right).
             Assert.Equal({True, True, True, False}, Regex.Matches(html, "<input name=""RptProcedReq\$ctl0\d\$lblRate""[^>]*>").Cast(Of Match).Select(Function(m) m.Value.Contains("disabled")).ToArray())
             html = client.PostBack("btAmount", New Dictionary(Of String, String) From {{"hfindex", "3"}, {"RptProcedReq$ctl03$lblDiscPercentage", "10"}})

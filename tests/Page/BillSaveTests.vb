@@ -89,6 +89,11 @@ Public Class BillSaveTests
     Public Sub CancelledBillShowsCancelled()
         Using client = WithLines()
             Dim bmcslno = Save(client)
+            Using clerk As New PageClient()
+                clerk.SignIn("U002", "MH01", "OU01", "CN01")
+                clerk.GetPage("billing.aspx?bmcslno=" & bmcslno)
+                Assert.Contains("ShowError('Warning','You have no right to cancel a bill')", Cancel(clerk))
+            End Using
             Assert.Contains("ShowError('Warning','Enter the reason for cancellation')", client.PostBack("btDeleteBill"))
             Assert.Contains("ShowError('Information','Bill cancelled')", Cancel(client))
             Assert.Matches("id=""lblCancel""[^>]*>Cancelled<", client.GetPage("billing.aspx?bmcslno=" & bmcslno))

@@ -97,8 +97,10 @@ Public Class InsuranceSchemeTests
         Using client = OpenBill("MH000003")
             Dim html = client.PostBack("btSchemeDetails")
             Assert.Contains("ShowError('Corporate Health Scheme',", html)
-            Assert.Contains("\u003ctd\u003eYes\u003c/td\u003e\u003ctd\u003e" & client.Fields("RptProcedReq$ctl01$lblCopayperc") & "\u003c/td\u003e", html)
-            Assert.Contains("Covered " & Total(html, "lblCreditAmount") & ", co-payment " & Total(html, "lblCoPayment") & ", deduction " & Total(html, "lblDuduct"), html)
+            ' SC01 bills the blood count at 280 less 10% (252) and the lipid profile at 600 less 5% (570); insurance 1
+            ' deducts 100 a line and takes its laboratory co-payment of 15% of the rest.
+            Assert.Contains("\u003ctd\u003eYes\u003c/td\u003e\u003ctd\u003e15.00\u003c/td\u003e\u003ctd\u003e22.80\u003c/td\u003e\u003ctd\u003e100.00\u003c/td\u003e", html)
+            Assert.Contains("Covered 528.70, co-payment 93.30, deduction 200.00", html)
         End Using
         Using client = OpenBill("MH000001")
             Assert.Contains("ShowError('Warning','The bill has no scheme.')", client.PostBack("btSchemeDetails"))

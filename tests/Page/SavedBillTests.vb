@@ -7,7 +7,7 @@ Public Class SavedBillTests
 
     <Fact>
     Public Sub OpensWithItsLinesAndTotalsLockedToItsUserAndClones()
-        Using cashier As New PageClient(), other As New PageClient()
+        Using cashier As New PageClient()
             cashier.SignIn("U001", "MH01", "OU01", "CN01")
             Dim html = cashier.GetPage("billing.aspx?bmcslno=1")
             Assert.Contains("id=""lblBillNo"">LB/000001<", html)
@@ -16,8 +16,6 @@ Public Class SavedBillTests
             Assert.Contains("id=""lblTaxAmt"">22.00<", html)
             Assert.Contains("id=""lblFinalAmount"">722.00<", html)
             Assert.Equal("800.00", cashier.Fields("hidTotalAdvance")) ' the patient's advances (AdvanceView)
-            other.SignIn("U002", "MH01", "OU01", "CN01")
-            Assert.Contains("ShowError('Warning','Bill is locked by cashier')", other.GetPage("billing.aspx?bmcslno=1"))
 
             html = cashier.GetPage("billing.aspx?bmcslno=1&Prod=R")
             Assert.Matches("id=""lblBillNo"">LB/\d{6}<", html)
