@@ -93,11 +93,7 @@ function LoadProcedure() {
     openDialog('Divproced', 'Pending procedures', [{ text: 'Select', click: function () { clickButton('btSelect'); } }, closeButton('Close')]);
 }
 $(document).on('click', '#btnDetailView', function () { clickButton('btDetailView'); });
-// Calls the page method name of billing.aspx with args (JSON) and hands its answer (d) to done.
-function pageMethod(name, args, done) {
-    $.ajax({ type: 'POST', url: location.pathname + '/' + name, data: JSON.stringify(args), contentType: 'application/json; charset=utf-8',
-        dataType: 'json', success: function (r) { done(r.d); }, error: function () { ShowError('Warning', 'The server did not answer'); } });
-}
+function noAnswer() { ShowError('Warning', 'The server did not answer'); }
 // The package, doctor, customer and hospital boxes have no pickers here and take a code: a package code typed in
 // txtPackage is the package Load Package loads (hidPackage); a doctor code typed in txtDoctor is the bill's doctor
 // (hidDocCode), whose visit btGenerateVisit checks; one typed in txtRefDoctor is the referral doctor (hidRefDoctor),
@@ -112,11 +108,11 @@ $(document)
         var code = $.trim(this.value);
         $('#hidCustCode').val(code);
         if ($('#ddlBill').val() !== 'R' || !code) { return; }
-        pageMethod('GetCustomerInsurance', { paramData: { custcode: code } }, function (r) {
+        PageMethods.GetCustomerInsurance({ custcode: code }, function (r) {
             if (r.RefHospCode) { $('#hidRefHospital').val(r.RefHospCode); $('#txtRefHospital').val(r.RefHospital); }
             $('#txtScheme').val(r.sccode);
             clickButton('btnScheme');
-        });
+        }, noAnswer);
     })
     .on('change', '#txtDoctor', function () { $('#hidDocCode').val($.trim(this.value)); clickButton('btGenerateVisit'); });
 
@@ -256,9 +252,9 @@ function ShowHeldBills(rows) {
     $.each(rows, function (i, r) {
         var $del = $('<input type="button" value="Delete"/>').on('click', function (e) {
             e.stopPropagation();
-            pageMethod('DeleteHoldDetails', { holdslno: String(r.HOLD_SLNO), ptno: $('#txtPatientID').val() }, function (d) {
+            PageMethods.DeleteHoldDetails(String(r.HOLD_SLNO), $('#txtPatientID').val(), function (d) {
                 if (d && d.success === 'True') { $del.closest('tr').remove(); } else { ShowError('Warning', 'The held bill could not be deleted'); }
-            });
+            }, noAnswer);
         });
         $('<tr style="cursor: pointer"/>').append($('<td/>').text(r.HDD_DATE), $('<td/>').text(r.HDN_NETAMT), $('<td/>').text(r.HDC_REMARKS), $('<td/>').text(r.USC_NAME), $('<td/>').append($del))
             .on('click', function () { $('#divHeldBills').dialog('close'); $('#hdnHoldSlno').val(r.HOLD_SLNO); clickButton('btnHoldDetails'); $('#hdnHoldSlno').val(''); })
