@@ -198,7 +198,7 @@ Partial Class BL_Billing
             _billingBLL.HoldBill(New Dictionary(Of String, Object) From {
                 {"PT_NO", txtPatientID.Value.Trim()}, {"MH_CODE", mhCode}, {"OU_CODE", BlankAsNothing(hfoucode.Value)}, {"CN_CODE", hfCounter.Value},
                 {"US_CODE", userCode}, {"HDD_DATE", DateTime.Now}, {"BMC_CACR", ddlBill.SelectedValue}, {"DO_CODE", BlankAsNothing(hidDocCode.Value)},
-                {"CU_CODE", BlankAsNothing(hidCustCode.Value)}, {"SC_CODE", BlankAsNothing(hfSchemeCode.Value)}, {"IP_NO", BlankAsNothing(hdipno.Value)},
+                {"CU_CODE", BlankAsNothing(hidCustCode.Value)}, {"SC_CODE", BlankAsNothing(hfSchemeCode.Value)}, {"INS_SLNO", BlankAsNothing(hfinsslno.Value)}, {"IP_NO", BlankAsNothing(hdipno.Value)},
                 {"HDN_NETAMT", Val(lblNet.InnerText)}, {"HDC_REMARKS", txtRemarks.Value}}, BillLines())
             FillRepeater("")
             CalculateSummaryAmount()
@@ -210,9 +210,10 @@ Partial Class BL_Billing
 
     ''' <summary>
     ''' Without a held bill chosen (hdnHoldSlno), lists the patient's held bills (ShowHeldBills);
-    ''' with one, makes its held lines the bill lines as they were held (NewLine), with their package,
-    ''' totals them and keeps its number (ViewState "HoldSlno") so that the hold is deleted once the
-    ''' bill is saved.
+    ''' with one, sets the bill type, insurance, customer, scheme and doctor it was held with that
+    ''' differ from the page's through the code that sets them when the user chooses them, makes its
+    ''' held lines the bill lines as they were held (NewLine), with their package, totals them and
+    ''' keeps its number (ViewState "HoldSlno") so that the hold is deleted once the bill is saved.
     ''' </summary>
     Protected Sub btnHoldDetails_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnHoldDetails.ServerClick
         Try
@@ -223,8 +224,34 @@ Partial Class BL_Billing
                 Next
                 _genfun.RunScript(Me, "ShowHeldBills(" & New System.Web.Script.Serialization.JavaScriptSerializer().Serialize(held) & ");", True)
             Else
+                Dim dtHeld As DataTable = _billingBLL.GetHeldBillItems(hdnHoldSlno.Value, txtPatientID.Value.Trim())
+                If dtHeld.Rows.Count > 0 Then
+                    Dim hold As DataRow = dtHeld.Rows(0)
+                    If hold("BMC_CACR") <> ddlBill.SelectedValue Then
+                        ddlBill.SelectedValue = hold("BMC_CACR")
+                        ddlBill_SelectedIndexChanged(sender, e)
+                    End If
+                    If hold("INS_SLNO") & "" <> hfinsslno.Value Then
+                        hidinsslno.Value = hold("INS_SLNO") & ""
+                        GetInsurancelist(txtPatientID.Value, Session("HoCode"))
+                        btnInsSelect_ServerClick(sender, e)
+                    End If
+                    If hold("CU_CODE") & "" <> hidCustCode.Value Then
+                        hidCustCode.Value = hold("CU_CODE") & ""
+                        txtCustomer.Value = hidCustCode.Value
+                    End If
+                    If hold("SC_CODE") & "" <> hfSchemeCode.Value Then
+                        txtScheme.Value = hold("SC_CODE") & ""
+                        btnScheme_ServerClick(sender, e)
+                    End If
+                    If hold("DO_CODE") & "" <> hidDocCode.Value Then
+                        hidDocCode.Value = hold("DO_CODE") & ""
+                        txtDoctor.Value = hidDocCode.Value
+                        btGenerateVisit_ServerClick(sender, e)
+                    End If
+                End If
                 Dim dtLines As DataTable = NewLineTable()
-                For Each dr As DataRow In _billingBLL.GetHeldBillItems(hdnHoldSlno.Value, txtPatientID.Value.Trim()).Rows
+                For Each dr As DataRow In dtHeld.Rows
                     If NewLine(dtLines, dr)("PK") = "Y" Then hidPackage.Value = dr("PrPkcode")
                 Next
                 RptProcedReq.DataSource = dtLines

@@ -1204,9 +1204,9 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
     ''' <summary>
     ''' Adds to dtLines (a NewLineTable) a line made from dr, whose columns of the line table's
     ''' names it takes: numbered after the lines before it, with the procedure's alias as its
-    ''' category where the hospital shows aliases, the amounts dr does not give 0, units, rate and
-    ''' amounts formatted, insured only for Insured Y, and in the package for a package code
-    ''' (PrPkcode).
+    ''' category where the hospital shows aliases, the amounts dr does not give 0, units, rate,
+    ''' amounts and percentages formatted, insured only for Insured Y, and in the package for a
+    ''' package code (PrPkcode).
     ''' </summary>
     Private Function NewLine(ByVal dtLines As DataTable, ByVal dr As DataRow) As DataRow
         Dim rRow As DataRow = dtLines.NewRow
@@ -1225,8 +1225,11 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
             If rRow(colName) & "" = "" Then rRow(colName) = 0
         Next
         rRow("Units") = FormatNumber(Val(rRow("Units") & ""), 3, , , TriState.False)
-        For Each colName As String In New String() {"Rate", "DiscAmt", "NetAmt"}
+        For Each colName As String In New String() {"Rate", "DiscAmt", "NetAmt", "Deduct", "CoPayAmt", "TaxAmt", "CessAmt"}
             rRow(colName) = FormatNumber(Val(rRow(colName) & ""), decimalCount, , , TriState.False)
+        Next
+        For Each colName As String In New String() {"Disc%", "Ded%", "Co%"}
+            rRow(colName) = FormatNumber(Val(rRow(colName) & ""), 2)
         Next
         rRow("Orgrate") = rRow("Rate")
         rRow("Insured") = IIf(rRow("Insured") & "" = "Y", "Y", "N")

@@ -139,8 +139,9 @@ INSERT INTO BL_BILLDETL (BMC_SLNO, BMC_CNT, PR_SLNO, PD_CODE, LB_CODE, BDN_UNITS
   Bdn_Totcessch, Bdn_Totcesscr)
 VALUES (1, '001', NULL, 'PD001', 'LB01', 1, 300, 0, 0, 300, 0, 0, 0, 0, 'N', 'D001', 'N', NULL, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0),
   (1, '002', NULL, 'PD006', NULL, 1, 400, 0, 0, 400, 0, 0, 0, 0, 'N', 'D001', 'N', 'TX02', 5, 20, 2.5, 20, 0, 10, 0, 10, 0, 0.5, 2, 2, 0);
-INSERT INTO BL_HOLD VALUES (1, 'MH000001', 'MH01', 'OU01', 'CN01', 'U001', datetime('now', 'localtime'), 'C', 'D001', NULL, NULL, NULL, 300, 'Waiting for sample');
-INSERT INTO BL_HOLDDETL VALUES (1, 1, NULL, 'PD001', 'LB01', 1, 300, 0, 0, 300, NULL, 'N', NULL, 'D001');
+INSERT INTO BL_HOLD VALUES (1, 'MH000001', 'MH01', 'OU01', 'CN01', 'U001', datetime('now', 'localtime'), 'C', 'D001', NULL, NULL, NULL, NULL, 300, 'Waiting for sample');
+INSERT INTO BL_HOLDDETL (HOLD_SLNO, HDN_ITEMSLNO, PD_CODE, LB_CODE, BDN_UNITS, BDN_RATE, BDN_DISCPER, BDN_DISCAMT, BDN_NETAMT, BDC_INSURED, BMC_DO_CODE)
+VALUES (1, 1, 'PD001', 'LB01', 1, 300, 0, 0, 300, 'N', 'D001');
 -- A saved card bill of MH000004 from the last financial year (beyond the 7 back days a bill may still
 -- be changed), one line of package PK01; and a held bill of MH000004 with no lines.
 INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, BMD_DATE, MH_CODE, OU_CODE, CN_CODE, US_CODE, PT_NO, BMC_IPOP, BMC_CACR,

@@ -65,12 +65,10 @@ Namespace Cylaza.Mediware.CAS.Domain
                 Sub(run)
                     holdSlno = InsertRow(run, "BL_HOLD", hold)
                     For i As Integer = 0 To lines.Count - 1
-                        run("INSERT INTO BL_HOLDDETL (HOLD_SLNO, HDN_ITEMSLNO, PR_SLNO, PD_CODE, LB_CODE, HDN_UNITS, HDN_RATE, HDN_DISCPER," &
-                            " HDN_DISCAMT, HDN_NETAMT, DA_CODE, BDC_INSURED, PK_CODE, DO_CODE) SELECT @p0, @p1, @p2, @p3, LB_CODE, @p4, @p5, @p6," &
-                            " @p7, @p8, @p9, @p10, @p11, @p12 FROM PD_PROCEDURE WHERE PD_CODE = @p3",
-                            New Object() {holdSlno, i + 1, lines(i)("PR_SLNO"), lines(i)("PD_CODE"), lines(i)("BDN_UNITS"), lines(i)("BDN_RATE"),
-                            lines(i)("BDN_DISCPER"), lines(i)("BDN_DISCAMT"), lines(i)("BDN_NETAMT"), lines(i)("DA_CODE"), lines(i)("BDC_INSURED"),
-                            lines(i)("PK_CODE"), lines(i)("BMC_DO_CODE")})
+                        lines(i)("HOLD_SLNO") = holdSlno
+                        lines(i)("HDN_ITEMSLNO") = i + 1
+                        lines(i)("LB_CODE") = run("SELECT LB_CODE FROM PD_PROCEDURE WHERE PD_CODE = @p0", New Object() {lines(i)("PD_CODE")})
+                        InsertRow(run, "BL_HOLDDETL", lines(i))
                     Next
                 End Sub)
             Return holdSlno.ToString()
@@ -86,17 +84,26 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' <summary>
         ''' The lines of a held bill of the patient, in line order, under the names of the page's line
         ''' table: request, procedure with its category, alias and lab, units, rate, discount, net,
-        ''' discount authority, insured flag, package and doctor, and the procedure's rate settings.
+        ''' deduction, co-payment, discount authority and category, insured flag, package, doctor,
+        ''' approval, tax with its split (Sgstper, the first split's share of the sale percentage) and
+        ''' cess, and the procedure's rate settings; each with the hold's bill type, doctor, customer,
+        ''' scheme and insurance (BMC_CACR, DO_CODE, CU_CODE, SC_CODE, INS_SLNO).
         ''' </summary>
         Public Function GetHeldBillItems(holdSlno As String, ptNo As String) As DataTable
             Return SqlHelper.GetDataTable("SELECT D.PR_SLNO AS ProMastSlNo, D.PD_CODE AS ProcedureCode, P.PDC_DESC AS [Procedure], P.PDC_ALIAS," &
-                " C.PCC_DESC AS Category, P.PC_CODE AS CategoryCode, C.PCC_TYPE AS pcc_type, L.LBC_DESC AS Lab, D.LB_CODE AS LabCode, D.HDN_UNITS AS Units," &
-                " D.HDN_RATE AS Rate, D.HDN_DISCPER AS [Disc%], D.HDN_DISCAMT AS DiscAmt, D.HDN_NETAMT AS NetAmt, A.DAC_DESC AS DiscAuth, D.DA_CODE AS DiscAuthCode," &
-                " D.BDC_INSURED AS Insured, D.PK_CODE AS PrPkcode, D.DO_CODE AS ProDoCode, P.PDC_RATEDIT AS RateEdit, P.PDC_DEDCONS AS InsConsult," &
-                " P.ALLOWZERORATE AS AllowZeroRate, P.PDN_MINRATE AS Minrate, P.PDN_MAXRATE AS Maxrate FROM BL_HOLDDETL D" &
+                " C.PCC_DESC AS Category, P.PC_CODE AS CategoryCode, C.PCC_TYPE AS pcc_type, L.LBC_DESC AS Lab, D.LB_CODE AS LabCode, D.BDN_UNITS AS Units," &
+                " D.BDN_RATE AS Rate, D.BDN_DISCPER AS [Disc%], D.BDN_DISCAMT AS DiscAmt, D.BDN_NETAMT AS NetAmt, D.BDN_DEDPER AS [Ded%], D.BDN_DEDUCT AS Deduct," &
+                " D.BDN_COPAYPER AS [Co%], D.BDN_COPAYAMT AS CoPayAmt, A.DAC_DESC AS DiscAuth, D.DA_CODE AS DiscAuthCode, DC.DCC_DESC AS DiscountCategory," &
+                " D.DC_CODE AS DiscountCategoryCode, D.BDC_INSURED AS Insured, D.PK_CODE AS PrPkcode, D.BMC_DO_CODE AS ProDoCode, D.BMC_APPROVALREQ AS approvalreqd," &
+                " D.INS_APPROVALCODE AS ApprovalCode, T.TXC_DESC AS Tax, D.TX_CODE AS TaxCode, D.BDN_TAXSALEPER AS TaxSalePer, D.BDN_TAXAMT AS TaxAmt," &
+                " CASE WHEN D.BDN_TAXSALEPER > 0 THEN D.Bdn_Taxsplitper * 100 / D.BDN_TAXSALEPER ELSE 0 END AS Sgstper, D.Bdn_Tottaxch AS ChTax," &
+                " D.Bdn_Tottaxcr AS CrTax, D.Bdn_Taxsplit1ch AS SgstCh, D.Bdn_Taxsplit1cr AS SgstCr, D.Bdn_Taxsplit2ch AS CgstCh, D.Bdn_Taxsplit2cr AS CgstCr," &
+                " D.Bdn_Cessper AS Cessper, D.Bdn_Totcess AS CessAmt, D.Bdn_Totcessch AS ChCess, D.Bdn_Totcesscr AS CrCess, P.PDC_RATEDIT AS RateEdit," &
+                " P.PDC_DEDCONS AS InsConsult, P.ALLOWZERORATE AS AllowZeroRate, P.PDN_MINRATE AS Minrate, P.PDN_MAXRATE AS Maxrate," &
+                " H.BMC_CACR, H.DO_CODE, H.CU_CODE, H.SC_CODE, H.INS_SLNO FROM BL_HOLDDETL D" &
                 " JOIN BL_HOLD H ON H.HOLD_SLNO = D.HOLD_SLNO JOIN PD_PROCEDURE P ON P.PD_CODE = D.PD_CODE LEFT JOIN PC_CATEGORY C ON C.PC_CODE = P.PC_CODE" &
-                " LEFT JOIN LB_LAB L ON L.LB_CODE = D.LB_CODE LEFT JOIN DA_AUTHORITY A ON A.DA_CODE = D.DA_CODE" &
-                " WHERE D.HOLD_SLNO = @p0 AND H.PT_NO = @p1 ORDER BY D.HDN_ITEMSLNO", holdSlno, ptNo)
+                " LEFT JOIN LB_LAB L ON L.LB_CODE = D.LB_CODE LEFT JOIN DA_AUTHORITY A ON A.DA_CODE = D.DA_CODE LEFT JOIN DC_DISCCATEGORY DC ON DC.DC_CODE = D.DC_CODE" &
+                " LEFT JOIN TX_TAX T ON T.TX_CODE = D.TX_CODE WHERE D.HOLD_SLNO = @p0 AND H.PT_NO = @p1 ORDER BY D.HDN_ITEMSLNO", holdSlno, ptNo)
         End Function
 
         ''' <summary>

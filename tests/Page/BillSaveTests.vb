@@ -70,15 +70,22 @@ Public Class BillSaveTests
     <Fact>
     Public Sub HeldBillLoadsBackAndGoesOnceBilled()
         Using client = WithLines()
+            client.PostBack("ddlBill", New Dictionary(Of String, String) From {{"ddlBill", "R"}})
+            client.Fields("hidCustCode") = "CU03" ' typed in the customer box
             client.PostBack("btAmount", New Dictionary(Of String, String) From {{"hfindex", "1"}, {"RptProcedReq$ctl01$lblDiscPercentage", "10"}})
+            client.PostBack("btGetTax", New Dictionary(Of String, String) From {{"hfindex", "2"}, {"RptProcedReq$ctl02$lblTax", "TX01"}})
             Assert.Contains("HoldBill();", client.PostBack("btnHold"))
             Assert.Contains("ShowError('Information','Bill held')", client.PostBack("btnHoldSave", New Dictionary(Of String, String) From {{"txtRemarks", "Patient went for cash"}}))
             Assert.DoesNotContain("hidProcdreCode", client.Html)
+            client.GetPage("billing.aspx")
+            client.PostBack("btSearch", New Dictionary(Of String, String) From {{"txtPatientID", "MH000011"}})
             Dim holdSlno = Regex.Match(client.PostBack("btnHoldDetails"), """HOLD_SLNO"":(\d+),[^}]*""HDC_REMARKS"":""Patient went for cash""").Groups(1).Value
             Assert.NotEqual("", holdSlno)
             client.PostBack("btnHoldDetails", New Dictionary(Of String, String) From {{"hdnHoldSlno", holdSlno}})
-            Assert.Contains("id=""lblNet"">770.00<", client.Html) ' as held, with 10% off the blood count
-            Assert.Equal({"10", "270.00"}, {client.Fields("RptProcedReq$ctl01$lblDiscPercentage"), client.Fields("RptProcedReq$ctl01$hidNtAmt")})
+            ' As held: a Credit bill of CU03 with 10% off the blood count and the X-ray taxed under TX01.
+            Assert.Equal({"R", "CU03", "10.00", "270.00", "TX01", "90.00"}, {client.Fields("ddlBill"), client.Fields("hidCustCode"), client.Fields("RptProcedReq$ctl01$lblDiscPercentage"),
+                         client.Fields("RptProcedReq$ctl01$hidNtAmt"), client.Fields("RptProcedReq$ctl02$hidTaxCode"), client.Fields("RptProcedReq$ctl02$hidtaxamt")})
+            Assert.Matches("id=""lblNet"">770.00<[\s\S]*id=""lblTax"">90.00<", client.Html)
             Save(client)
             Assert.DoesNotContain("""HOLD_SLNO"":" & holdSlno & ",", client.PostBack("btnHoldDetails"))
             Cancel(client)
