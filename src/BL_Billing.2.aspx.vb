@@ -417,13 +417,12 @@ Partial Class BL_Billing
                     bPatientSearched = False
                 ElseIf billNumber = 7 Then
                     ' Code 7 offers the previous day instead. For example, a visit date of
-                    ' 15/03/2020 asks about 14/03/2020. The displayed text uses invariant
-                    ' dd/MM/yyyy, but the value passed to ShowVisitConfirmation uses CStr and so
-                    ' the current culture format.
+                    ' 15/03/2020 asks about 14/03/2020. The displayed text and the date passed to
+                    ' ShowVisitConfirmation use invariant dd/MM/yyyy.
                     _genfun.ConvertToDate(hidVisitDate.Value, Admitteddate, "dd/MM/yyyy")
                     _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " + Admitteddate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + ", Do you want to continue with the visit on " _
-                            + Admitteddate.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "');ShowVisitConfirmation('" + CStr(Admitteddate.AddDays(-1)) + "');", False)
-                    _genfun.RunScript(Me, "ShowVisitConfirmation('" + CStr(Admitteddate.AddDays(-1)) + "');", False)
+                            + Admitteddate.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "');", False)
+                    _genfun.RunScript(Me, "ShowVisitConfirmation('" + Admitteddate.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "');", False)
                 End If
                 lblCustomer.Text = "Customer"
                 txtCustomer.Attributes.Add("class", " ")
@@ -434,9 +433,10 @@ Partial Class BL_Billing
                 txtCustomer.Disabled = True
             End If
 
-            ' This overrides the Disabled settings above. Only bill type R leaves the customer
-            ' field editable, whether or not insurance is present.
-            If ddlBill.SelectedValue = "R" Then
+            ' This overrides the Disabled settings above. Only bill types R and M (whose
+            ' complimentary type is mandatory) leave the customer field editable, whether or not
+            ' insurance is present.
+            If ddlBill.SelectedValue = "R" Or ddlBill.SelectedValue = "M" Then
                 txtCustomer.Disabled = False
             Else
                 txtCustomer.Disabled = True

@@ -267,8 +267,8 @@ Partial Public Class BL_Billing
                 ElseIf retVal = 7 Then
                     Dim dateCap As New DateTime
                     _genfun.ConvertToDate(hidVisitDate.Value, dateCap, "dd/MM/yyyy")
-                    _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " & dateCap.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & ", Do you want to continue with the visit on " & dateCap.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');ShowVisitConfirmation('" & dateCap.AddDays(-1) & "');", False)
-                    _genfun.RunScript(Me, "ShowVisitConfirmation('" & dateCap.AddDays(-1) & "');", False)
+                    _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " & dateCap.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & ", Do you want to continue with the visit on " & dateCap.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
+                    _genfun.RunScript(Me, "ShowVisitConfirmation('" & dateCap.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
                 End If
             End If
 
@@ -491,7 +491,8 @@ Partial Public Class BL_Billing
             End If
 
             cmbDoctor.DataBind()
-            cmbDoctor.SelectedValue = hidDocCode.Value
+            If docCode = "" Then docCode = hidDocCode.Value
+            If cmbDoctor.Items.FindByValue(docCode) IsNot Nothing Then cmbDoctor.SelectedValue = docCode
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " & Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try

@@ -114,7 +114,7 @@ Partial Public Class BL_Billing
 
         If Request("from") = "Print" Then
             txtPatientID.Disabled = False
-            If Request("module") = "NS" Or Request("module") = "NS" Then
+            If Request("module") = "NS" Or Request("Cmodule") = "NS" Then
                 Title.Visible = False
             Else
                 Title.Visible = True

@@ -93,12 +93,12 @@ Partial Class BL_Billing
                         Exit Sub
                     End If
                 ElseIf Request("module") = "CA" Then
-                    If String.IsNullOrEmpty(Session("BlOuCode").ToString()) Then
+                    If String.IsNullOrEmpty(Session("BlOuCode") & "") Then
                         _genfun.RunScript(Me, "ShowError('Warning','Set casualty bill outlet.');", True)
                         _genfun.RunScript(Me, "disablecontrols();", True)
                         txtPatientID.Disabled = True
                         Exit Sub
-                    ElseIf String.IsNullOrEmpty(Session("BlCnCode").ToString()) Then
+                    ElseIf String.IsNullOrEmpty(Session("BlCnCode") & "") Then
                         _genfun.RunScript(Me, "ShowError('Warning','Set casualty bill counter.');", True)
                         _genfun.RunScript(Me, "disablecontrols();", True)
                         txtPatientID.Disabled = True
@@ -108,12 +108,12 @@ Partial Class BL_Billing
                     counterCode = Session("BlCnCode").ToString()
                     hfCounter.Value = counterCode
                 ElseIf Request("Cmodule") = "RD" Or Request("module") = "RD" Then
-                    If String.IsNullOrEmpty(Session("OutletCode").ToString()) Then
+                    If String.IsNullOrEmpty(Session("OutletCode") & "") Then
                         _genfun.RunScript(Me, "ShowError('Warning','Set radiology bill outlet.');", True)
                         _genfun.RunScript(Me, "disablecontrols();", True)
                         txtPatientID.Disabled = True
                         Exit Sub
-                    ElseIf String.IsNullOrEmpty(Session("CounterCode").ToString()) Then
+                    ElseIf String.IsNullOrEmpty(Session("CounterCode") & "") Then
                         _genfun.RunScript(Me, "ShowError('Warning','Set radiology bill counter.');", True)
                         _genfun.RunScript(Me, "disablecontrols();", True)
                         txtPatientID.Disabled = True

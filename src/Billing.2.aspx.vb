@@ -103,10 +103,9 @@ Partial Public Class BL_Billing
                             Exit Sub
                         End If
                     Else
-                        ' Outside IP mode the bill type follows the patient's payment type.
-                        ' Setting a value the list does not hold throws, and the Catch below only
-                        ' logs it.
-                        ddlBill.SelectedValue = hfptPymentType.Value
+                        ' Outside IP mode the bill type follows the patient's payment type, when
+                        ' the list holds it; otherwise the bill type stays as it was.
+                        If ddlBill.Items.FindByValue(hfptPymentType.Value) IsNot Nothing Then ddlBill.SelectedValue = hfptPymentType.Value
                     End If
                     ' When a scheme is set but there is no insurance serial number, the deduction
                     ' percentage is cleared.
@@ -120,7 +119,7 @@ Partial Public Class BL_Billing
                             Exit Sub
                         End If
                     Else
-                        ddlBill.SelectedValue = hfptPymentType.Value
+                        If ddlBill.Items.FindByValue(hfptPymentType.Value) IsNot Nothing Then ddlBill.SelectedValue = hfptPymentType.Value
                     End If
 
                 End If

@@ -178,6 +178,7 @@ Partial Class BL_Billing
 
 
                 Dim toointen As Integer = 0
+                hfcreditlimiamt.Value = ""
                 For yir As Integer = 0 To cnt - 1
                     Dim chksel As New CheckBox
                     Dim slno As New Label
@@ -429,17 +430,15 @@ VV:                                             Dim rRow As DataRow = Rrdt.NewRo
 
                                                 ' Lab (L) and radiology (R) items are split into one
                                                 ' row per unit. unitstwo counts the rows built so
-                                                ' far for the current item. While it differs from
+                                                ' far for the current item. While it is below
                                                 ' the requested quantity, the row is added and
                                                 ' control jumps back to VV to build another copy
                                                 ' from the same source row. Example: rqty 3 gives
                                                 ' rows 1 and 2 through the jump and row 3 through
                                                 ' the add below, each with Units 1.000, and then
-                                                ' unitstwo is reset to 0 for the next item. The loop
-                                                ' ends only when unitstwo equals rqty exactly, so
-                                                ' rqty for these items must be a positive whole
-                                                ' number.
-                                                If rqty <> unitstwo And (secref = "L" Or secref = "R") Then
+                                                ' unitstwo is reset to 0 for the next item. A
+                                                ' quantity of 0 gives one row, and 2.5 gives three.
+                                                If unitstwo < rqty And (secref = "L" Or secref = "R") Then
                                                     Rrdt.Rows.Add(rRow)
                                                     Rrdt.AcceptChanges()
                                                     GoTo VV
@@ -595,7 +594,7 @@ VV1:                                            Dim rRow As DataRow = Rrdt.NewRo
                                                 ' VV1 builds one more copy of the current source
                                                 ' row, and unitstwo returns to 0 only after the last
                                                 ' copy.
-                                                If rqty <> unitstwo And (secref = "L" Or secref = "R") Then
+                                                If unitstwo < rqty And (secref = "L" Or secref = "R") Then
                                                     Rrdt.Rows.Add(rRow)
                                                     Rrdt.AcceptChanges()
                                                     GoTo VV1
@@ -834,7 +833,7 @@ VV2:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             ' Same per-unit split, with one addition: the tooth
                                             ' counter is advanced before each jump, so the next
                                             ' copy takes the next tooth in the list.
-                                            If rqty <> unitstwo And (secref = "L" Or secref = "R") Then
+                                            If unitstwo < rqty And (secref = "L" Or secref = "R") Then
                                                 Rrdt.Rows.Add(rRow)
                                                 Rrdt.AcceptChanges()
                                                 ' Advanced only when another copy of the same item
@@ -1020,7 +1019,7 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             ' Same per-unit split and tooth advance as at VV2,
                                             ' applied to items built after the table already has
                                             ' rows.
-                                            If rqty <> unitstwo And (secref = "L" Or secref = "R") Then
+                                            If unitstwo < rqty And (secref = "L" Or secref = "R") Then
                                                 Rrdt.Rows.Add(rRow)
                                                 Rrdt.AcceptChanges()
                                                 toothno = toothno + 1
@@ -1037,16 +1036,14 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                         If rxi = 1 Then
                                             Rrdt.AcceptChanges()
                                         End If
-                                        ' Adds the footer's net amount once for each returned row.
-                                        ' The repeater is bound only after this loop, so the
-                                        ' footer read here belongs to its current binding. An
-                                        ' empty hidden total starts at 0.00, and this method does
-                                        ' not reset it.
+                                        ' Adds each returned row's net amount. An empty hidden
+                                        ' total starts at 0.00; it is cleared before the loop,
+                                        ' since the bill's lines are built anew.
                                         If hfCreditExcldProcd.Value = "Y" Then
                                             If hfcreditlimiamt.Value = "" Then
                                                 hfcreditlimiamt.Value = "0.00"
                                             End If
-                                            hfcreditlimiamt.Value = (CDec((Convert.ToDecimal(hfcreditlimiamt.Value))) + CDec((Convert.ToDecimal((CType(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0).FindControl("txtNetAmount"), HtmlInputText).Value))))).ToString()
+                                            hfcreditlimiamt.Value = (CDec((Convert.ToDecimal(hfcreditlimiamt.Value))) + CDec((Convert.ToDecimal(dtproc.Rows(ir).Item("NetAmt").ToString())))).ToString()
                                         End If
                                     Next
                                     ' When the request comes from op, the doctor fields are left

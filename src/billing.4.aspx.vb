@@ -116,6 +116,7 @@ Partial Public Class BL_Billing
                 End If
 
                 For i As Integer = 0 To dtbilleddetails.Rows.Count - 1
+                    excludecreditprocedure = "N"
                     If hfinsslno.Value <> "" Then
                         Dim dtCopayBasedOnCategory As New DataTable
                         dtCopayBasedOnCategory = blBilling.GetCoperBasedOnCategory(hfinsslno.Value, dtbilleddetails.Rows(i)("ProcedureCode").ToString())
@@ -129,9 +130,8 @@ Partial Public Class BL_Billing
                                 hfcopay.Value = dtCopayBasedOnCategory.Rows(0)("INS_OPCOPAYPER").ToString()
 
                             End If
-                            ' This value is not reset per row. When the lookup returns no rows,
-                            ' the previous row's exclude-limit value carries into this row's
-                            ' CreditExcludeProc.
+                            ' Reset to N for each row, so a row without a category match does
+                            ' not take the previous row's exclude-limit value.
                             excludecreditprocedure = dtCopayBasedOnCategory.Rows(0)("INC_EXCLUDELIMIT").ToString()
                         End If
                     End If
@@ -249,12 +249,11 @@ Partial Public Class BL_Billing
                         dr("TaxCode") = dtbilleddetails.Rows(i)("TaxCode").ToString()
                         dr("TaxSalePer") = dtbilleddetails.Rows(i)("Taxsaleper").ToString()
                         dr("TaxAmt") = FormatNumber(dtbilleddetails.Rows(i)("Taxamt").ToString(), decimalCount, , , TriState.False)
-                        Dim Displayrate As Decimal = dtbilleddetails.Rows(i)("Taxsaleper").ToString
-                        Dim taxamt As Decimal = dtbilleddetails.Rows(i)("Bdn_Taxsplitper").ToString
+                        Dim Displayrate As Decimal = Val(dtbilleddetails.Rows(i)("Taxsaleper").ToString)
+                        Dim taxamt As Decimal = Val(dtbilleddetails.Rows(i)("Bdn_Taxsplitper").ToString)
                         ' This is the first split's share of the total tax rate, in percent: a
                         ' sale rate of 18 with a split rate of 9 gives 50. A zero or negative sale
-                        ' rate stores 0 instead of dividing. Both strings are converted to
-                        ' Decimal, so an empty value fails and ends in the Catch.
+                        ' rate stores 0 instead of dividing. An empty value counts as 0.
                         If Displayrate > 0 Then
                             dr("Sgstper") = (taxamt / Displayrate) * 100
                         Else
@@ -363,10 +362,10 @@ Partial Public Class BL_Billing
                         dr("CreditExcludeProc") = excludecreditprocedure
                         dr("Tax") = dtbilleddetails.Rows(i)("Tax").ToString()
                         dr("TaxCode") = dtbilleddetails.Rows(i)("TaxCode").ToString()
-                        Dim Displayrate As Decimal = dtbilleddetails.Rows(i)("Taxsaleper").ToString
+                        Dim Displayrate As Decimal = Val(dtbilleddetails.Rows(i)("Taxsaleper").ToString)
                         dr("TaxSalePer") = dtbilleddetails.Rows(i)("Taxsaleper").ToString()
                         dr("TaxAmt") = FormatNumber(dtbilleddetails.Rows(i)("Taxamt").ToString(), decimalCount, , , TriState.False)
-                        Dim taxamt As Decimal = dtbilleddetails.Rows(i)("Bdn_Taxsplitper").ToString
+                        Dim taxamt As Decimal = Val(dtbilleddetails.Rows(i)("Bdn_Taxsplitper").ToString)
                         If Displayrate > 0 Then
                             dr("Sgstper") = (taxamt / Displayrate) * 100
                         Else
@@ -632,9 +631,9 @@ Partial Public Class BL_Billing
 
                 hidTaxOnNet.Value = If(IsDBNull(dtbilleddetails.Rows(0).Item("BMC_TAXONNET")), "N", dtbilleddetails.Rows(0).Item("BMC_TAXONNET"))
                 Dim staffcr As String = If(IsDBNull(dtbilleddetails.Rows(0).Item("Bmc_Staffcredit")), "N", dtbilleddetails.Rows(0).Item("Bmc_Staffcredit"))
-                Dim staffid As String = If(IsDBNull(dtbilleddetails.Rows(0).Item("Bmc_Empcode")), "N", dtbilleddetails.Rows(0).Item("Bmc_Empcode"))
-                ' A null employee code becomes "N", which is not empty, so in that case only the
-                ' staff-credit flag decides. EmpName also falls back to "N".
+                Dim staffid As String = If(IsDBNull(dtbilleddetails.Rows(0).Item("Bmc_Empcode")), "", dtbilleddetails.Rows(0).Item("Bmc_Empcode"))
+                ' A null employee code becomes "", so staff credit is restored only with an
+                ' employee. EmpName falls back to "N".
                 If staffcr = "Y" And staffid <> "" Then
                     chkStaff.Checked = True
                     txtStaff.Value = If(IsDBNull(dtbilleddetails.Rows(0).Item("EmpName")), "N", dtbilleddetails.Rows(0).Item("EmpName"))

@@ -270,7 +270,7 @@ Partial Class BL_Billing
 
             'Calulation for taking the copayAmt based on category
 
-            If (lblBillMode.InnerText = "IP") And (ddlBill.SelectedValue <> "C" Or ddlBill.SelectedValue <> "M") Then
+            If (lblBillMode.InnerText = "IP") And (ddlBill.SelectedValue <> "C" And ddlBill.SelectedValue <> "M") Then
                 IP = "I"
             End If
 
@@ -415,7 +415,9 @@ Partial Class BL_Billing
                         Discamt = FormatNumber(((CashPatNetAmt * DiscPercent) / 100), decimalCount, , , TriState.False)
                         ItemInsured = FormatNumber(CashPatNetAmt - Discamt, decimalCount, , , TriState.False)
                     ElseIf (CashPatNetAmt > 0 And Discamt > 0) Or strdisc = "A" Then
-                        DiscPercent = ((Discamt / CashPatNetAmt) * 100)
+                        If CashPatNetAmt > 0 Then
+                            DiscPercent = ((Discamt / CashPatNetAmt) * 100)
+                        End If
                         ItemInsured = FormatNumber(CashPatNetAmt - Discamt, decimalCount, , , TriState.False)
                     Else
                         Discamt = 0
@@ -520,7 +522,7 @@ Partial Class BL_Billing
                     If hfcreditlimiamt.Value = "" Then
                         hfcreditlimiamt.Value = "0.00"
                     End If
-                    hfcreditlimiamt.Value = Convert.ToDecimal(hfcreditlimiamt.Value) + Convert.ToDecimal(CType(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0).FindControl("txtNetAmount"), HtmlInputText).Value) - (Convert.ToDecimal(CType(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0).FindControl("txtDeduct"), HtmlInputText).Value) + Convert.ToDecimal(CType(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0).FindControl("txtCopaymentAmount"), HtmlInputText).Value))
+                    hfcreditlimiamt.Value = Convert.ToDecimal(hfcreditlimiamt.Value) + ItemInsured - (DedctAmt + CoPayAmount)
                 End If
             Else
 
@@ -579,7 +581,9 @@ Partial Class BL_Billing
                 End If
                 CashPatNetAmt = Val(rate) * Val(units)
                 If Discamt > 0 And CashPatNetAmt > 0 Or strdisc = "A" Then
-                    DiscPercent = (Discamt * 100) / CashPatNetAmt
+                    If CashPatNetAmt > 0 Then
+                        DiscPercent = (Discamt * 100) / CashPatNetAmt
+                    End If
                 ElseIf CashPatNetAmt > 0 And DiscPercent > 0 Or strdisc = "P" Then
                     Discamt = FormatNumber(((CashPatNetAmt * DiscPercent) / 100), decimalCount, , , TriState.False)
                 Else
@@ -635,7 +639,7 @@ Partial Class BL_Billing
                     CessAmt = Math.Round(CDbl(CessAmt), decimalCount)
                 ElseIf hidMhcGst.Value = "Y" Then
                     TaxAmt = Math.Truncate(CDbl(TaxAmt) * (10 ^ decimalCount)) / (10 ^ decimalCount)
-                    If (CDbl(TaxAmt) * (10 ^ decimalCount)) Mod 2 <> 0 Then
+                    If Math.Round(CDbl(TaxAmt) * (10 ^ decimalCount)) Mod 2 <> 0 Then
                         TaxAmt = CDbl(TaxAmt) + (1 / (10 ^ decimalCount))
                     End If
                 End If

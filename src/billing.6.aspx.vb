@@ -166,7 +166,7 @@ Partial Class BL_Billing
                         cessAmt = Math.Round(cessAmt, Convert.ToInt32(decimalCount))
                     ElseIf hidMhcGst.Value = "Y" Then
                         taxamt = Math.Round(taxamt, Convert.ToInt32(decimalCount))
-                        If taxamt * (10 ^ decimalCount) Mod 2 <> 0 Then
+                        If Math.Round(taxamt * (10 ^ decimalCount)) Mod 2 <> 0 Then
                             taxamt = taxamt + (1 / (10 ^ decimalCount))
                         End If
                     End If
@@ -196,7 +196,7 @@ Partial Class BL_Billing
         Catch ex As Exception
             dtcashlitm.Add("msg", "")
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
-            Return Nothing
+            Return dtcashlitm
         End Try
     End Function
 
@@ -254,7 +254,7 @@ Partial Class BL_Billing
     End Function
 
     Public Function IsEmail(ByVal email As String) As Boolean
-        Static emailExpression As New Regex("^[_a-z0-9-]+(.[a-z0-9-]+)@[a-z0-9-]+(.[a-z0-9-]+)*(.[a-z]{2,4})$")
+        Static emailExpression As New Regex("^[_a-z0-9-]+(\.[_a-z0-9-]+)*@[a-z0-9-]+(\.[a-z0-9-]+)*(\.[a-z]{2,4})$", RegexOptions.IgnoreCase)
         Return emailExpression.IsMatch(email)
     End Function
 
@@ -306,12 +306,12 @@ Partial Class BL_Billing
                     hfInNo.Value = hfActiveUniqueNo.Value
                 Else
                     Dim dtPH As DateTime = DateTime.Now
-                    insrt = dtPH.ToString("yyMMddhhmmss") + New Random().Next(1, 1500).ToString().PadLeft(4, "0")
+                    insrt = dtPH.ToString("yyMMddHHmmss") + New Random().Next(1, 1500).ToString().PadLeft(4, "0")
                     hfInNo.Value = insrt.Trim()
                 End If
             ElseIf txtPatientID.Value = "" And hidCustCode.Value = "" And ddlBill.SelectedValue = "R" Then
                 Dim dtPH As DateTime = DateTime.Now
-                insrt = dtPH.ToString("yyMMddhhmmss") + New Random().Next(1, 1500).ToString().PadLeft(4, "0")
+                insrt = dtPH.ToString("yyMMddHHmmss") + New Random().Next(1, 1500).ToString().PadLeft(4, "0")
                 hfInNo.Value = insrt.Trim()
             End If
             GetInsurancelist(txtPatientID.Value, Session("HoCode"))

@@ -239,11 +239,10 @@ Partial Class BL_Billing
                     ElseIf booVis = 7 Then  'confirmation to load visit of previous day
                         Dim visDate As Date
                         _genfun.ConvertToDate(hidVisitDate.Value, visDate, "dd/MM/yyyy")
-                        ' The dialog text uses invariant dd/MM/yyyy, but the date passed to
-                        ' ShowVisitConfirmation is joined with &, so it is formatted in the
-                        ' server's current culture.
-                        _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " + visDate.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + ", Do you want to continue with the visit on " + visDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + "');ShowVisitConfirmation('" & visDate.AddDays(-1) & "');", False)
-                        _genfun.RunScript(Me, "ShowVisitConfirmation('" & visDate.AddDays(-1) & "');", False)
+                        ' The dialog text and the date passed to ShowVisitConfirmation use
+                        ' invariant dd/MM/yyyy.
+                        _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " + visDate.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + ", Do you want to continue with the visit on " + visDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + "');", False)
+                        _genfun.RunScript(Me, "ShowVisitConfirmation('" & visDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
                     End If
                 End If
 

@@ -110,10 +110,11 @@ Partial Public Class BL_Billing
                 For rowct As Integer = 0 To DTbilldtdetails.Rows.Count - 1
                     ' The co-pay % set here is overwritten further down by the row's own stored
                     ' Co%. Only excllim carries into the row. hfinsslno is reassigned only after
-                    ' this loop, so this lookup uses the insurance value already on the page.
-                    If (hfinsslno.Value <> "") Then
+                    ' this loop, so this lookup uses the source bill's own insurance.
+                    excllim = "N"
+                    If (DTbilldtdetails.Rows(0).Item("ins_slno").ToString <> "") Then
                         Dim _DTcoperbasedoncategory As New DataTable
-                        _DTcoperbasedoncategory = bl_billing.GetCoperBasedOnCategory(hfinsslno.Value, DTbilldtdetails.Rows(rowct).Item("ProcedureCode").ToString)
+                        _DTcoperbasedoncategory = bl_billing.GetCoperBasedOnCategory(DTbilldtdetails.Rows(0).Item("ins_slno").ToString, DTbilldtdetails.Rows(rowct).Item("ProcedureCode").ToString)
                         If (_DTcoperbasedoncategory.Rows.Count > 0) Then
                             ' lblBillMode is set to IP or OP only after the loop. This branch
                             ' therefore reads the mode the page already showed, not the mode of
@@ -123,9 +124,8 @@ Partial Public Class BL_Billing
                             Else
                                 hfcopay.Value = _DTcoperbasedoncategory.Rows(0).Item("INS_OPCOPAYPER").ToString
                             End If
-                            ' excllim is not reset for each row. A procedure with no category
-                            ' match inherits the previous row's value. It stays "N" only until the
-                            ' first match.
+                            ' excllim is reset to N for each row, so a procedure with no
+                            ' category match does not inherit the previous row's value.
                             excllim = _DTcoperbasedoncategory.Rows(0).Item("INC_EXCLUDELIMIT").ToString
                         End If
                     End If
@@ -245,10 +245,9 @@ Partial Public Class BL_Billing
                         DrBill.Item("TaxCode") = DTbilldtdetails.Rows(rowct).Item("TaxCode").ToString
                         DrBill.Item("TaxSalePer") = DTbilldtdetails.Rows(rowct).Item("Taxsaleper").ToString
 
-                        ' CDec throws if Taxsaleper or Bdn_Taxsplitper is null, because it reads
-                        ' as "". That aborts the load the same way as Deduct.
-                        Dim _decTaxsaleper = CDec(DTbilldtdetails.Rows(rowct).Item("Taxsaleper").ToString)
-                        Dim _declTaxsplitper = CDec(DTbilldtdetails.Rows(rowct).Item("Bdn_Taxsplitper").ToString)
+                        ' A null Taxsaleper or Bdn_Taxsplitper reads as "" and counts as 0.
+                        Dim _decTaxsaleper = CDec(Val(DTbilldtdetails.Rows(rowct).Item("Taxsaleper").ToString))
+                        Dim _declTaxsplitper = CDec(Val(DTbilldtdetails.Rows(rowct).Item("Bdn_Taxsplitper").ToString))
 
                         ' Sgstper is the split rate as a share of the whole sale rate. For
                         ' example, a split of 9 on a sale rate of 18 gives 50. The zero check
@@ -382,8 +381,8 @@ Partial Public Class BL_Billing
 
                         ' The same split-rate calculation as the first-row branch, with the same
                         ' zero guard.
-                        Dim _decTaxsaleper = CDec(DTbilldtdetails.Rows(rowct).Item("Taxsaleper").ToString)
-                        Dim _declTaxsplitper = CDec(DTbilldtdetails.Rows(rowct).Item("Bdn_Taxsplitper").ToString)
+                        Dim _decTaxsaleper = CDec(Val(DTbilldtdetails.Rows(rowct).Item("Taxsaleper").ToString))
+                        Dim _declTaxsplitper = CDec(Val(DTbilldtdetails.Rows(rowct).Item("Bdn_Taxsplitper").ToString))
 
                         If _decTaxsaleper > 0 Then
                             DrBill.Item("Sgstper") = _declTaxsplitper / _decTaxsaleper * 100
@@ -462,7 +461,7 @@ Partial Public Class BL_Billing
                 Dim _staffCr As String = CStr(If(IsDBNull(DTbilldtdetails.Rows(0).Item("Bmc_Staffcredit")), "N", DTbilldtdetails.Rows(0).Item("Bmc_Staffcredit")))
                 ' Staff credit is restored only when the flag is "Y" and the employee code is
                 ' non-empty. Otherwise the staff fields keep their current values.
-                Dim bmcEmpcode As String = CStr(If(IsDBNull(DTbilldtdetails.Rows(0).Item("Bmc_Empcode")), "N", DTbilldtdetails.Rows(0).Item("Bmc_Empcode")))
+                Dim bmcEmpcode As String = CStr(If(IsDBNull(DTbilldtdetails.Rows(0).Item("Bmc_Empcode")), "", DTbilldtdetails.Rows(0).Item("Bmc_Empcode")))
                 If _staffCr = "Y" And bmcEmpcode <> "" Then
                     chkStaff.Checked = True
                     txtStaff.Value = CStr(If(IsDBNull(DTbilldtdetails.Rows(0).Item("EmpName")), "N", DTbilldtdetails.Rows(0).Item("EmpName")))
@@ -556,8 +555,8 @@ Partial Public Class BL_Billing
                         ddlBill.Enabled = True
                     End If
                 End If
-                ' The insurance serial number is set only after the grid rows are built. It
-                ' affects later actions, not the loop above.
+                ' The insurance serial number is set only after the grid rows are built (the
+                ' loop above reads the bill's own).
                 hidinsslno.Value = DTbilldtdetails.Rows(0).Item("ins_slno").ToString
                 hfinsslno.Value = DTbilldtdetails.Rows(0).Item("ins_slno").ToString
                 ' The scheme box is ticked only when the source bill had a scheme code.
@@ -570,11 +569,11 @@ Partial Public Class BL_Billing
                 If lblBillMode.InnerText <> "IP" Then
                     Dim result As Integer = OnPatientNumberEntry("R")
                     If (result = 3) Then
-                        _genfun.RunScript(Me, "ShowError('Warning','No visit for the doctor " & txtDoctor.Value & "');", False)
+                        _genfun.RunScript(Me, "ShowError('Warning','No visit for the doctor " & HttpUtility.JavaScriptStringEncode(txtDoctor.Value) & "');", False)
                     ElseIf (result = 4) Then
-                        _genfun.RunScript(Me, "ShowError('Warning','Already billed for the doctor " & txtDoctor.Value & "');", False)
+                        _genfun.RunScript(Me, "ShowError('Warning','Already billed for the doctor " & HttpUtility.JavaScriptStringEncode(txtDoctor.Value) & "');", False)
                     ElseIf (result = 5) Then
-                        _genfun.RunScript(Me, "ShowError('Warning','OP final bill prepared/started preparation against doctor " & txtDoctor.Value & "');", False)
+                        _genfun.RunScript(Me, "ShowError('Warning','OP final bill prepared/started preparation against doctor " & HttpUtility.JavaScriptStringEncode(txtDoctor.Value) & "');", False)
 
                     ElseIf (result = 7) Then
                         Dim txtDate As DateTime
@@ -582,8 +581,8 @@ Partial Public Class BL_Billing
                         ' one day earlier.
                         _genfun.ConvertToDate(hidVisitDate.Value, txtDate, "dd/MM/yyyy")
 
-                        _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " & txtDate.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & ", Do you want to continue with the visit on " & txtDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');" & "ShowVisitConfirmation('" & (txtDate.AddDays(-1)) & "');", False)
-                        _genfun.RunScript(Me, "ShowVisitConfirmation('" & (txtDate.AddDays(-1)) & "');", False)
+                        _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " & txtDate.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & ", Do you want to continue with the visit on " & txtDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
+                        _genfun.RunScript(Me, "ShowVisitConfirmation('" & txtDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
 
 
                     End If
