@@ -2,12 +2,14 @@
 -- Patients (hospital MH01):
 --   MH000001 plain outpatient, visit today with D001, pending lab/radiology/dressing request, one saved cash bill
 --   MH000002 admitted (IP000001, bed 101-A, Deluxe room), pending ward request
---   MH000003 insured outpatient (insurance 1, scheme SC01, customer CU02), visit today; insurance 3 (SC02, CU04) too
+--   MH000003 insured outpatient (insurance 1, scheme SC01, customer CU02), visit today; insurance 3 (SC02, CU04) too;
+--            a saved credit bill (3) of the last financial year
 --   MH000004 pharmacy due of 1500, a saved card bill (2) of the last financial year, a held bill (2)
 --   MH000005 blocked (billing stopped)
 --   MH000006 expired
---   MH000007 employee E001 (staff credit)
---   MH000008, MH000009 linked to each other; MH000009 is the wife of employee E001
+--   MH000007 employee E001 (staff credit), on package PK01
+--   MH000008, MH000009 linked to each other; MH000009 is the wife of employee E001; MH000008 is billed
+--            complimentary and has a pending blood count of 1.5 units (request 85)
 --   MH000010 discharged (IP000002, insured with insurance 2)
 --   MH000011 outpatient for the bill save tests: visit today, pending request 61 (blood count, chest X-ray),
 --            a blood count billed two days ago at counter CN02 (bill 61)
@@ -94,7 +96,7 @@ INSERT INTO PT_PATIENT (PT_NO, MH_CODE, SA_CODE, PTC_PTNAME, PTC_LOADD1, PTC_LOA
   ('MH000005', 'MH01', 'SA01', 'Vinod Pillai', '3 Hill View', 'Kottayam', NULL, NULL, '9800000005', 'M', NULL, '1970-02-11', 56, 10, 4, 'Indian', 'PT01', 'N', 'C', 'N', NULL, 'RC01', NULL, NULL, NULL, NULL),
   ('MH000006', 'MH01', 'SA01', 'George Thomas', '9 Church Road', 'Kollam', NULL, NULL, '9800000006', 'M', NULL, '1940-08-01', 86, 4, 14, 'Indian', 'PT01', 'N', 'C', 'Y', NULL, 'RC01', NULL, date('now', 'localtime', '-10 days'), NULL, NULL),
   ('MH000007', 'MH01', 'SA01', 'Suresh Babu', 'Staff Quarters 2', 'Kochi', NULL, NULL, '9800000007', 'M', NULL, '1985-06-20', 41, 5, 25, 'Indian', 'PT02', 'Y', 'C', 'N', NULL, 'RC01', 'E001', NULL, NULL, NULL),
-  ('MH000008', 'MH01', 'SA04', 'Baby of Anitha', 'Staff Quarters 2', 'Kochi', NULL, NULL, '9800000008', 'F', NULL, date('now', 'localtime', '-40 days'), NULL, NULL, NULL, 'Indian', 'PT01', 'N', 'C', 'N', NULL, 'RC01', NULL, NULL, NULL, 'L0001'),
+  ('MH000008', 'MH01', 'SA04', 'Baby of Anitha', 'Staff Quarters 2', 'Kochi', NULL, NULL, '9800000008', 'F', NULL, date('now', 'localtime', '-40 days'), NULL, NULL, NULL, 'Indian', 'PT01', 'N', 'M', 'N', NULL, 'RC01', NULL, NULL, NULL, 'L0001'),
   ('MH000009', 'MH01', 'SA02', 'Anitha Suresh', 'Staff Quarters 2', 'Kochi', NULL, NULL, '9800000009', 'F', NULL, NULL, 33, 2, 0, 'Indian', 'PT02', 'N', 'C', 'N', NULL, 'RC01', NULL, NULL, NULL, 'L0001'),
   ('MH000010', 'MH01', 'SA01', 'Mohan Varghese', '14 Lake Road', 'Kochi', NULL, NULL, '9800000010', 'M', NULL, '1958-12-01', 68, 0, 14, 'Indian', 'PT03', 'N', 'R', 'N', 'CU02', 'RC02', NULL, NULL, NULL, NULL);
 INSERT INTO PT_BLOCK VALUES ('MH000005', 'Outstanding dues with accounts', 'Y', 'Y');
@@ -154,7 +156,22 @@ VALUES (2, '001', 'PD001', 'LB01', 1, 250, 250, 'N', 'PK01', 'D001', 'N');
 INSERT INTO BL_HOLD (HOLD_SLNO, PT_NO, MH_CODE, OU_CODE, CN_CODE, US_CODE, HDD_DATE, BMC_CACR, DO_CODE, HDN_NETAMT, HDC_REMARKS)
 VALUES (2, 'MH000004', 'MH01', 'OU01', 'CN01', 'U001', datetime('now', 'localtime'), 'C', 'D001', 0, 'Awaiting payment');
 
-INSERT INTO MH_BILLPARAM VALUES ('MH01', 'N', 'Y', 'N', 'Y', 'N', 'Y', 7, '../PatientPhotos/');
+INSERT INTO MH_BILLPARAM VALUES ('MH01', 'Y', 'Y', 'N', 'Y', 'N', 'Y', 7, '../PatientPhotos/');
+-- A saved credit bill of MH000003 from the last financial year under insurance 1 (scheme SC01): a chest
+-- X-ray, whose category is excluded from the credit limit, and a wound dressing, whose category has no
+-- co-payment entry.
+INSERT INTO BL_BILLMAST (BMC_SLNO, BM_NO, BMD_DATE, MH_CODE, OU_CODE, CN_CODE, US_CODE, PT_NO, BMC_IPOP, BMC_CACR, DO_CODE,
+  CU_CODE, SC_CODE, INS_SLNO, BMC_NAME, BMN_GROAMT, BMN_DISAMT, BMN_NETAMT, RPN_PTPAYABLE, BMN_CREDIT) VALUES
+  (3, 'LB/000003', datetime('now', 'localtime', '-400 days'), 'MH01', 'OU01', 'CN01', 'U001', 'MH000003', 'O', 'R', 'D001',
+   'CU02', 'SC01', 1, 'Arjun Das', 700, 0, 700, 0, 700);
+INSERT INTO BL_BILLDETL (BMC_SLNO, BMC_CNT, PD_CODE, LB_CODE, BDN_UNITS, BDN_RATE, BDN_NETAMT, BDC_INSURED, BMC_DO_CODE, BMC_SCOLL)
+  VALUES (3, '001', 'PD003', 'LB03', 1, 500, 500, 'Y', 'D001', 'N'), (3, '002', 'PD004', NULL, 1, 200, 200, 'Y', 'D001', 'N');
+-- MH000007 is on package PK01; MH000008 has a pending blood count of one and a half units (request 85).
+UPDATE PT_PATIENT SET PK_CODE = 'PK01' WHERE PT_NO = 'MH000007';
+INSERT INTO PR_REQUEST (PR_SLNO, PT_NO, MH_CODE, DO_CODE, PRD_DATE, PRC_STATUS, PRC_PRIORITY)
+  VALUES (85, 'MH000008', 'MH01', 'D001', datetime('now', 'localtime'), 'P', 'N');
+INSERT INTO PR_DETAIL (PR_SLNO, PRN_ITEMSLNO, PD_CODE, PRN_QTY, PRN_DOCREQRATE, PRN_DOAPPROVEDQTY, PAC_REJECT, PRC_STATUS)
+  VALUES (85, 1, 'PD001', 1.5, 0, 0, 'N', 'P');
 -- MH000001 has 800 of a 1000 advance left; MH000002 a 5000 advance for the admission.
 INSERT INTO AR_ADVANCE VALUES
   (1, 'AR/000001', 'MH000001', 'MH01', datetime('now', 'localtime', '-3 days'), 'Advance for tests', 1000, 200, 'N'),

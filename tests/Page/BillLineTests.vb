@@ -49,6 +49,10 @@ Public Class BillLineTests
             Assert.Equal({"GST 5%", "GST 5%", "", ""}, PendingProcedureTests.Values(html, "lblTax"))
             Assert.Equal({"TX02", "TX02", "", ""}, PendingProcedureTests.Values(html, "hidTaxCode"))
             Assert.Equal({"15.00", "15.00", "0.00", "0.00"}, PendingProcedureTests.Values(html, "hidtaxamt"))
+            ' 5% of 22.00 is 1.10, already even in paise.
+            client.PostBack("btAmount", New Dictionary(Of String, String) From {{"hfindex", "4"}, {"RptProcedReq$ctl04$lblunits", "0.11"}})
+            html = client.PostBack("btGetTax", New Dictionary(Of String, String) From {{"hfindex", "4"}, {"RptProcedReq$ctl04$lblTax", "TX02"}})
+            Assert.Equal("1.10", PendingProcedureTests.Values(html, "hidtaxamt")(3))
         End Using
     End Sub
 
@@ -56,6 +60,8 @@ Public Class BillLineTests
     Public Sub InsuranceCheckOfALineFollowsTheScheme()
         Using client = Searched("MH000003")
             client.PostBack("btSelect")
+            ' The requests' net amounts (950.00) and each credit line's credit part (528.70) count against the limit.
+            Assert.Equal("1478.70", client.Fields("hfcreditlimiamt"))
             client.Fields.Remove("RptProcedReq$ctl01$chkInsured")
             Dim html = client.PostBack("btCheckInsurance", New Dictionary(Of String, String) From {{"hfindex", "1"}})
             Assert.Matches("id=""RptProcedReq_ctl01_chkInsured_0""[^>]*checked", html)

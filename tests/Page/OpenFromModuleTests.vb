@@ -38,6 +38,10 @@ Public Class OpenFromModuleTests
             Assert.DoesNotContain("ShowError(", html)
             client.SignIn("U001", "MH01", "", "")
             Assert.Contains("ShowError('Warning','Set casualty bill outlet.')", client.GetPage("billing.aspx?module=CA"))
+            ' A sign-in that set no outlet or counter at all warns the same, for casualty and radiology.
+            client.Http.PostAsync("signin.aspx", New Net.Http.FormUrlEncodedContent(New Dictionary(Of String, String) From {{"user", "U001"}, {"hospital", "MH01"}})).Wait()
+            Assert.Contains("ShowError('Warning','Set casualty bill outlet.')", client.GetPage("billing.aspx?module=CA"))
+            Assert.Contains("ShowError('Warning','Set radiology bill outlet.')", client.GetPage("billing.aspx?module=RD"))
 
             ' Discharge billing: counter and outlet from the query string, the discharged admission, IP.
             client.SignIn("U001", "MH01", "OU01", "CN01")

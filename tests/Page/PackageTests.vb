@@ -27,6 +27,19 @@ Public Class PackageTests
                 Assert.Contains("<option selected=""selected"" value=""D001"">Anil Kumar</option>", list.Value)
                 Assert.Contains(">Meera Nair</option>", list.Value)
             Next
+            ' A line given its own doctor shows that doctor when the dialog opens again.
+            html = client.PostBack("btnPkDoctor", New Dictionary(Of String, String) From {{"RptProcedReq$ctl02$hfProcDoCode", "D002"}})
+            lists = Regex.Matches(html, "<select name=""rptPackageDoctor\$ctl\d+\$cmbDoctor""[^>]*>(.*?)</select>", RegexOptions.Singleline)
+            Assert.Equal({"D001", "D002", "D001"}, lists.Cast(Of Match).Select(Function(m) Regex.Match(m.Value, "selected=""selected"" value=""(\w+)""").Groups(1).Value).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub APatientsOwnPackageLoadsWithTheSearch()
+        Using client As New PageClient()
+            client.SignIn("U001", "MH01", "OU01", "CN01")
+            Dim html = client.PostBack("btSearch", New Dictionary(Of String, String) From {{"txtPatientID", "MH000007"}})
+            Assert.Equal({"PD001", "PD002", "PD003"}, PendingProcedureTests.Values(html, "hidProcdreCode"))
         End Using
     End Sub
 

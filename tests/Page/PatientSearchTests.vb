@@ -27,6 +27,11 @@ Public Class PatientSearchTests
             Assert.Contains("id=""lblAvailableDiscount"">250<", delta)
             ' The next patient, with no available discount, does not show the previous one's.
             Assert.DoesNotContain("lblAvailableDiscount", client.AsyncPostBack("UpdatePanel1", "btSearch", New Dictionary(Of String, String) From {{"txtPatientID", "MH000001"}}))
+            ' A complimentary bill's type is mandatory, so its box stays open.
+            delta = Search(client, "MH000008")
+            Assert.Equal("M", client.Fields("ddlBill"))
+            Assert.Matches("<input name=""txtCustomer""[^>]*class=""Mandatory""[^>]*/>", delta)
+            Assert.DoesNotMatch("<input name=""txtCustomer""[^>]*disabled", delta)
         End Using
     End Sub
 End Class

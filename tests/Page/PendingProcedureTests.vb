@@ -19,10 +19,23 @@ Public Class PendingProcedureTests
             Assert.Contains("id=""lblGross"">1300.00<", html)
             Assert.Contains("id=""lblNetAmt"">1300.00<", html)
             Assert.Contains("id=""lblPatientPayable"">1300.00<", html)
+            ' The hospital counts the selected requests' net amounts against the credit limit, anew on each selection.
+            Assert.Equal("1300.00", client.Fields("hfcreditlimiamt"))
+            client.PostBack("btSelect")
+            Assert.Equal("1300.00", client.Fields("hfcreditlimiamt"))
 
             html = client.PostBack("btDetailView")
             Assert.Contains("$('#divPendingList').dialog(", html)
             Assert.Equal({"1"}, Values(html, "hdnPrSlno"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub APartUnitOfALabRequestMakesALineForEachUnitBegun()
+        Using client As New PageClient()
+            client.SignIn("U001", "MH01", "OU01", "CN01")
+            client.PostBack("btSearch", New Dictionary(Of String, String) From {{"txtPatientID", "MH000008"}})
+            Assert.Equal({"PD001", "PD001"}, Values(client.PostBack("btSelect"), "hidProcdreCode"))
         End Using
     End Sub
 

@@ -23,6 +23,12 @@ Public Class SavedBillTests
             Assert.Equal({"R", ""}, {cashier.Fields("hidMode"), cashier.Fields("hdbmcslno")})
             Assert.Equal({"PD001", "PD006"}, Lines(cashier, "hidProcdreCode"))
             Assert.Contains("id=""lblFinalAmount"">722.00<", html)
+
+            ' Under the bill's insurance the X-ray's category is excluded from the credit limit; the dressing's has no entry.
+            cashier.GetPage("billing.aspx?bmcslno=3")
+            Assert.Equal({"Y", "N"}, Lines(cashier, "hidExcludeProc"))
+            cashier.GetPage("billing.aspx?bmcslno=3&Prod=R")
+            Assert.Equal({"Y", "N"}, Lines(cashier, "hidExcludeProc"))
         End Using
     End Sub
 
