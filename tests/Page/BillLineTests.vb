@@ -50,7 +50,7 @@ Public Class BillLineTests
             Assert.Equal({"TX02", "TX02", "", ""}, PendingProcedureTests.Values(html, "hidTaxCode"))
             Assert.Equal({"15.00", "15.00", "0.00", "0.00"}, PendingProcedureTests.Values(html, "hidtaxamt"))
             ' 5% of 22.00 is 1.10, already even in paise.
-            client.PostBack("btAmount", New Dictionary(Of String, String) From {{"hfindex", "4"}, {"RptProcedReq$ctl04$lblunits", "0.11"}})
+            client.PostBack("btSplitQty", New Dictionary(Of String, String) From {{"hfindex", "4"}, {"RptProcedReq$ctl04$lblunits", "0.11"}})
             html = client.PostBack("btGetTax", New Dictionary(Of String, String) From {{"hfindex", "4"}, {"RptProcedReq$ctl04$lblTax", "TX02"}})
             Assert.Equal("1.10", PendingProcedureTests.Values(html, "hidtaxamt")(3))
         End Using
