@@ -37,7 +37,7 @@ Partial Class BL_Billing
             objHospitalBLL = New HospitalBLL()
             objHospitalCriteria = New Criteria()
             objHospitalInfo = objHospitalBLL.Retrieve(objHospitalCriteria)(0)
-            decimalCount = Convert.ToInt32(objHospitalInfo.HospitalDecimal)
+            decimalCount = objHospitalInfo.HospitalDecimal
             hidDecimal.Value = IIf(decimalCount = 0, 2, decimalCount)
             FinYr = SettingsBll.GetFinancialYear(System.DateTime.Now)
 
@@ -192,7 +192,7 @@ Partial Class BL_Billing
                 GenerateBillNo()
                 GetBillDate()
                 FillRepeater("")
-                Dim objPkdt = CType(_billingBLL.GetPackageApprovalStatus, DataTable)
+                Dim objPkdt = _billingBLL.GetPackageApprovalStatus
                 If objPkdt.Rows.Count > 0 Then
                     Dim Code As Object
                     Code = IIf(IsDBNull(objPkdt.Rows(0).Item("hoc_nonptdefault_ptcode")), "N", objPkdt.Rows(0).Item("hoc_nonptdefault_ptcode"))
