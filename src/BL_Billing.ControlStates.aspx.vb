@@ -292,16 +292,16 @@ Partial Public Class BL_Billing
                 _genfun.RunScript(Me, "$('#txtPackage').attr('disabled','disabled');", True)
                 For j = 0 To RptProcedReq.Items.Count - 1
 
-                    If hfopcslno.Value <> CType(DirectCast(RptProcedReq.Items(j).FindControl("hidprOpcSlno"), HtmlInputHidden).Value, String) Then
+                    If hfopcslno.Value <> DirectCast(RptProcedReq.Items(j).FindControl("hidprOpcSlno"), HtmlInputHidden).Value Then
 
-                        CType(DirectCast(RptProcedReq.Items(j).FindControl("lblunits"), HtmlInputText), HtmlInputText).Attributes.Add("disabled", "disabled")
-                        CType(DirectCast(RptProcedReq.Items(j).FindControl("lblRate"), HtmlInputText), HtmlInputText).Attributes.Add("disabled", "disabled")
-                        CType(DirectCast(RptProcedReq.Items(j).FindControl("lblDiscPercentage"), HtmlInputText), HtmlInputText).Attributes.Add("disabled", "disabled")
-                        CType(DirectCast(RptProcedReq.Items(j).FindControl("lbldedperc"), HtmlInputText), HtmlInputText).Attributes.Add("disabled", "disabled")
-                        CType(DirectCast(RptProcedReq.Items(j).FindControl("lblCopayperc"), HtmlInputText), HtmlInputText).Attributes.Add("disabled", "disabled")
-                        CType(DirectCast(RptProcedReq.Items(j).FindControl("lbldiscamt"), HtmlInputText), HtmlInputText).Attributes.Add("disabled", "disabled")
-                        CType(DirectCast(RptProcedReq.Items(j).FindControl("lblDeduct"), HtmlInputText), HtmlInputText).Attributes.Add("disabled", "disabled")
-                        CType(DirectCast(RptProcedReq.Items(j).FindControl("lblcopayamt"), HtmlInputText), HtmlInputText).Attributes.Add("disabled", "disabled")
+                        DirectCast(RptProcedReq.Items(j).FindControl("lblunits"), HtmlInputText).Attributes.Add("disabled", "disabled")
+                        DirectCast(RptProcedReq.Items(j).FindControl("lblRate"), HtmlInputText).Attributes.Add("disabled", "disabled")
+                        DirectCast(RptProcedReq.Items(j).FindControl("lblDiscPercentage"), HtmlInputText).Attributes.Add("disabled", "disabled")
+                        DirectCast(RptProcedReq.Items(j).FindControl("lbldedperc"), HtmlInputText).Attributes.Add("disabled", "disabled")
+                        DirectCast(RptProcedReq.Items(j).FindControl("lblCopayperc"), HtmlInputText).Attributes.Add("disabled", "disabled")
+                        DirectCast(RptProcedReq.Items(j).FindControl("lbldiscamt"), HtmlInputText).Attributes.Add("disabled", "disabled")
+                        DirectCast(RptProcedReq.Items(j).FindControl("lblDeduct"), HtmlInputText).Attributes.Add("disabled", "disabled")
+                        DirectCast(RptProcedReq.Items(j).FindControl("lblcopayamt"), HtmlInputText).Attributes.Add("disabled", "disabled")
 
                     End If
                     If hfSplitBill.Value = "Y" Then
