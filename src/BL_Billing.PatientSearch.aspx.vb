@@ -359,10 +359,10 @@ Partial Class BL_Billing
                 ' script string.
                 If Not strBlockData = "" And strAdmittedData = "N" And Not hdipno.Value = "N" Then
                     _genfun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(HttpUtility.HtmlEncode(strBlockData)) & " <br /> Patient admitted " & IIf(checkcashlimit = "", "", " <br />" & checkcashlimit) & "');", False)
-                    DirectCast(DirectCast(DirectCast(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1), Control).Controls(0), Control).FindControl("TxtProcedurelist"), HtmlInputText).Focus()
+                    DirectCast(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0).FindControl("TxtProcedurelist"), HtmlInputText).Focus()
                 ElseIf Not strBlockData = "" And strAdmittedData = "N" Then
                     _genfun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(HttpUtility.HtmlEncode(strBlockData)) & IIf(checkcashlimit = "", "", " <br />" & checkcashlimit) & "');", False)
-                    DirectCast(DirectCast(DirectCast(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1), Control).Controls(0), Control).FindControl("TxtProcedurelist"), HtmlInputText).Focus()
+                    DirectCast(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0).FindControl("TxtProcedurelist"), HtmlInputText).Focus()
                 Else
                     _genfun.RunScript(Me, "ShowError('Warning','Patient blocked. " & HttpUtility.JavaScriptStringEncode(HttpUtility.HtmlEncode(strBlockData)) & IIf(checkcashlimit = "", "", " <br />" & checkcashlimit) & "');", False)
                     ' Val("False") and Val("0") are 0, so focus returns to the patient box only
@@ -499,7 +499,7 @@ Partial Class BL_Billing
             Dim ctlTest As Control
             ' The last repeater item is used as the entry row. If the repeater has no items, this
             ' throws, and the exception is only logged.
-            ctlTest = CType(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1), Control)
+            ctlTest = RptProcedReq.Controls(RptProcedReq.Controls.Count - 1)
 
             If bPatientSearched Then
                 CType(ctlTest.Controls(0).FindControl("TxtProcedurelist"), HtmlInputText).Focus()
