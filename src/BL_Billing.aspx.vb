@@ -18,10 +18,9 @@ Partial Class BL_Billing
     Protected WithEvents form1 As HtmlForm
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim objHospitalDto As HospitalDto
         Dim objHospitalBLL As HospitalBLL
         Dim objDataTable As DataTable
-        Dim dtDecimal As New DataTable
+        Dim dtDecimal As DataTable
         Try
             _genfun.CheckSession()
             LoadAuthority(Session("UserCode").ToString)
@@ -31,9 +30,8 @@ Partial Class BL_Billing
             hfuserCode.Value = userCode
             hfmhcode.Value = mhCode
             counterCode = hfCounter.Value
-            objHospitalDto = New HospitalDto
             Dim objHospitalCriteria As Criteria
-            Dim objHospitalInfo As HospitalDto = New HospitalDto
+            Dim objHospitalInfo As HospitalDto
             objHospitalBLL = New HospitalBLL()
             objHospitalCriteria = New Criteria()
             objHospitalInfo = objHospitalBLL.Retrieve(objHospitalCriteria)(0)
@@ -45,7 +43,6 @@ Partial Class BL_Billing
                 _genfun.RunScript(Me, "$('#btnInsurance').css('visibility','hidden');", True)
                 Me.ViewState("IPCreditSel") = "Y"
 
-                objDataTable = New DataTable
                 objDataTable = _billingBLL.GetAssameBillType(mhCode)
                 If objDataTable.Rows.Count > 0 Then
                     hfOpCreditColl.Value = IIf(IsDBNull(objDataTable.Rows(0)("MHC_OPCREDITCOLL")) = True, "N", objDataTable.Rows(0)("MHC_OPCREDITCOLL"))
