@@ -260,7 +260,7 @@ Partial Public Class BL_Billing
                 _genfun.RunScript(Me, "$('#tbl1item * ').attr('disabled', 'disabled');", True)
                 _genfun.RunScript(Me, "disablecontrols();", True)
             ElseIf hdipno.Value <> "" Then
-                Dim dtDisStatus As New DataTable
+                Dim dtDisStatus As DataTable
                 dtDisStatus = objBillBll.CheckDischargeStatus(hdipno.Value)
                 If dtDisStatus.Rows.Count > 0 Then
                     viewstat = dtDisStatus.Rows(0).Item("Ipc_Status").ToString
