@@ -28,8 +28,6 @@ Partial Class BL_Billing
         Dim billNumber As Integer
         Dim Admitteddate As Date
         Try
-            PatientLinkDt = New DataTable
-            AdmissionDt = New DataTable
             objRegBLL = New RegistrationBLL
             objBIllingBLL = New BillingBLL
 
@@ -87,7 +85,7 @@ Partial Class BL_Billing
 
             btCancel.Visible = False
             If Not (Request.Item("Cmodule") = "LR") And Not (Request.Item("module") = "LR") Then
-                Dim Assame As New DataTable
+                Dim Assame As DataTable
                 Assame = objBIllingBLL.GetAssameBillType(mhCode)
                 If Assame.Rows.Count > 0 Then
                     ' A DBNull OP credit collection flag is treated as "N".
@@ -157,7 +155,7 @@ Partial Class BL_Billing
                 bPatientSearched = False
             End If
 
-            Dim dtEmployeeDetails As New DataTable
+            Dim dtEmployeeDetails As DataTable
 
             dtEmployeeDetails = objRegBLL.GetPatientEmployeeDetails(txtPatientID.Value)
             ' Only the first employee row is used. A null Deppenduniq means the patient is the
@@ -531,7 +529,7 @@ Partial Class BL_Billing
             ' "Y" only for admitted patients and is Nothing otherwise.
             If hidMode.Value = "R" Then
 
-                Dim dtProcedureDet As New DataTable
+                Dim dtProcedureDet As DataTable
 
                 For RItem As Integer = 0 To RptProcedReq.Items.Count - 1
                     If CType(RptProcedReq.Items(RItem).FindControl("hidRemovd"), HtmlInputHidden).Value <> 1 Then
