@@ -33,13 +33,9 @@ Partial Public Class BL_Billing
     Private Function OnPatientNumberEntry(Optional sFrom As String = "") As Integer
         Dim _BillBAl As New BillingBLL
         Dim sgenFun As Cylaza.Mediware.CAS.Core.GenFunction
-        Dim sb As StringBuilder
         Dim value As Integer
-        Dim dtRegdoc As New DataTable
-        Dim dtVisit As New DataTable
+        Dim dtRegdoc As DataTable
         Dim Con_date As Date
-        Dim _PatientBLL As New PatientBLL
-        sb = New StringBuilder
         sgenFun = New Cylaza.Mediware.CAS.Core.GenFunction
         value = 0
         Dim dateCap As String = ""
@@ -303,10 +299,9 @@ Partial Public Class BL_Billing
     Public Shared Function GetDuplicateProcedure(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim dictParam As New Dictionary(Of String, String)
         Dim sgenFun As New Cylaza.Mediware.CAS.Core.GenFunction
-        Dim Reason As String = ""
         Dim Discountdate As New Date
         Dim cls As New BillingBLL
-        Dim dtDuplicate As New DataTable
+        Dim dtDuplicate As DataTable
 
         Try
             Dim hidmhcode As String = paramData("mhCode")
@@ -333,16 +328,12 @@ Partial Public Class BL_Billing
 
 
     Private Sub FillPackageGrid() Handles btnPkDoctor.ServerClick
-        Dim ds As New DataTable
         rptPackageDoctor.DataSource = Nothing
         rptPackageDoctor.DataBind()
         Try
             Dim dtPackageDoctor As New DataTable
-            Dim dtDocDetails As DataTable
-            Dim cls As New IPProcRequestBLL
             Dim clsbill As New BillingBLL
             Dim i, srlno As Integer
-            dtDocDetails = New DataTable
             dtPackageDoctor.Columns.Add("Slno")
             dtPackageDoctor.Columns.Add("PD_CODE")
             dtPackageDoctor.Columns.Add("ItemSlno")
@@ -352,13 +343,9 @@ Partial Public Class BL_Billing
             dtPackageDoctor.Columns.Add("Doctor")
             dtPackageDoctor.Columns.Add("SH_DATE")
             dtPackageDoctor.Columns.Add("OPC_SLNO")
-            Dim hf_schcode As String = hfSchemeCode.Value.Trim()
-            Dim hf_insslno As String = "N"
-            Dim Reqminbil, gdoctor, gDoctor_Code As String
-            Reqminbil = ""
 
             Dim dttempPackage As New DataTable
-            Dim dtdocInfo As New DataTable
+            Dim dtdocInfo As DataTable
             srlno = 0
             dttempPackage.Columns.Add("SlNo", GetType(Integer))
             dttempPackage.Columns.Add("pd_code", GetType(String))
@@ -380,7 +367,6 @@ Partial Public Class BL_Billing
                     If CType(RptProcedReq.Items(i).FindControl("hidRemovd"), HtmlInputHidden).Value <> 1 Then
                         Doctor_Code = ""
                         doctor = ""
-                        gdoctor = ""
                         ProcdreCode = CType(.Items(i).FindControl("hidProcdreCode"), HtmlInputHidden).Value
                         pk_code = CType(RptProcedReq.Items(i).FindControl("hidPrPkcode"), HtmlInputHidden).Value
                         Doctor_Code = CType(RptProcedReq.Items(i).FindControl("hfProcDoCode"), HtmlInputHidden).Value
@@ -393,7 +379,6 @@ Partial Public Class BL_Billing
 
                             If dtdocInfo.Rows.Count > 0 Then
                                 doctor = dtdocInfo.Rows(0).Item("Doc_Name")
-                                gdoctor = dtdocInfo.Rows(0).Item("Doc_Name")
                             End If
 
                         End If
@@ -455,12 +440,9 @@ Partial Public Class BL_Billing
             Dim _doctorBLL As New DoctorBLL
             Dim dtDoctor As DataTable
             Dim cmbDoctor As DropDownList
-            dtDoctor = New DataTable
             cmbDoctor = CType(e.Item.FindControl("cmbDoctor"), DropDownList)
             Dim docCode As String = CType(e.Item.FindControl("hfdocode"), HtmlInputHidden).Value
             Dim docName As String = CType(e.Item.FindControl("hfDoctor"), HtmlInputHidden).Value
-            Dim _AyurCls As New AyurvedaBLL
-            Dim dtSupport As New DataTable
             If Request("Module") = "CA" Then
                 dtDoctor = sLinkDoctors.GetDoctors("")
             Else
