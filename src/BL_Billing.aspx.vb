@@ -20,7 +20,7 @@ Partial Class BL_Billing
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim objHospitalBLL As HospitalBLL
         Dim objDataTable As DataTable
-        Dim dtDecimal As DataTable
+        Dim dtNursParam As DataTable
         Try
             _genfun.CheckSession()
             LoadAuthority(Session("UserCode").ToString)
@@ -67,12 +67,12 @@ Partial Class BL_Billing
                     hfisconsolidated.Value = "Y"
                 ElseIf Request("Cmodule") = "NS" Or Request("module") = "NS" Then
                     lblBillMode.InnerText = "IP"
-                    dtDecimal = _billingBLL.GetNursparamDetails(Session("OutletCode"))
-                    If dtDecimal.Rows.Count > 0 Then
-                        counterCode = IIf(IsDBNull(dtDecimal.Rows(0)("CN_LABCODE")) = True, "", dtDecimal.Rows(0)("CN_LABCODE"))
+                    dtNursParam = _billingBLL.GetNursparamDetails(Session("OutletCode"))
+                    If dtNursParam.Rows.Count > 0 Then
+                        counterCode = IIf(IsDBNull(dtNursParam.Rows(0)("CN_LABCODE")) = True, "", dtNursParam.Rows(0)("CN_LABCODE"))
                         hfCounter.Value = counterCode
-                        oucode = IIf(IsDBNull(dtDecimal.Rows(0)("OU_LABCODE")) = True, "", dtDecimal.Rows(0)("OU_LABCODE"))
-                        hfshw_Discount.Value = IIf(IsDBNull(dtDecimal.Rows(0)("nsc_ShowDiscinBilling")) = True, "", dtDecimal.Rows(0)("nsc_ShowDiscinBilling"))
+                        oucode = IIf(IsDBNull(dtNursParam.Rows(0)("OU_LABCODE")) = True, "", dtNursParam.Rows(0)("OU_LABCODE"))
+                        hfshw_Discount.Value = IIf(IsDBNull(dtNursParam.Rows(0)("nsc_ShowDiscinBilling")) = True, "", dtNursParam.Rows(0)("nsc_ShowDiscinBilling"))
                         Session("CounterCode") = counterCode
                         If Session("CounterCode") Is Nothing Then
                             _genfun.RunScript(Me, "window.parent.$('#CallingPageDiv').dialog('close');", False)
