@@ -17,16 +17,16 @@ Partial Class BL_Billing
     ''' </summary>
     Protected Sub btSearch_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btSearch.ServerClick
 
-        Dim PatientLinkDt As DataTable
+        Dim PatientBlockDt As DataTable
         Dim AdmissionDt As DataTable
         Dim objBIllingBLL As BillingBLL
         Dim objRegBLL As RegistrationBLL
         Dim strBlockData As String      'Patient Blocked or Not 
-        Dim strAdmittedData As String
+        Dim strStopFlag As String
         Dim patientbed As String
         Dim checkcashlimit As String
-        Dim billNumber As Integer
-        Dim Admitteddate As Date
+        Dim visitStatus As Integer
+        Dim visitDate As Date
         Try
             objRegBLL = New RegistrationBLL
             objBIllingBLL = New BillingBLL
@@ -34,7 +34,7 @@ Partial Class BL_Billing
             ' Every total and hidden key is reset first so that a new lookup never shows amounts,
             ' scheme or insurance data left over from the previous patient.
             strBlockData = ""
-            strAdmittedData = ""
+            strStopFlag = ""
             btnPrint.Enabled = False
             lblGross.InnerText = "0.00"
             lblDiscount.InnerText = "0.00"
@@ -347,18 +347,18 @@ Partial Class BL_Billing
                 End If
             End If
 
-            PatientLinkDt = objRegBLL.CheckBlockPatient(txtPatientID.Value)
-            If PatientLinkDt.Rows.Count > 0 Then
-                strBlockData = PatientLinkDt.Rows(0)("PtMsg").ToString
-                strAdmittedData = PatientLinkDt.Rows(0)("PTC_STOP").ToString
+            PatientBlockDt = objRegBLL.CheckBlockPatient(txtPatientID.Value)
+            If PatientBlockDt.Rows.Count > 0 Then
+                strBlockData = PatientBlockDt.Rows(0)("PtMsg").ToString
+                strStopFlag = PatientBlockDt.Rows(0)("PTC_STOP").ToString
                 ' PTC_STOP "N" lets billing continue after showing the block message. Any other
                 ' value treats the patient as blocked and exits. The message is HTML-encoded for
                 ' ShowError and then JavaScript-encoded because it sits inside a single-quoted
                 ' script string.
-                If Not strBlockData = "" And strAdmittedData = "N" And Not hdipno.Value = "N" Then
+                If Not strBlockData = "" And strStopFlag = "N" And Not hdipno.Value = "N" Then
                     _genfun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(HttpUtility.HtmlEncode(strBlockData)) & " <br /> Patient admitted " & IIf(checkcashlimit = "", "", " <br />" & checkcashlimit) & "');", False)
                     DirectCast(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0).FindControl("TxtProcedurelist"), HtmlInputText).Focus()
-                ElseIf Not strBlockData = "" And strAdmittedData = "N" Then
+                ElseIf Not strBlockData = "" And strStopFlag = "N" Then
                     _genfun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(HttpUtility.HtmlEncode(strBlockData)) & IIf(checkcashlimit = "", "", " <br />" & checkcashlimit) & "');", False)
                     DirectCast(RptProcedReq.Controls(RptProcedReq.Controls.Count - 1).Controls(0).FindControl("TxtProcedurelist"), HtmlInputText).Focus()
                 Else
@@ -401,26 +401,26 @@ Partial Class BL_Billing
 
                 End If
             ElseIf ddlBill.SelectedValue = "O" Then
-                billNumber = OnPatientNumberEntry("")
+                visitStatus = OnPatientNumberEntry("")
                 ' Return codes are 3 for no visit, 4 for already billed, 5 for an OP final bill in
                 ' progress, and 7 for no open visit on the visit date.
-                If billNumber = 3 Then
+                If visitStatus = 3 Then
                     _genfun.RunScript(Me, "ShowError('Warning','No visit for the doctor " + HttpUtility.JavaScriptStringEncode(txtDoctor.Value) + "');", False)
                     bPatientSearched = False
-                ElseIf billNumber = 4 Then
+                ElseIf visitStatus = 4 Then
                     _genfun.RunScript(Me, "ShowError('Warning','Already billed for the doctor " + HttpUtility.JavaScriptStringEncode(txtDoctor.Value) + "');", False)
                     bPatientSearched = False
-                ElseIf billNumber = 5 Then
+                ElseIf visitStatus = 5 Then
                     _genfun.RunScript(Me, "ShowError('Warning','OP final bill prepared/started preparation against doctor " + HttpUtility.JavaScriptStringEncode(txtDoctor.Value) + "');", False)
                     bPatientSearched = False
-                ElseIf billNumber = 7 Then
+                ElseIf visitStatus = 7 Then
                     ' Code 7 offers the previous day instead. For example, a visit date of
                     ' 15/03/2020 asks about 14/03/2020. The displayed text and the date passed to
                     ' ShowVisitConfirmation use invariant dd/MM/yyyy.
-                    _genfun.ConvertToDate(hidVisitDate.Value, Admitteddate, "dd/MM/yyyy")
-                    _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " + Admitteddate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + ", Do you want to continue with the visit on " _
-                            + Admitteddate.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "');", False)
-                    _genfun.RunScript(Me, "ShowVisitConfirmation('" + Admitteddate.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "');", False)
+                    _genfun.ConvertToDate(hidVisitDate.Value, visitDate, "dd/MM/yyyy")
+                    _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " + visitDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + ", Do you want to continue with the visit on " _
+                            + visitDate.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "');", False)
+                    _genfun.RunScript(Me, "ShowVisitConfirmation('" + visitDate.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "');", False)
                 End If
                 lblCustomer.Text = "Customer"
                 txtCustomer.Attributes.Add("class", " ")
