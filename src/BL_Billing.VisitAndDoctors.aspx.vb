@@ -299,7 +299,7 @@ Partial Public Class BL_Billing
     Public Shared Function GetDuplicateProcedure(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim dictParam As New Dictionary(Of String, String)
         Dim sgenFun As New Cylaza.Mediware.CAS.Core.GenFunction
-        Dim Discountdate As New Date
+        Dim parsedBillDate As New Date
         Dim cls As New BillingBLL
         Dim dtDuplicate As DataTable
 
@@ -309,8 +309,8 @@ Partial Public Class BL_Billing
             Dim itcode As String = paramData("itCode")
             Dim patintNo As String = paramData("patintNo")
 
-            sgenFun.ConvertToDate(billDate, Discountdate, "dd/MM/yyyy")
-            dtDuplicate = cls.GetDuplicateProcedureDetails(Discountdate, patintNo, itcode, hidmhcode, "")
+            sgenFun.ConvertToDate(billDate, parsedBillDate, "dd/MM/yyyy")
+            dtDuplicate = cls.GetDuplicateProcedureDetails(parsedBillDate, patintNo, itcode, hidmhcode, "")
             If dtDuplicate.Rows.Count > 0 Then
                 dictParam.Add("pdn_repeatduration", dtDuplicate.Rows(0)("pdn_repeatduration").ToString)
                 dictParam.Add("pdn_testduration", dtDuplicate.Rows(0)("pdn_duration").ToString)
