@@ -22,9 +22,8 @@ Partial Class BL_Billing
     Private Sub Loadpatient(ByVal ptno As String, Optional ByVal ipno As String = "")
         Try
             Dim _billingBLL As New BillingBLL
-            Dim _billingDto As New BillingDto
-            Dim dtPtInfo As New DataTable
-            Dim dtInsurance As New DataTable
+            Dim dtPtInfo As DataTable
+            Dim dtInsurance As DataTable
 
             Dim strIpFlag As String = ""
             _genfun.ConvertToDate(lblBillDate.InnerText, billDate, "dd/MM/yyyy")
@@ -42,7 +41,7 @@ Partial Class BL_Billing
 
             dtPtInfo = _billingBLL.BL_Patientinfo(ptno, ipno, False, Session("HoCode"))
             If dtPtInfo.Rows.Count > 0 Then
-                Dim dtcreditpaysettings As New DataTable
+                Dim dtcreditpaysettings As DataTable
                 dtcreditpaysettings = _billingBLL.GetVisitReqFromOpparm()
                 ' A staff link needs both the employee id and the name. The staff customer set
                 ' here takes precedence over the patient's own customer below, because that block
@@ -85,7 +84,7 @@ Partial Class BL_Billing
                 cmbGender.SelectedValue = dtPtInfo.Rows(0).Item("ptc_sex").ToString
                 txtEmail.Value = dtPtInfo.Rows(0).Item("ptc_Email").ToString
                 If Not IsDBNull(dtPtInfo.Rows(0).Item("ptd_dob")) Then '(if visit day is 0 and patient date of birth on same day the day will be shown as 30 based on previous logic)
-                    Dim dtAge As New DataTable
+                    Dim dtAge As DataTable
                     Dim dobDate As Date
 
                     _genfun.ConvertToDate(dtPtInfo.Rows(0).Item("ptd_dob"), dobDate, "dd/MM/yyyy")
@@ -167,7 +166,7 @@ Partial Class BL_Billing
 
                 If ipno <> "" Then
                     Dim strrccode As String = ""
-                    Dim dtroomcat As New DataTable
+                    Dim dtroomcat As DataTable
                     dtroomcat = Me._billingBLL.GetShiftedRoomCategory(ipno, hfmhcode.Value)
                     If dtroomcat.Rows.Count > 0 Then
                         strrccode = dtroomcat.Rows(0).Item("IPC_CURRCCODE").ToString
@@ -269,7 +268,7 @@ Partial Class BL_Billing
                 ' IP bill takes it from the admission. When no row is returned, the co-payment
                 ' fields keep their earlier values.
                 If ipno = "" Then
-                    Dim dtInsForPat As New DataTable
+                    Dim dtInsForPat As DataTable
                     dtInsForPat = _billingBLL.GetCoPayDetailsFromPatInsurance(ptno, Session("HoCode"), billDate,
                                                                               hfSchemeCode.Value, hidinsslno.Value, "", hdvisitslno.Value, strCreditPayTypeViaParam, hfDeadcons.Value)
                     If dtInsForPat.Rows.Count > 0 Then
@@ -289,7 +288,7 @@ Partial Class BL_Billing
                     End If
                 Else
 
-                    Dim dtInsForPatIp As New DataTable
+                    Dim dtInsForPatIp As DataTable
                     Dim strSchemeCode As String = ""
                     If lblBillMode.InnerText = "IP" Then
                         strSchemeCode = hfSchemeCode.Value
@@ -331,7 +330,7 @@ Partial Class BL_Billing
             ' bill type clears the customer, including a staff customer set above. "R" without a
             ' serial keeps what is already there.
             If ddlBill.SelectedValue = "R" And hidinsslno.Value <> "" Then
-                Dim _dtInscus As New DataTable
+                Dim _dtInscus As DataTable
                 _dtInscus = _billingBLL.GetCustomerForInsurance(hidinsslno.Value, Session("HoCode"))
                 If _dtInscus.Rows.Count > 0 Then
                     txtCustomer.Value = _dtInscus.Rows(0).Item("Customer").ToString()
@@ -395,8 +394,7 @@ Partial Class BL_Billing
     Private Sub LoadProcedure(ByVal slno As String, ByVal procMhCode As String)
         Try
             Dim _billingBLL As New BillingBLL
-            Dim _billingDto As New BillingDto
-            Dim dtPr As New DataTable
+            Dim dtPr As DataTable
             Dim netamt As Double = 0
             dtPr = _billingBLL.BL_Procedure(slno, procMhCode, "", "", "")
             If dtPr.Rows.Count > 0 Then
