@@ -25,10 +25,8 @@ Partial Class BL_Billing
             Dim ipno As String = ""
             Dim PtAdmstatus As String = ""
 
-            Dim dtinv As New DataTable
             Dim objbill As New BillingBLL
             Dim IPOP As String = ""
-            Dim dtIP As New DataTable
 
             Dim pri As String = ""
             Dim prno As String = ""
@@ -61,10 +59,7 @@ Partial Class BL_Billing
             ' then bound to an empty table.
             If grdproced.Rows.Count > 0 Then
 
-                Dim objBillBl As New BillingBLL
-                Dim billdto As New BillingDto
                 Dim Rrdt As DataTable
-                Dim billCount As Integer = 0
                 Rrdt = New DataTable
                 Dim pkstrVal As String = ""
                 Rrdt.Columns.Add("DataSlno")
@@ -154,9 +149,6 @@ Partial Class BL_Billing
                 ' The bill date label must be in dd/MM/yyyy form.
                 _genfun.ConvertToDate(lblBillDate.InnerText, billDate, "dd/MM/yyyy")
                 Dim rxi As Integer = 1
-                Dim proccd As String = ""
-                Dim doccd As String = ""
-                Dim unitone As Decimal = 0
                 Dim unitstwo As Decimal = 0
                 Dim cnt As Integer = 0
                 ' With a supplied list, the loop runs over the list instead of the grid rows.
@@ -166,14 +158,9 @@ Partial Class BL_Billing
                     cnt = prlst.Count
                 End If
                 Dim toothno As Integer = 0
-                Dim toothval As String = ""
-                Dim toothlen As Integer = 0
-                Dim aliflk As Decimal = 0
                 Dim pkstatus As String = "N"
                 Dim proc As String = ""
                 Dim pkyn As String = ""
-                Dim ktb As New DataTable
-                Dim proalias As String = ""
                 Dim secref As String = ""
 
 
@@ -203,7 +190,7 @@ Partial Class BL_Billing
                     If chksel.Checked = True Or (Not IsNothing(prlst) AndAlso prlst.Count > 0) Then
                         pri = pri + slno.Text.Trim() + ","
 
-                        Dim dtproc As New DataTable
+                        Dim dtproc As DataTable
                         If Not IsNothing(prlst) Then
                             ' With a list, the procedure code narrows the lookup; from the grid,
                             ' an empty code is passed.
@@ -326,7 +313,7 @@ VV:                                             Dim rRow As DataRow = Rrdt.NewRo
                                                 rRow.Item("DiscountCategory") = dtproc.Rows(ir).Item("DiscountCategory").ToString()
                                                 rRow.Item("DiscountCategoryCode") = dtproc.Rows(ir).Item("DiscountCategoryCode").ToString()
                                                 rRow.Item("approvalreqd") = ""
-                                                Dim dtprocedtls As New Data.DataTable
+                                                Dim dtprocedtls As Data.DataTable
                                                 dtprocedtls = billBLL.GetProcedureDetails(dtproc.Rows(ir).Item("ProcedureCode").ToString(), hfmhcode.Value(), hfSchemeCode.Value, IPOP, hfrccode.Value)
                                                 ' The scheme's own description replaces the
                                                 ' procedure name only when scheme names are on and a
@@ -508,7 +495,7 @@ VV1:                                            Dim rRow As DataRow = Rrdt.NewRo
                                                 rRow.Item("DiscountCategory") = dtproc.Rows(ir).Item("DiscountCategory").ToString()
                                                 rRow.Item("DiscountCategoryCode") = dtproc.Rows(ir).Item("DiscountCategoryCode").ToString()
                                                 rRow.Item("approvalreqd") = ""
-                                                Dim dtprocedtls As New Data.DataTable
+                                                Dim dtprocedtls As Data.DataTable
                                                 dtprocedtls = billBLL.GetProcedureDetails(dtproc.Rows(ir).Item("ProcedureCode").ToString(), hfmhcode.Value(), hfSchemeCode.Value, IPOP, hfrccode.Value)
                                                 If hfschemename.Value = "Y" And Not hfSchemeCode.Value = "" Then
                                                     If dtprocedtls.Rows.Count > 0 Then
@@ -718,7 +705,7 @@ VV2:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             rRow.Item("DiscountCategory") = dtproc.Rows(ir).Item("DiscountCategory").ToString()
                                             rRow.Item("DiscountCategoryCode") = dtproc.Rows(ir).Item("DiscountCategoryCode").ToString()
                                             rRow.Item("approvalreqd") = ""
-                                            Dim dtprocedtls As New Data.DataTable
+                                            Dim dtprocedtls As Data.DataTable
                                             dtprocedtls = billBLL.GetProcedureDetails(dtproc.Rows(ir).Item("ProcedureCode").ToString(), hfmhcode.Value(), hfSchemeCode.Value, IPOP, hfrccode.Value)
                                             If hfschemename.Value = "Y" And Not hfSchemeCode.Value = "" Then
                                                 If dtprocedtls.Rows.Count > 0 Then
@@ -910,7 +897,7 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             rRow.Item("DiscountCategoryCode") = dtproc.Rows(ir).Item("DiscountCategoryCode").ToString()
 
                                             rRow.Item("approvalreqd") = ""
-                                            Dim dtprocedtls As New Data.DataTable
+                                            Dim dtprocedtls As Data.DataTable
                                             dtprocedtls = billBLL.GetProcedureDetails(dtproc.Rows(ir).Item("ProcedureCode").ToString(), hfmhcode.Value(), hfSchemeCode.Value, IPOP, hfrccode.Value)
                                             If hfschemename.Value = "Y" And Not hfSchemeCode.Value = "" Then
                                                 If dtprocedtls.Rows.Count > 0 Then
@@ -1116,7 +1103,6 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                 UserWiseDiscountChecking()
 
 
-                Dim pdue As String = ""
                 Dim supermsgcond As Integer = 0
                 Dim pdueflg As Boolean = True
                 Dim objRegBl As RegistrationBLL
