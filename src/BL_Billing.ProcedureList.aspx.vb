@@ -347,7 +347,7 @@ VV:                                             Dim rRow As DataRow = Rrdt.NewRo
                                                 Else
                                                     pkstat = "N"
                                                 End If
-                                                rRow.Item("PK") = pkstat.ToString()
+                                                rRow.Item("PK") = pkstat
 
 
                                                 ' Pickup codes N and D map to Nurse and Doctor. Any
@@ -520,7 +520,7 @@ VV1:                                            Dim rRow As DataRow = Rrdt.NewRo
                                                 Else
                                                     pkstat = "N"
                                                 End If
-                                                rRow.Item("PK") = pkstat.ToString()
+                                                rRow.Item("PK") = pkstat
 
 
                                                 If dtproc.Rows(ir).Item("USC_PICKUPUSERCODE").ToString() = "N" Then
@@ -730,7 +730,7 @@ VV2:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             Else
                                                 pkstat = "N"
                                             End If
-                                            rRow.Item("PK") = pkstat.ToString()
+                                            rRow.Item("PK") = pkstat
                                             If dtproc.Rows(ir).Item("USC_PICKUPUSERCODE").ToString() = "N" Then
                                                 rRow.Item("PickUpBy") = "Nurse"
                                             ElseIf dtproc.Rows(ir).Item("USC_PICKUPUSERCODE").ToString() = "D" Then
@@ -926,7 +926,7 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             Else
                                                 pkstat = "N"
                                             End If
-                                            rRow.Item("PK") = pkstat.ToString()
+                                            rRow.Item("PK") = pkstat
                                             If dtproc.Rows(ir).Item("USC_PICKUPUSERCODE").ToString() = "N" Then
                                                 rRow.Item("PickUpBy") = "Nurse"
                                             ElseIf dtproc.Rows(ir).Item("USC_PICKUPUSERCODE").ToString() = "D" Then
@@ -1030,7 +1030,7 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             If hfcreditlimiamt.Value = "" Then
                                                 hfcreditlimiamt.Value = "0.00"
                                             End If
-                                            hfcreditlimiamt.Value = (CDec((Convert.ToDecimal(hfcreditlimiamt.Value))) + CDec((Convert.ToDecimal(dtproc.Rows(ir).Item("NetAmt").ToString())))).ToString()
+                                            hfcreditlimiamt.Value = (Convert.ToDecimal(hfcreditlimiamt.Value) + Convert.ToDecimal(dtproc.Rows(ir).Item("NetAmt").ToString())).ToString()
                                         End If
                                     Next
                                     ' When the request comes from op, the doctor fields are left
