@@ -41,8 +41,8 @@ Partial Class BL_Billing
 
             dtPtInfo = _billingBLL.BL_Patientinfo(ptno, ipno, False, Session("HoCode"))
             If dtPtInfo.Rows.Count > 0 Then
-                Dim dtcreditpaysettings As DataTable
-                dtcreditpaysettings = _billingBLL.GetVisitReqFromOpparm()
+                Dim dtOpParam As DataTable
+                dtOpParam = _billingBLL.GetVisitReqFromOpparm()
                 ' A staff link needs both the employee id and the name. The staff customer set
                 ' here takes precedence over the patient's own customer below, because that block
                 ' only runs when hidCustCode is still empty.
@@ -68,8 +68,8 @@ Partial Class BL_Billing
                 lblAdvance.InnerText = FormatNumber(0, decimalCount, TriState.UseDefault, TriState.UseDefault, TriState.False)
                 ' Which address columns are shown depends on opc_newregtype. With no settings row,
                 ' the first two address lines are used.
-                If dtcreditpaysettings.Rows.Count > 0 Then
-                    If dtcreditpaysettings.Rows(0).Item("opc_newregtype").ToString = "C" Then
+                If dtOpParam.Rows.Count > 0 Then
+                    If dtOpParam.Rows(0).Item("opc_newregtype").ToString = "C" Then
                         txtAddress1.Value = dtPtInfo.Rows(0).Item("ptc_loadd1").ToString
                         txtAddress2.Value = dtPtInfo.Rows(0).Item("ptc_loadd2").ToString
                     Else
@@ -225,17 +225,17 @@ Partial Class BL_Billing
                 ' Visit checks run only in OP mode. Codes 3, 4, 5 and 7 raise a message, and any
                 ' other code loads silently.
                 If lblBillMode.InnerText <> "IP" Then
-                    Dim booVis As Integer = OnPatientNumberEntry("")
+                    Dim visitCheck As Integer = OnPatientNumberEntry("")
 
-                    If booVis = 3 Then
+                    If visitCheck = 3 Then
                         ' The doctor's name is encoded so that quotes in it cannot break the
                         ' script string.
                         _genfun.RunScript(Me, "ShowError('Warning','No visit for the doctor " + HttpUtility.JavaScriptStringEncode(txtDoctor.Value) + "');", False)
-                    ElseIf booVis = 4 Then
+                    ElseIf visitCheck = 4 Then
                         _genfun.RunScript(Me, "ShowError('Warning','Already billed for the doctor " + HttpUtility.JavaScriptStringEncode(txtDoctor.Value) + "');", False)
-                    ElseIf booVis = 5 Then
+                    ElseIf visitCheck = 5 Then
                         _genfun.RunScript(Me, "ShowError('Warning','OP final bill prepared/started preparation against doctor " + HttpUtility.JavaScriptStringEncode(txtDoctor.Value) + "');", False)
-                    ElseIf booVis = 7 Then  'confirmation to load visit of previous day
+                    ElseIf visitCheck = 7 Then  'confirmation to load visit of previous day
                         Dim visDate As Date
                         _genfun.ConvertToDate(hidVisitDate.Value, visDate, "dd/MM/yyyy")
                         ' The dialog text and the date passed to ShowVisitConfirmation use
