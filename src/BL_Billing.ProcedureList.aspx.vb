@@ -158,10 +158,10 @@ Partial Class BL_Billing
                     cnt = prlst.Count
                 End If
                 Dim toothno As Integer = 0
-                Dim pkstatus As String = "N"
+                Dim pkCode As String = "N"
                 Dim proc As String = ""
-                Dim pkyn As String = ""
-                Dim secref As String = ""
+                Dim rateEdit As String = ""
+                Dim pcType As String = ""
 
 
                 Dim toointen As Integer = 0
@@ -205,14 +205,14 @@ Partial Class BL_Billing
                             ' False; any other text raises and ends the load in the Catch. A
                             ' package is expanded only for a patient who is not admitted.
                             If pkstrVal And PtAdmstatus = "N" Then
-                                pkstatus = dtproc.Rows(0).Item("PK_CODE").ToString()
-                                Dim pkval As String = dtproc.Rows(0).Item("ProMastSlNo").ToString()
+                                pkCode = dtproc.Rows(0).Item("PK_CODE").ToString()
+                                Dim proMastSlno As String = dtproc.Rows(0).Item("ProMastSlNo").ToString()
 
                                 Dim pac As String = "Y"
                                 If IsNothing(prlst) Then
-                                    Dim pramt As Label = grdproced.Rows(yir).FindControl("lblPackage")
+                                    Dim packageLabel As Label = grdproced.Rows(yir).FindControl("lblPackage")
 
-                                    txtPackage.Value = pramt.Text
+                                    txtPackage.Value = packageLabel.Text
                                 End If
                                 txtPackage.Disabled = True
 
@@ -220,7 +220,7 @@ Partial Class BL_Billing
                                 ' The package's own procedures are loaded through
                                 ' LoadProcedureByPackage. The package amount is taken from the
                                 ' grid label only when no list was supplied.
-                                LoadProcedureByPackage(mhCode, pkstatus, PtAdmstatus, "", pkval, pac)
+                                LoadProcedureByPackage(mhCode, pkCode, PtAdmstatus, "", proMastSlno, pac)
 
                                 ' Once a package is loaded, every control inside tbl1item is
                                 ' disabled on the client and the Hold button is shown.
@@ -246,7 +246,7 @@ Partial Class BL_Billing
                                             ' non-numeric Units value raises and is logged by the
                                             ' Catch.
                                             rqty = Convert.ToDecimal(dtproc.Rows(ir).Item("Units").ToString())
-                                            secref = dtproc.Rows(ir).Item("PCC_TYPE").ToString()
+                                            pcType = dtproc.Rows(ir).Item("PCC_TYPE").ToString()
 
                                             If Rrdt.Rows.Count = 0 Then
 ' Jumping back to VV re-enters this branch even after the table has rows. This branch and the VV1
@@ -283,18 +283,18 @@ VV:                                             Dim rRow As DataRow = Rrdt.NewRo
 
                                                 ' Split rows always carry one unit, while the total
                                                 ' requested quantity is kept in ReqQty.
-                                                If secref = "L" Or secref = "R" Then
+                                                If pcType = "L" Or pcType = "R" Then
                                                     rRow.Item("Units") = "1.000"
                                                 Else
                                                     rRow.Item("Units") = FormatNumber(dtproc.Rows(ir).Item("Units").ToString(), 3, , , )
                                                 End If
 
                                                 If Convert.ToDouble(dtproc.Rows(ir).Item("PRN_DOCREQRATE")) > 0 Then
-                                                    pkyn = "D"
+                                                    rateEdit = "D"
                                                     rRow.Item("Rate") = FormatNumber(dtproc.Rows(ir).Item("PRN_DOCREQRATE").ToString(), decimalCount, , , False)
                                                 Else
                                                     rRow.Item("Rate") = FormatNumber(dtproc.Rows(ir).Item("Rate").ToString(), decimalCount, , , False)
-                                                    pkyn = dtproc.Rows(ir).Item("PDC_RATEDIT").ToString()
+                                                    rateEdit = dtproc.Rows(ir).Item("PDC_RATEDIT").ToString()
                                                 End If
 
                                                 rRow.Item("Disc%") = FormatNumber(dtproc.Rows(ir).Item("Disc").ToString(), decimalCount, , , False)
@@ -382,7 +382,7 @@ VV:                                             Dim rRow As DataRow = Rrdt.NewRo
                                                 rRow.Item("pcc_type") = dtproc.Rows(ir).Item("PCC_TYPE").ToString()
                                                 rRow.Item("PrPkcode") = dtproc.Rows(ir).Item("pk_code").ToString()
                                                 rRow.Item("PrRemark") = dtproc.Rows(ir).Item("REMARKS").ToString()
-                                                rRow.Item("RateEdit") = pkyn
+                                                rRow.Item("RateEdit") = rateEdit
                                                 rRow.Item("ToothNo") = dtproc.Rows(ir).Item("PRC_TOOTHNO").ToString()
                                                 rRow.Item("InsConsult") = dtproc.Rows(ir).Item("PDC_DEDCONS").ToString()
                                                 rRow.Item("ProDoCode") = dtproc.Rows(ir).Item("Do_Code").ToString()
@@ -425,7 +425,7 @@ VV:                                             Dim rRow As DataRow = Rrdt.NewRo
                                                 ' the add below, each with Units 1.000, and then
                                                 ' unitstwo is reset to 0 for the next item. A
                                                 ' quantity of 0 gives one row, and 2.5 gives three.
-                                                If unitstwo < rqty And (secref = "L" Or secref = "R") Then
+                                                If unitstwo < rqty And (pcType = "L" Or pcType = "R") Then
                                                     Rrdt.Rows.Add(rRow)
                                                     Rrdt.AcceptChanges()
                                                     GoTo VV
@@ -466,7 +466,7 @@ VV1:                                            Dim rRow As DataRow = Rrdt.NewRo
                                                 rRow.Item("LabCode") = dtproc.Rows(ir).Item("LabCode").ToString()
 
 
-                                                If secref = "L" Or secref = "R" Then
+                                                If pcType = "L" Or pcType = "R" Then
                                                     rRow.Item("Units") = "1.000"
                                                 Else
                                                     rRow.Item("Units") = FormatNumber(dtproc.Rows(ir).Item("Units").ToString(), 3, , , )
@@ -474,11 +474,11 @@ VV1:                                            Dim rRow As DataRow = Rrdt.NewRo
 
 
                                                 If Convert.ToDouble(dtproc.Rows(ir).Item("PRN_DOCREQRATE")) > 0 Then
-                                                    pkyn = "D"
+                                                    rateEdit = "D"
                                                     rRow.Item("Rate") = FormatNumber(dtproc.Rows(ir).Item("PRN_DOCREQRATE").ToString(), decimalCount, , , False)
                                                 Else
                                                     rRow.Item("Rate") = FormatNumber(dtproc.Rows(ir).Item("Rate").ToString(), decimalCount, , , False)
-                                                    pkyn = dtproc.Rows(ir).Item("PDC_RATEDIT").ToString()
+                                                    rateEdit = dtproc.Rows(ir).Item("PDC_RATEDIT").ToString()
                                                 End If
 
                                                 rRow.Item("Disc%") = FormatNumber(dtproc.Rows(ir).Item("Disc").ToString(), decimalCount, , , False)
@@ -544,7 +544,7 @@ VV1:                                            Dim rRow As DataRow = Rrdt.NewRo
                                                 rRow.Item("pcc_type") = dtproc.Rows(ir).Item("PCC_TYPE").ToString()
                                                 rRow.Item("PrPkcode") = dtproc.Rows(ir).Item("pk_code").ToString()
                                                 rRow.Item("PrRemark") = dtproc.Rows(ir).Item("REMARKS").ToString()
-                                                rRow.Item("RateEdit") = pkyn
+                                                rRow.Item("RateEdit") = rateEdit
                                                 rRow.Item("ToothNo") = dtproc.Rows(ir).Item("PRC_TOOTHNO").ToString()
                                                 rRow.Item("InsConsult") = dtproc.Rows(ir).Item("PDC_DEDCONS").ToString()
                                                 rRow.Item("ProDoCode") = dtproc.Rows(ir).Item("Do_Code").ToString()
@@ -581,7 +581,7 @@ VV1:                                            Dim rRow As DataRow = Rrdt.NewRo
                                                 ' VV1 builds one more copy of the current source
                                                 ' row, and unitstwo returns to 0 only after the last
                                                 ' copy.
-                                                If unitstwo < rqty And (secref = "L" Or secref = "R") Then
+                                                If unitstwo < rqty And (pcType = "L" Or pcType = "R") Then
                                                     Rrdt.Rows.Add(rRow)
                                                     Rrdt.AcceptChanges()
                                                     GoTo VV1
@@ -640,7 +640,7 @@ VV1:                                            Dim rRow As DataRow = Rrdt.NewRo
                                                 rqty = Convert.ToDecimal(dtproc.Rows(ir).Item("Units").ToString())
                                             End If
                                         End If
-                                        secref = dtproc.Rows(ir).Item("PCC_TYPE").ToString()
+                                        pcType = dtproc.Rows(ir).Item("PCC_TYPE").ToString()
 
                                         If Rrdt.Rows.Count = 0 Then
 ' Reached only for the first row of the whole bill, or by jumping back during that item's unit
@@ -669,7 +669,7 @@ VV2:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             rRow.Item("LabCode") = dtproc.Rows(ir).Item("LabCode").ToString()
 
 
-                                            If secref = "L" Or secref = "R" Then
+                                            If pcType = "L" Or pcType = "R" Then
                                                 rRow.Item("Units") = "1.000"
                                             Else
                                                 If IsDBNull((dtproc.Rows(ir).Item("PK_CODE"))) Then
@@ -684,11 +684,11 @@ VV2:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             End If
 
                                             If Convert.ToDouble(dtproc.Rows(ir).Item("PRN_DOCREQRATE")) > 0 Then
-                                                pkyn = "D"
+                                                rateEdit = "D"
                                                 rRow.Item("Rate") = FormatNumber(dtproc.Rows(ir).Item("PRN_DOCREQRATE").ToString(), decimalCount, , , False)
                                             Else
                                                 rRow.Item("Rate") = FormatNumber(dtproc.Rows(ir).Item("Rate").ToString(), decimalCount, , , False)
-                                                pkyn = dtproc.Rows(ir).Item("PDC_RATEDIT").ToString()
+                                                rateEdit = dtproc.Rows(ir).Item("PDC_RATEDIT").ToString()
                                             End If
 
                                             rRow.Item("Disc%") = FormatNumber(dtproc.Rows(ir).Item("Disc").ToString(), decimalCount, , , False)
@@ -754,7 +754,7 @@ VV2:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             rRow.Item("CreditExcludeProc") = ""
                                             rRow.Item("PrPkcode") = dtproc.Rows(ir).Item("pk_code").ToString()
                                             rRow.Item("PrRemark") = dtproc.Rows(ir).Item("REMARKS").ToString()
-                                            rRow.Item("RateEdit") = pkyn
+                                            rRow.Item("RateEdit") = rateEdit
                                             Dim tooflag As Integer = 0
                                             Dim cntcom As Integer = 0
                                             ' Split always returns at least one part, so any
@@ -771,7 +771,7 @@ VV2:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             ' DBNull is mapped to an empty string so the
                                             ' comparison below works on text.
                                             Dim condichk = IIf(IsDBNull(dtproc.Rows(ir).Item("PRC_TOOTHNO")), "", dtproc.Rows(ir).Item("PRC_TOOTHNO"))
-                                            If ((secref = "L" Or secref = "R") And tooflag = 1) And condichk <> "" Then
+                                            If ((pcType = "L" Or pcType = "R") And tooflag = 1) And condichk <> "" Then
                                                 If toothno < cntcom Then
                                                     ' For lab and radiology rows with a tooth list, each
                                                     ' per-unit copy takes the next tooth in order.
@@ -820,7 +820,7 @@ VV2:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             ' Same per-unit split, with one addition: the tooth
                                             ' counter is advanced before each jump, so the next
                                             ' copy takes the next tooth in the list.
-                                            If unitstwo < rqty And (secref = "L" Or secref = "R") Then
+                                            If unitstwo < rqty And (pcType = "L" Or pcType = "R") Then
                                                 Rrdt.Rows.Add(rRow)
                                                 Rrdt.AcceptChanges()
                                                 ' Advanced only when another copy of the same item
@@ -862,7 +862,7 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             rRow.Item("Lab") = dtproc.Rows(ir).Item("Lab").ToString()
                                             rRow.Item("LabCode") = dtproc.Rows(ir).Item("LabCode").ToString()
 
-                                            If secref = "L" Or secref = "R" Then
+                                            If pcType = "L" Or pcType = "R" Then
                                                 rRow.Item("Units") = "1.000"
                                             Else
                                                 If IsDBNull((dtproc.Rows(ir).Item("PK_CODE"))) Then
@@ -877,11 +877,11 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             End If
 
                                             If Convert.ToDouble(dtproc.Rows(ir).Item("PRN_DOCREQRATE")) > 0 Then
-                                                pkyn = "D"
+                                                rateEdit = "D"
                                                 rRow.Item("Rate") = FormatNumber(dtproc.Rows(ir).Item("PRN_DOCREQRATE").ToString(), decimalCount, , , False)
                                             Else
                                                 rRow.Item("Rate") = FormatNumber(dtproc.Rows(ir).Item("Rate").ToString(), decimalCount, , , False)
-                                                pkyn = dtproc.Rows(ir).Item("PDC_RATEDIT").ToString()
+                                                rateEdit = dtproc.Rows(ir).Item("PDC_RATEDIT").ToString()
                                             End If
                                             rRow.Item("Disc%") = FormatNumber(dtproc.Rows(ir).Item("Disc").ToString(), decimalCount, , , False)
                                             rRow.Item("SchemeDisc%") = FormatNumber(dtproc.Rows(ir).Item("Disc").ToString(), decimalCount, , , False)
@@ -950,7 +950,7 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             rRow.Item("CreditExcludeProc") = ""
                                             rRow.Item("PrPkcode") = dtproc.Rows(ir).Item("pk_code").ToString()
                                             rRow.Item("PrRemark") = dtproc.Rows(ir).Item("REMARKS").ToString()
-                                            rRow.Item("RateEdit") = pkyn
+                                            rRow.Item("RateEdit") = rateEdit
                                             rRow.Item("ToothNo") = dtproc.Rows(ir).Item("PRC_TOOTHNO").ToString()
                                             Dim tooflag1 As Integer = 0
                                             Dim cntcom1 As Integer = 0
@@ -965,7 +965,7 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
 
                                             End If
                                             Dim condichk As Object = IIf(IsDBNull(dtproc.Rows(ir).Item("PRC_TOOTHNO")), "", dtproc.Rows(ir).Item("PRC_TOOTHNO"))
-                                            If ((secref = "L" Or secref = "R") And tooflag1 = 1) And condichk <> "" Then
+                                            If ((pcType = "L" Or pcType = "R") And tooflag1 = 1) And condichk <> "" Then
                                                 If toothno < cntcom1 Then
                                                     rRow.Item("ToothNo") = dtproc.Rows(ir).Item("PRC_TOOTHNO").ToString().Split(",")(toothno)
                                                 Else
@@ -1006,7 +1006,7 @@ VV3:                                        Dim rRow As DataRow = Rrdt.NewRow
                                             ' Same per-unit split and tooth advance as at VV2,
                                             ' applied to items built after the table already has
                                             ' rows.
-                                            If unitstwo < rqty And (secref = "L" Or secref = "R") Then
+                                            If unitstwo < rqty And (pcType = "L" Or pcType = "R") Then
                                                 Rrdt.Rows.Add(rRow)
                                                 Rrdt.AcceptChanges()
                                                 toothno = toothno + 1
