@@ -535,10 +535,10 @@ Partial Class BL_Billing
                         If dtRateProc.Rows.Count > 0 Then
                             Proamt = Convert.ToDecimal(dtRateProc.Rows(0).Item("PDN_AMOUNT").ToString)
                             DiscProcamt = Convert.ToDecimal(dtRateProc.Rows(0).Item("PDN_DISCAMOUNT").ToString)
-                            If Convert.ToDecimal(Proamt) > 0 Then
+                            If Proamt > 0 Then
                                 srate = Proamt
                             End If
-                            If Convert.ToDecimal(DiscProcamt) > 0 Then
+                            If DiscProcamt > 0 Then
                                 Discamt = DiscProcamt
                             End If
                         End If
@@ -672,20 +672,20 @@ Partial Class BL_Billing
                     End If
 
                     CessCh = (TaxAmt * CopayShare) / 100
-                    CessCh = Math.Round(CessCh, CInt(decimalCount))
+                    CessCh = Math.Round(CessCh, decimalCount)
                     CessCr = TaxAmt - CessCh
 
 
                     TaxSgstCh = (Taxsalesamt * CopayShare) / 100
-                    TaxSgstCh = Math.Round(TaxSgstCh, CInt(decimalCount))
+                    TaxSgstCh = Math.Round(TaxSgstCh, decimalCount)
                     TaxSgstCr = Taxsalesamt - TaxSgstCh
 
                     TaxCgstCh = (Taxpurchaseamt * CopayShare) / 100
-                    TaxCgstCh = Math.Round(TaxCgstCh, CInt(decimalCount))
+                    TaxCgstCh = Math.Round(TaxCgstCh, decimalCount)
                     TaxCgstCr = Taxpurchaseamt - TaxCgstCh
 
                     TaxChCess = (CessAmt * CopayShare) / 100
-                    TaxChCess = Math.Round(TaxChCess, CInt(decimalCount))
+                    TaxChCess = Math.Round(TaxChCess, decimalCount)
                     TaxCrCess = CessAmt - TaxChCess
                 ElseIf ddlBill.SelectedValue = "C" Then
                     CessCh = TaxAmt
