@@ -162,10 +162,10 @@ Partial Class BL_Billing
                         End If
                     End If
                     If hidMhcGst.Value = "V" Then
-                        taxamt = Math.Round(taxamt, Convert.ToInt32(decimalCount))
-                        cessAmt = Math.Round(cessAmt, Convert.ToInt32(decimalCount))
+                        taxamt = Math.Round(taxamt, decimalCount)
+                        cessAmt = Math.Round(cessAmt, decimalCount)
                     ElseIf hidMhcGst.Value = "Y" Then
-                        taxamt = Math.Round(taxamt, Convert.ToInt32(decimalCount))
+                        taxamt = Math.Round(taxamt, decimalCount)
                         If Math.Round(taxamt * (10 ^ decimalCount)) Mod 2 <> 0 Then
                             taxamt = taxamt + (1 / (10 ^ decimalCount))
                         End If
