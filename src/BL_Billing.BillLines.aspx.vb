@@ -24,7 +24,6 @@ Partial Class BL_Billing
             Dim procMasSlno As String
             Dim prrate As Double
             Dim itemval As Integer
-            Dim OPRadd As DataTable = New DataTable
             Dim StrApproval As String = ""
             Dim ExcludeProc As String = "N"
             Dim BillDate As Date
@@ -69,7 +68,7 @@ Partial Class BL_Billing
             Dim TaxChCess As Decimal
             Dim TaxCrCess As Decimal
             _genfun.ConvertToDate(lblBillDate.InnerText, BillDate, "dd/MM/yyyy")
-            Dim dtCoPayDetails As DataTable = New DataTable
+            Dim dtCoPayDetails As DataTable
             Dim footer As Boolean = False
             Dim OPCopay = ""
 
@@ -173,7 +172,7 @@ Partial Class BL_Billing
                     If CType(item.FindControl("hfRejectedStatus"), HtmlInputHidden).Value = "Y" Then
                         CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked = False
                     Else
-                        Dim dtProcDetails As DataTable = New DataTable
+                        Dim dtProcDetails As DataTable
                         dtProcDetails = billBLL.GetProcedureDetails(ProcedureCode, hfmhcode.Value, hfSchemeCode.Value, If(hdipno.Value = "N" Or hdipno.Value = "", "", hdipno.Value), hfrccode.Value)
                         If ddlBill.SelectedValue <> "C" And ddlBill.SelectedValue <> "M" Or (ddlBill.SelectedValue = "C" And hfSchemeCode.Value <> "") Then
                             If dtProcDetails.Rows.Count > 0 Then
@@ -312,7 +311,7 @@ Partial Class BL_Billing
                     End If
 
                     If Insur = "Y" And (ddlBill.SelectedValue = "R" Or ddlBill.SelectedValue = "O" Or ddlBill.SelectedValue = "I") Then
-                        Dim dtCoPay As DataTable = New DataTable
+                        Dim dtCoPay As DataTable
                         dtCoPay = _billingBLL.GetCoperBasedOnCategory(hfinsslno.Value, ProcedureCode)
                         If dtCoPay.Rows.Count > 0 Then
                             If lblBillMode.InnerText = "IP" Then
@@ -326,7 +325,7 @@ Partial Class BL_Billing
                         End If
 
                         If (ipno = "" Or ipno = "N") And (IP <> "I") Then
-                            Dim dtFromPtInsur As DataTable = New DataTable
+                            Dim dtFromPtInsur As DataTable
                             dtFromPtInsur = _billingBLL.GetCoPayDetailsFromPatInsurance(txtPatientID.Value, CStr(Session("HoCode")), BillDate, hfSchemeCode.Value, hidinsslno.Value, "", hdvisitslno.Value, "op", hfDeadcons.Value)
                             If dtFromPtInsur.Rows.Count > 0 Then
                                 CoperasPerGvn = dtFromPtInsur.Rows(0).Item("COPAYMENTPER").ToString
@@ -334,7 +333,7 @@ Partial Class BL_Billing
                                 hfDeductamt.Value = dtFromPtInsur.Rows(0).Item("OPN_PRODEDUCTAMT").ToString
                             End If
                         Else
-                            Dim dtFromIPInsur As DataTable = New DataTable
+                            Dim dtFromIPInsur As DataTable
                             dtFromIPInsur = _billingBLL.GetCoPayDetailsofIPFromPatInsurance(txtPatientID.Value, CStr(Session("HoCode")), BillDate, hfSchemeCode.Value, hdipno.Value, hfDeadcons.Value)
                             If dtFromIPInsur.Rows.Count > 0 Then
                                 CoperasPerGvn = dtFromIPInsur.Rows(0).Item("COPAYMENTPER").ToString
@@ -367,7 +366,7 @@ Partial Class BL_Billing
                             srate = prrate
                         End If
                     End If
-                    Dim dtPackRate As DataTable = New DataTable
+                    Dim dtPackRate As DataTable
                     Dim prkRate As Decimal = 0.0
 
                     If hidPackage.Value.Trim <> "" Then
@@ -530,7 +529,7 @@ Partial Class BL_Billing
                     If lblBillMode.InnerText = "IP" And (OutSideSurgeon = "" Or OutSideSurgeon = "N") And (hfSchemeCode.Value = "") Then
                         Dim Proamt As Decimal = "0.00"
                         Dim DiscProcamt As Decimal = "0.00"
-                        Dim dtRateProc As DataTable = New DataTable
+                        Dim dtRateProc As DataTable
                         dtRateProc = _billingBLL.GetIPProcRate(hfrccode.Value, ProcedureCode, hfmhcode.Value)
                         If dtRateProc.Rows.Count > 0 Then
                             Proamt = Convert.ToDecimal(dtRateProc.Rows(0).Item("PDN_AMOUNT").ToString)
@@ -549,7 +548,7 @@ Partial Class BL_Billing
 
                         End If
                     End If
-                    Dim dtPackRate As DataTable = New DataTable
+                    Dim dtPackRate As DataTable
                     Dim prkRate As Decimal = 0.0
 
                     If hidPackage.Value.Trim <> "" Then
@@ -598,7 +597,7 @@ Partial Class BL_Billing
             End If
             If ddlBill.SelectedValue = "I" Then
                 Dim objPharmacyBLL As PharmacyBLL = New PharmacyBLL()
-                Dim dtTaxParams As DataTable = New DataTable
+                Dim dtTaxParams As DataTable
                 dtTaxParams = objPharmacyBLL.GetTaxRequiredParameter(hdipno.Value, "")
                 If dtTaxParams.Rows.Count > 0 Then
                     Taxreq = If(IsDBNull(dtTaxParams.Rows(0).Item("Taxreq")), "", dtTaxParams.Rows(0).Item("Taxreq"))
