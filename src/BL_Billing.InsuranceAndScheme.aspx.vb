@@ -15,7 +15,6 @@ Partial Class BL_Billing
 
     Public Sub PaymentModeSetting(Optional ByRef ipop As String = "")
         Try
-            Dim dtPatBill As New DataTable
             If hdfrom.Value = "op" Then
                 If hfOpCredit.Value = "Y" Then
                     ddlBill.SelectedValue = "O"
@@ -182,7 +181,6 @@ Partial Class BL_Billing
 
     <WebMethod()>
     Public Shared Function CheckCashlimit(paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
-        Dim ObjPharmacyBll As New Cylaza.Mediware.CAS.Domain.PharmacyBLL
         Dim dtcashlitm As New Dictionary(Of String, String)
         Dim _genfun As New GenFunction
         Try
@@ -234,7 +232,6 @@ Partial Class BL_Billing
     <WebMethod()>
     Public Shared Function DeleteHoldDetails(holdslno As String, ptno As String) As Dictionary(Of String, String)
         Dim dicRes As New Dictionary(Of String, String)
-        Dim sbrpt As New StringBuilder
         Dim _genfun As New GenFunction
         Dim ObjBilling As New Cylaza.Mediware.CAS.Domain.BillingBLL
         Try
@@ -262,7 +259,7 @@ Partial Class BL_Billing
     Public Shared Function GetCustomerInsurance(paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim reslt As New Dictionary(Of String, String)
         Dim _genfun As New GenFunction
-        Dim dtCus As New DataTable
+        Dim dtCus As DataTable
         Try
             Dim cuCode As String
             cuCode = paramData("custcode")
@@ -297,9 +294,6 @@ Partial Class BL_Billing
 
     Protected Sub btnInsurance_ServerClick(sender As Object, e As EventArgs) Handles btnInsurance.ServerClick
         Try
-            Dim ObjPharmacyBll As New Cylaza.Mediware.CAS.Domain.PharmacyBLL
-            Dim dtinsurance As New DataTable
-            Dim InsuranceListOpen As Boolean = False
             Dim insrt As String = ""
             If txtPatientID.Value = "" And hidCustCode.Value <> "" And ddlBill.SelectedValue = "R" Then
                 If hfActiveCustomer.Value = hidCustCode.Value Then
@@ -328,7 +322,7 @@ Partial Class BL_Billing
 
     Private Sub GetInsurancelist(ptno As String, mhcode As String, Optional flag As Boolean = False, Optional cuCode As String = "", Optional insslno As String = "")
         Dim ObjPharmacyBll As New Cylaza.Mediware.CAS.Domain.PharmacyBLL
-        Dim dtinsurance As New DataTable
+        Dim dtinsurance As DataTable
         Dim InsuranceListOpen As Boolean = False
         dtinsurance = ObjPharmacyBll.GetInsuranceList(ptno, mhcode, hfInNo.Value, insslno, "", "")
         If dtinsurance.Rows.Count > 0 Then
