@@ -42,25 +42,25 @@ Partial Class BL_Billing
             Dim strdisc As String = ""
             Dim Insur As String = "N"
             Dim CoperasPerGvn As String = ""
-            Dim oprcopayper As String = ""
+            Dim SchemeDiscPer As String = ""
             Dim srate As String = ""
             Dim TaxRate As Decimal = 0.0
-            Dim OutSideSurgeon As String = ""
+            Dim SchemeStatus As String = ""
             Dim MHCgst As Decimal
             Dim CessPer As Decimal
             Dim IP As String = ""
             Dim CopayVal As String = ""
             Dim actrate As Double
-            Dim odstr As String = ""
-            Dim odstramt As String = ""
+            Dim DeductMode As String = ""
+            Dim CopayMode As String = ""
             Dim CopayNetAmt As Decimal
             Dim Taxreq As String
             Dim TaxAmt As Decimal
             Dim CessAmt As Decimal
             Dim Taxsalesamt As Decimal
             Dim Taxpurchaseamt As Decimal
-            Dim CessCh As Decimal
-            Dim CessCr As Decimal
+            Dim TaxCh As Decimal
+            Dim TaxCr As Decimal
             Dim TaxSgstCh As Decimal
             Dim TaxSgstCr As Decimal
             Dim TaxCgstCh As Decimal
@@ -130,25 +130,25 @@ Partial Class BL_Billing
                     DiscAuth = CType(item.FindControl("txtDiscAuthority"), HtmlInputText).Value
                     If Convert.ToDouble(Discamt) <> Val(CType(item.FindControl("txtDiscAmount"), HtmlInputText).Attributes("data-prevvalue")) Then
                         strdisc = "A"
-                        odstr = "P"
-                        odstramt = "P"
+                        DeductMode = "P"
+                        CopayMode = "P"
                     ElseIf Convert.ToDouble(DiscPercent) <> Val(CType(item.FindControl("txtDiscPercentage"), HtmlInputText).Attributes("data-prevvalue")) Or rate <> Val(CType(item.FindControl("txtRate"), HtmlInputText).Attributes("data-prevvalue")) Or Val(units) <> Val(CType(item.FindControl("txtUnits"), HtmlInputText).Attributes("data-prevvalue")) Then
                         strdisc = "P"
-                        odstr = "P"
-                        odstramt = "P"
+                        DeductMode = "P"
+                        CopayMode = "P"
                     End If
 
                     If Convert.ToDouble(DedctAmt) <> Val(CType(item.FindControl("txtDeduct"), HtmlInputText).Attributes("data-prevvalue")) Then
-                        odstr = "A"
-                        odstramt = "P"
+                        DeductMode = "A"
+                        CopayMode = "P"
                     ElseIf Convert.ToDouble(dedtper) <> Val(CType(item.FindControl("txtDeductPerc"), HtmlInputText).Attributes("data-prevvalue")) Then
-                        odstr = "P"
-                        odstramt = "P"
+                        DeductMode = "P"
+                        CopayMode = "P"
                     End If
                     If Convert.ToDouble(CoPayper) <> Val(CType(item.FindControl("txtCoPaymentPerc"), HtmlInputText).Attributes("data-prevvalue")) Then
-                        odstramt = "P"
+                        CopayMode = "P"
                     ElseIf Convert.ToDouble(CoPayAmount) <> Val(CType(item.FindControl("txtCopaymentAmount"), HtmlInputText).Attributes("data-prevvalue")) Then
-                        odstramt = "A"
+                        CopayMode = "A"
                     End If
                 End If
 
@@ -239,27 +239,27 @@ Partial Class BL_Billing
                     hfapprovalreqd.Value = CType(item.FindControl("hfProcApprovalreqd"), HtmlInputHidden).Value
                     If Convert.ToDouble(Discamt) <> Val(CType(item.FindControl("lbldiscamt"), HtmlInputText).Attributes("data-prevvalue")) Then
                         strdisc = "A"
-                        odstr = "P"
-                        odstramt = "P"
+                        DeductMode = "P"
+                        CopayMode = "P"
                     ElseIf Convert.ToDouble(DiscPercent) <> Val(CType(item.FindControl("lblDiscPercentage"), HtmlInputText).Attributes("data-prevvalue")) Or rate <> Val(CType(item.FindControl("lblRate"), HtmlInputText).Attributes("data-prevvalue")) Or Val(units) <> Val(CType(item.FindControl("lblunits"), HtmlInputText).Attributes("data-prevvalue")) Then
                         strdisc = "P"
-                        odstr = "P"
-                        odstramt = "P"
+                        DeductMode = "P"
+                        CopayMode = "P"
                     End If
 
                     If Convert.ToDouble(DedctAmt) <> Val(CType(item.FindControl("lblDeduct"), HtmlInputText).Attributes("data-prevvalue")) Then
-                        odstr = "A"
-                        odstramt = "P"
+                        DeductMode = "A"
+                        CopayMode = "P"
                     ElseIf Convert.ToDouble(dedtper) <> Val(CType(item.FindControl("lbldedperc"), HtmlInputText).Attributes("data-prevvalue")) Then
-                        odstr = "P"
-                        odstramt = "P"
+                        DeductMode = "P"
+                        CopayMode = "P"
                     End If
 
 
                     If Convert.ToDouble(CoPayper) <> Val(CType(item.FindControl("lblCopayperc"), HtmlInputText).Attributes("data-prevvalue")) Then
-                        odstramt = "P"
+                        CopayMode = "P"
                     ElseIf Convert.ToDouble(CoPayAmount) <> Val(CType(item.FindControl("lblcopayamt"), HtmlInputText).Attributes("data-prevvalue")) Then
-                        odstramt = "A"
+                        CopayMode = "A"
                     End If
 
 
@@ -279,8 +279,8 @@ Partial Class BL_Billing
 
                     If dtCoPayDetails.Rows.Count > 0 Then
                         If Insur = "Y" Then
-                            oprcopayper = dtCoPayDetails.Rows(0).Item("SCN_DISCOUNTPER").ToString
-                            OutSideSurgeon = dtCoPayDetails.Rows(0).Item("SC_STATUS").ToString
+                            SchemeDiscPer = dtCoPayDetails.Rows(0).Item("SCN_DISCOUNTPER").ToString
+                            SchemeStatus = dtCoPayDetails.Rows(0).Item("SC_STATUS").ToString
                             StrApproval = dtCoPayDetails.Rows(0).Item("SC_APPROVALREQ").ToString
                             hfapprovalreqd.Value = dtCoPayDetails.Rows(0).Item("SC_APPROVALREQ").ToString
                             DiscAuthority = dtCoPayDetails.Rows(0).Item("SCC_DACODE").ToString
@@ -289,8 +289,8 @@ Partial Class BL_Billing
                             DiscAuth = dtCoPayDetails.Rows(0).Item("DAC_DESC").ToString
                             CopayVal = dtCoPayDetails.Rows(0).Item("SCN_COPAYPER").ToString
                         Else
-                            oprcopayper = 0
-                            OutSideSurgeon = "N"
+                            SchemeDiscPer = 0
+                            SchemeStatus = "N"
                             StrApproval = "N"
                             hfapprovalreqd.Value = "N"
                             If Request("PROD") <> "R" Then '' to fetch the details from billtrans
@@ -345,7 +345,7 @@ Partial Class BL_Billing
                             OPCopay = 0 ''added here to make DAReq only for scheme (non zero co-pay happening 
                             CoperasPerGvn = 0
                             CopayVal = 0
-                            oprcopayper = 0
+                            SchemeDiscPer = 0
                         End If
                         If Val(OPCopay) > 0 Then
                             hfcopay.Value = OPCopay
@@ -400,7 +400,7 @@ Partial Class BL_Billing
                     If Not hidPackage.Value.Trim = "" Then
 
                     Else
-                        DiscPercent = Val(oprcopayper)
+                        DiscPercent = Val(SchemeDiscPer)
                     End If
                 End If
                 If CoPayper = 0 Then
@@ -427,19 +427,19 @@ Partial Class BL_Billing
                     Else
                         DedctAmt = 0
                     End If
-                    If (dedtper <> 0 And ItemInsured > 0 And DedctAmt = 0) Or odstr = "P" Then
+                    If (dedtper <> 0 And ItemInsured > 0 And DedctAmt = 0) Or DeductMode = "P" Then
 
                         DedctAmt = FormatNumber(ItemInsured * (dedtper / 100), decimalCount, , , TriState.False)
-                    ElseIf (DedctAmt > 0 And ItemInsured > 0) Or odstr = "A" Then
+                    ElseIf (DedctAmt > 0 And ItemInsured > 0) Or DeductMode = "A" Then
                         If ItemInsured > 0 Then
                             dedtper = ((DedctAmt / ItemInsured) * 100)
                         End If
                     End If
 
-                    If (CoPayper > 0 And CashPatNetAmt > 0 And ItemInsured - DedctAmt > 0 And CoPayAmount = 0) Or odstramt = "P" Then
+                    If (CoPayper > 0 And CashPatNetAmt > 0 And ItemInsured - DedctAmt > 0 And CoPayAmount = 0) Or CopayMode = "P" Then
                         CoPayAmount = FormatNumber((ItemInsured - DedctAmt) * (CoPayper / 100), decimalCount, , , TriState.False)
 
-                    ElseIf (CoPayAmount > 0 And ItemInsured - DedctAmt > 0) Or odstramt = "A" Then
+                    ElseIf (CoPayAmount > 0 And ItemInsured - DedctAmt > 0) Or CopayMode = "A" Then
 
                         If ItemInsured - DedctAmt > 0 Then
                             CoPayper = (CoPayAmount / (ItemInsured - DedctAmt)) * 100
@@ -452,17 +452,17 @@ Partial Class BL_Billing
                     Else
                         DedctAmt = 0
                     End If
-                    If (DedctAmt = 0 And dedtper <> 0 And CashPatNetAmt > 0) Or odstr = "P" Then
+                    If (DedctAmt = 0 And dedtper <> 0 And CashPatNetAmt > 0) Or DeductMode = "P" Then
                         DedctAmt = FormatNumber(CashPatNetAmt * (dedtper / 100), decimalCount, , , TriState.False)
                     ElseIf (CashPatNetAmt > 0) Then
                         dedtper = (DedctAmt / CashPatNetAmt) * 100
                     End If
 
 
-                    If (CoPayper > 0 And CashPatNetAmt > 0 And CashPatNetAmt - DedctAmt > 0 And CoPayAmount = 0) Or odstramt = "P" Then
+                    If (CoPayper > 0 And CashPatNetAmt > 0 And CashPatNetAmt - DedctAmt > 0 And CoPayAmount = 0) Or CopayMode = "P" Then
                         CoPayAmount = FormatNumber((CashPatNetAmt - DedctAmt) * (CoPayper / 100), decimalCount, , , TriState.False)
 
-                    ElseIf (CoPayAmount > 0 And CashPatNetAmt - DedctAmt > 0) Or odstramt = "A" Then
+                    ElseIf (CoPayAmount > 0 And CashPatNetAmt - DedctAmt > 0) Or CopayMode = "A" Then
                         If CashPatNetAmt - DedctAmt > 0 Then
                             CoPayper = (CoPayAmount / (CashPatNetAmt - DedctAmt)) * 100
                         End If
@@ -487,17 +487,17 @@ Partial Class BL_Billing
                     Else
                         DedctAmt = 0
                     End If
-                    If (DedctAmt = 0 And dedtper <> 0 And CashPatNetAmt > 0) Or odstr = "P" Then
+                    If (DedctAmt = 0 And dedtper <> 0 And CashPatNetAmt > 0) Or DeductMode = "P" Then
                         DedctAmt = FormatNumber(CashPatNetAmt * (dedtper / 100), decimalCount, , , TriState.False)
                     ElseIf (CashPatNetAmt > 0) Then
                         dedtper = (DedctAmt / CashPatNetAmt) * 100
                     End If
 
 
-                    If (CoPayper > 0 And CashPatNetAmt > 0 And CashPatNetAmt - DedctAmt > 0 And CoPayAmount = 0) Or odstramt = "P" Then
+                    If (CoPayper > 0 And CashPatNetAmt > 0 And CashPatNetAmt - DedctAmt > 0 And CoPayAmount = 0) Or CopayMode = "P" Then
                         CoPayAmount = FormatNumber((CashPatNetAmt - DedctAmt) * (CoPayper / 100), decimalCount, , , TriState.False)
 
-                    ElseIf (CoPayAmount > 0 And CashPatNetAmt - DedctAmt > 0) Or odstramt = "A" Then
+                    ElseIf (CoPayAmount > 0 And CashPatNetAmt - DedctAmt > 0) Or CopayMode = "A" Then
                         If CashPatNetAmt - DedctAmt > 0 Then
                             CoPayper = (CoPayAmount / (CashPatNetAmt - DedctAmt)) * 100
                         End If
@@ -526,7 +526,7 @@ Partial Class BL_Billing
             Else
 
                 If sFrom <> "R" Then
-                    If lblBillMode.InnerText = "IP" And (OutSideSurgeon = "" Or OutSideSurgeon = "N") And (hfSchemeCode.Value = "") Then
+                    If lblBillMode.InnerText = "IP" And (SchemeStatus = "" Or SchemeStatus = "N") And (hfSchemeCode.Value = "") Then
                         Dim Proamt As Decimal = "0.00"
                         Dim DiscProcamt As Decimal = "0.00"
                         Dim dtRateProc As DataTable
@@ -670,9 +670,9 @@ Partial Class BL_Billing
                         End If
                     End If
 
-                    CessCh = (TaxAmt * CopayShare) / 100
-                    CessCh = Math.Round(CessCh, decimalCount)
-                    CessCr = TaxAmt - CessCh
+                    TaxCh = (TaxAmt * CopayShare) / 100
+                    TaxCh = Math.Round(TaxCh, decimalCount)
+                    TaxCr = TaxAmt - TaxCh
 
 
                     TaxSgstCh = (Taxsalesamt * CopayShare) / 100
@@ -687,8 +687,8 @@ Partial Class BL_Billing
                     TaxChCess = Math.Round(TaxChCess, decimalCount)
                     TaxCrCess = CessAmt - TaxChCess
                 ElseIf ddlBill.SelectedValue = "C" Then
-                    CessCh = TaxAmt
-                    CessCr = FormatNumber(0, , , , TriState.False)
+                    TaxCh = TaxAmt
+                    TaxCr = FormatNumber(0, , , , TriState.False)
                     TaxSgstCh = Taxsalesamt
                     TaxCgstCh = Taxpurchaseamt
                     TaxSgstCr = 0
@@ -696,8 +696,8 @@ Partial Class BL_Billing
                     TaxChCess = FormatNumber(CessAmt, decimalCount, , , TriState.False)
                     TaxCrCess = FormatNumber(0, decimalCount, , , TriState.UseDefault)
                 ElseIf (ddlBill.SelectedValue = "R" Or ddlBill.SelectedValue = "I" Or ddlBill.SelectedValue = "O") And (hidinsslno.Value <> "" Or hfSchemeCode.Value <> "") Then
-                    CessCh = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
-                    CessCr = FormatNumber(0, , , , TriState.False)
+                    TaxCh = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
+                    TaxCr = FormatNumber(0, , , , TriState.False)
 
                     TaxSgstCh = Taxsalesamt
                     TaxCgstCh = Taxpurchaseamt
@@ -707,8 +707,8 @@ Partial Class BL_Billing
                     TaxCrCess = FormatNumber(0, decimalCount, , , TriState.UseDefault)
 
                 ElseIf ddlBill.SelectedValue = "R" Then
-                    CessCh = FormatNumber(0, decimalCount, , , TriState.False)
-                    CessCr = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
+                    TaxCh = FormatNumber(0, decimalCount, , , TriState.False)
+                    TaxCr = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
                     TaxSgstCh = 0
                     TaxCgstCh = 0
                     TaxSgstCr = Taxsalesamt
@@ -717,8 +717,8 @@ Partial Class BL_Billing
                     TaxCrCess = FormatNumber(CessAmt, decimalCount, , , TriState.False)
 
                 Else
-                    CessCh = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
-                    CessCr = FormatNumber(0, , , TriState.False)
+                    TaxCh = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
+                    TaxCr = FormatNumber(0, , , TriState.False)
 
                     TaxSgstCh = Taxsalesamt
                     TaxCgstCh = Taxpurchaseamt
@@ -776,7 +776,7 @@ Partial Class BL_Billing
                 CType(item.FindControl("txtDiscPercentage"), HtmlInputText).Attributes("data-prevvalue") = FormatNumber(DiscPercent.ToString.Trim, 2, , , TriState.False)
                 CType(item.FindControl("hidFootDiscPercentage"), HtmlInputHidden).Value = FormatNumber(DiscPercent.ToString.Trim, 2, , , TriState.False)
                 CType(item.FindControl("hidDiscPercentage"), HtmlInputHidden).Value = FormatNumber(DiscPercent.ToString.Trim, 2, , , TriState.False)
-                CType(item.FindControl("hidFootSchemeDiscper"), HtmlInputHidden).Value = FormatNumber(Val(oprcopayper), 2, , , TriState.False)
+                CType(item.FindControl("hidFootSchemeDiscper"), HtmlInputHidden).Value = FormatNumber(Val(SchemeDiscPer), 2, , , TriState.False)
                 CType(item.FindControl("hidFootDiscAmount"), HtmlInputHidden).Value = FormatNumber(Discamt, decimalCount, , , TriState.False)
                 CType(item.FindControl("hidDiscAmount"), HtmlInputHidden).Value = FormatNumber(Discamt, decimalCount, , , TriState.False)
                 CType(item.FindControl("txtDiscAmount"), HtmlInputText).Value = FormatNumber(Discamt, decimalCount, , , TriState.False)
@@ -840,8 +840,8 @@ Partial Class BL_Billing
                 CType(item.FindControl("hidFootExcludeProc"), HtmlInputHidden).Value = ExcludeProc
                 If hidMhcGst.Value <> "N" Then
                     CType(item.FindControl("txtTaxAmt"), HtmlInputText).Value = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
-                    CType(item.FindControl("hidFootTaxCh"), HtmlInputHidden).Value = FormatNumber(CessCh, decimalCount, , , TriState.False)
-                    CType(item.FindControl("hidFootTaxCr"), HtmlInputHidden).Value = FormatNumber(CessCr, decimalCount, , , TriState.False)
+                    CType(item.FindControl("hidFootTaxCh"), HtmlInputHidden).Value = FormatNumber(TaxCh, decimalCount, , , TriState.False)
+                    CType(item.FindControl("hidFootTaxCr"), HtmlInputHidden).Value = FormatNumber(TaxCr, decimalCount, , , TriState.False)
                     CType(item.FindControl("hidFootTaxSgstCh"), HtmlInputHidden).Value = FormatNumber(TaxSgstCh, decimalCount, , , TriState.False)
                     CType(item.FindControl("hidFootTaxSgstCr"), HtmlInputHidden).Value = FormatNumber(TaxSgstCr, decimalCount, , , TriState.False)
                     CType(item.FindControl("hidFootTaxCgstCh"), HtmlInputHidden).Value = FormatNumber(TaxCgstCh, decimalCount, , , TriState.False)
@@ -854,7 +854,7 @@ Partial Class BL_Billing
 
                 CType(item.FindControl("txtUnits"), HtmlInputText).Focus()
                 ''Changed for Assign Requssition Code............!
-                If (OutSideSurgeon = "Y" Or Insur = "Y") And hfSchemeCode.Value <> "" Then
+                If (SchemeStatus = "Y" Or Insur = "Y") And hfSchemeCode.Value <> "" Then
                     _genfun.RunScript(Me, "$('input.InsFoottxt').removeAttr('disabled');", True)
                     If hfapprovalreqd.Value = "Y" Then
 
@@ -965,16 +965,16 @@ Partial Class BL_Billing
                 CType(item.FindControl("hidExcludeProc"), HtmlInputHidden).Value = ExcludeProc
                 If Insur = "Y" Then
                     CType(item.FindControl("hidInsur"), HtmlInputHidden).Value = "Y"
-                    OutSideSurgeon = "Y"
+                    SchemeStatus = "Y"
                 Else
                     CType(item.FindControl("hidInsur"), HtmlInputHidden).Value = "N"
-                    OutSideSurgeon = "N"
+                    SchemeStatus = "N"
                 End If
                 If hidMhcGst.Value <> "N" Then
                     CType(item.FindControl("lblTaxAmt"), Label).Text = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
                     CType(item.FindControl("hidtaxamt"), HtmlInputHidden).Value = FormatNumber(TaxAmt, decimalCount, , , TriState.False)
-                    CType(item.FindControl("hidChTax"), HtmlInputHidden).Value = FormatNumber(CessCh, decimalCount, , , TriState.False)
-                    CType(item.FindControl("hidCrTax"), HtmlInputHidden).Value = FormatNumber(CessCr, decimalCount, , , TriState.False)
+                    CType(item.FindControl("hidChTax"), HtmlInputHidden).Value = FormatNumber(TaxCh, decimalCount, , , TriState.False)
+                    CType(item.FindControl("hidCrTax"), HtmlInputHidden).Value = FormatNumber(TaxCr, decimalCount, , , TriState.False)
                     CType(item.FindControl("hidSgstCh"), HtmlInputHidden).Value = FormatNumber(TaxSgstCh, decimalCount, , , TriState.False)
                     CType(item.FindControl("hidSgstCr"), HtmlInputHidden).Value = FormatNumber(TaxSgstCr, decimalCount, , , TriState.False)
                     CType(item.FindControl("hidCgstCh"), HtmlInputHidden).Value = FormatNumber(TaxCgstCh, decimalCount, , , TriState.False)
@@ -1022,7 +1022,7 @@ Partial Class BL_Billing
                     CType(item.FindControl("lblDeduct"), HtmlInputText).Attributes.Add("disabled", "disabled")
                     CType(item.FindControl("lblcopayamt"), HtmlInputText).Attributes.Add("disabled", "disabled")
                     CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Attributes.Add("disabled", "true")
-                ElseIf OutSideSurgeon = "Y" And hfSchemeCode.Value <> "" And (ddlBill.SelectedValue = "O" Or ddlBill.SelectedValue = "I" Or ddlBill.SelectedValue = "R" Or ddlBill.SelectedValue = "C") Then
+                ElseIf SchemeStatus = "Y" And hfSchemeCode.Value <> "" And (ddlBill.SelectedValue = "O" Or ddlBill.SelectedValue = "I" Or ddlBill.SelectedValue = "R" Or ddlBill.SelectedValue = "C") Then
                     If CType(item.FindControl("chkInsured"), HtmlInputCheckBox).Checked = True Then
                         If hfapprovalreqd.Value = "Y" Then
                             CType(item.FindControl("hfProcApprovalreqd"), HtmlInputHidden).Value = "Y"
