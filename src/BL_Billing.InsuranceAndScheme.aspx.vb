@@ -181,20 +181,20 @@ Partial Class BL_Billing
 
     <WebMethod()>
     Public Shared Function CheckCashlimit(paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
-        Dim dtcashlitm As New Dictionary(Of String, String)
+        Dim dicRes As New Dictionary(Of String, String)
         Dim _genfun As New GenFunction
         Try
             If Not IsNothing(paramData("cash")) Then
                 Dim msg As String = ""
-                Dim ObjScheme As New Cylaza.Mediware.CAS.Domain.IPAdmissionBLL
-                msg = ObjScheme.CheckCashLimit(paramData("cash"), "B", paramData("ipno"), paramData("hocode"), paramData("prevcash"))
-                dtcashlitm.Add("msg", msg)
+                Dim ObjIPAdmissionBll As New Cylaza.Mediware.CAS.Domain.IPAdmissionBLL
+                msg = ObjIPAdmissionBll.CheckCashLimit(paramData("cash"), "B", paramData("ipno"), paramData("hocode"), paramData("prevcash"))
+                dicRes.Add("msg", msg)
             End If
-            Return dtcashlitm
+            Return dicRes
         Catch ex As Exception
-            dtcashlitm.Add("msg", "")
+            dicRes.Add("msg", "")
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
-            Return dtcashlitm
+            Return dicRes
         End Try
     End Function
 
