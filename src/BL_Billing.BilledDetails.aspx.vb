@@ -12,16 +12,13 @@ Partial Public Class BL_Billing
 
         Try
 
-            Dim dtbilleddetails As New DataTable
-            Dim dtbilldetl As New DataTable
+            Dim dtbilleddetails As DataTable
             Dim blBilling As New Cylaza.Mediware.CAS.Domain.BillingBLL
             Dim finalTable As New DataTable
             Dim dr As DataRow
             Dim Copay As Decimal = 0
             Dim Decuct As Decimal
             Dim strpk As String
-            Dim approval As String = ""
-            Dim wardchrgee As String = ""
             Dim consolidated As Boolean = False
             Dim excludecreditprocedure As String = "N"
             Dim pat_claim As String
@@ -118,7 +115,7 @@ Partial Public Class BL_Billing
                 For i As Integer = 0 To dtbilleddetails.Rows.Count - 1
                     excludecreditprocedure = "N"
                     If hfinsslno.Value <> "" Then
-                        Dim dtCopayBasedOnCategory As New DataTable
+                        Dim dtCopayBasedOnCategory As DataTable
                         dtCopayBasedOnCategory = blBilling.GetCoperBasedOnCategory(hfinsslno.Value, dtbilleddetails.Rows(i)("ProcedureCode").ToString())
                         If dtCopayBasedOnCategory.Rows.Count > 0 Then
                             ' lblBillMode is set from BMC_IPOP only after this loop. So the IP/OP
@@ -658,9 +655,7 @@ Partial Public Class BL_Billing
                 hfIsCancelled.Value = bmccancel
 
                 Dim bill As New Cylaza.Mediware.CAS.Domain.BillingBLL
-                Dim usercode As String
-                usercode = dtbilleddetails.Rows(0).Item("US_CODE").ToString()
-                hfDayClose.Value = bill.GetOPDayclose(Me.hdbmcslno.Value, counterCode, oucode, usercode, billDate, "B")
+                hfDayClose.Value = bill.GetOPDayclose(Me.hdbmcslno.Value, counterCode, oucode, dtbilleddetails.Rows(0).Item("US_CODE").ToString(), billDate, "B")
 
                 ' This runs after GetOPDayclose so it can clear that result. IP credit bills
                 ' opened from the discharge bill and OP credit bills opened from op are not held
@@ -711,7 +706,7 @@ Partial Public Class BL_Billing
                         _genfun.RunScript(Me, "$('#tbl1item * ').attr('disabled', 'disabled');", True)
                         _genfun.RunScript(Me, "disablecontrols();", True)
                     ElseIf hdipno.Value <> "" Then
-                        Dim Dtdischarge As New DataTable
+                        Dim Dtdischarge As DataTable
                         Dtdischarge = bill.CheckDischargeStatus(hdipno.Value)
 
 
