@@ -208,7 +208,7 @@ Partial Public Class BL_Billing
 
                         ' Set to "Y" when the item has a package code.
                         strpk = If(dtbilleddetails.Rows(i)("Pkcode").ToString() <> "", "Y", "N")
-                        dr("PK") = strpk.ToString()
+                        dr("PK") = strpk
                         dr("DiscountCategory") = dtbilleddetails.Rows(i)("DiscountCategory").ToString()
                         dr("DiscountCategoryCode") = dtbilleddetails.Rows(i)("DiscountCategoryCode").ToString()
                         dr("ApprovalCode") = IIf(IsDBNull(dtbilleddetails.Rows(i)("INS_APPROVALCODE")), String.Empty, dtbilleddetails.Rows(i)("INS_APPROVALCODE"))
@@ -329,7 +329,7 @@ Partial Public Class BL_Billing
                         End If
 
                         strpk = If(dtbilleddetails.Rows(i)("Pkcode").ToString() <> "", "Y", "N")
-                        dr("PK") = strpk.ToString()
+                        dr("PK") = strpk
                         dr("DiscountCategory") = dtbilleddetails.Rows(i)("DiscountCategory").ToString()
                         dr("DiscountCategoryCode") = dtbilleddetails.Rows(i)("DiscountCategoryCode").ToString()
                         dr("ApprovalCode") = IIf(IsDBNull(dtbilleddetails.Rows(i)("INS_APPROVALCODE")), "", dtbilleddetails.Rows(i)("INS_APPROVALCODE"))
@@ -473,14 +473,14 @@ Partial Public Class BL_Billing
                 lblBillDate.InnerText = dtbilleddetails.Rows(0).Item("BMD_DATE").ToString
                 hdnBillDate.Value = dtbilleddetails.Rows(0).Item("BMD_DATEI").ToString
 
-                lblGross.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("BMN_GROAMT").ToString(), String), decimalCount, , , TriState.False)
-                lblNet.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("BMN_NETAMT").ToString(), String), decimalCount, , , TriState.False)
-                lblPatientPay.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("RPN_PTPAYABLE").ToString(), String), decimalCount, , , TriState.False)
+                lblGross.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_GROAMT").ToString(), decimalCount, , , TriState.False)
+                lblNet.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_NETAMT").ToString(), decimalCount, , , TriState.False)
+                lblPatientPay.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("RPN_PTPAYABLE").ToString(), decimalCount, , , TriState.False)
 
-                hidOrgPtpay.Value = FormatNumber(CType(dtbilleddetails.Rows(0).Item("RPN_PTPAYABLE").ToString(), String), decimalCount, , , TriState.False)
+                hidOrgPtpay.Value = FormatNumber(dtbilleddetails.Rows(0).Item("RPN_PTPAYABLE").ToString(), decimalCount, , , TriState.False)
 
-                lblNetAmt.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("BMN_NETAMT").ToString(), String), decimalCount, , , TriState.False)
-                lblPatientPayable.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("RPN_PTPAYABLE").ToString(), String), decimalCount, , , TriState.False)
+                lblNetAmt.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_NETAMT").ToString(), decimalCount, , , TriState.False)
+                lblPatientPayable.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("RPN_PTPAYABLE").ToString(), decimalCount, , , TriState.False)
                 lblTax.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("Bmn_Tottax").ToString, decimalCount, , , TriState.False)
                 ' The tax total includes cess. The final amount is net plus tax plus cess, e.g.
                 ' 1000 + 180 + 10 = 1190.
@@ -488,13 +488,13 @@ Partial Public Class BL_Billing
 
                 lblFinalAmount.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_NETAMT") + dtbilleddetails.Rows(0).Item("Bmn_Tottax") + dtbilleddetails.Rows(0).Item("Bmn_Totcess"), decimalCount, , , TriState.False)
                 lblFinalAmt.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_NETAMT") + dtbilleddetails.Rows(0).Item("Bmn_Tottax") + dtbilleddetails.Rows(0).Item("Bmn_Totcess"), decimalCount, , , TriState.False)
-                lblCess.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("Bmn_Totcess").ToString(), String), decimalCount, , , TriState.False)
+                lblCess.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("Bmn_Totcess").ToString(), decimalCount, , , TriState.False)
                 ' An empty credit shows zero in all three credit fields.
                 If dtbilleddetails.Rows(0).Item("BMN_CREDIT").ToString() <> "" Then
-                    lblCreditAmt.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("BMN_CREDIT").ToString(), String), decimalCount, , , TriState.False)
+                    lblCreditAmt.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_CREDIT").ToString(), decimalCount, , , TriState.False)
 
-                    hidPrevCredit.Value = FormatNumber(CType(dtbilleddetails.Rows(0).Item("BMN_CREDIT").ToString(), String), decimalCount, , , TriState.False)
-                    lblCreditAmount.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("BMN_CREDIT").ToString(), String), decimalCount, , , TriState.False)
+                    hidPrevCredit.Value = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_CREDIT").ToString(), decimalCount, , , TriState.False)
+                    lblCreditAmount.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_CREDIT").ToString(), decimalCount, , , TriState.False)
 
                 Else
                     lblCreditAmt.InnerText = FormatNumber(0, decimalCount, , , TriState.False)
@@ -575,12 +575,12 @@ Partial Public Class BL_Billing
                     End If
                 End If
 
-                lblDiscount.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("BMN_DISAMT").ToString(), String), decimalCount, , , TriState.False)
-                lblAdvance.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("BMN_ADVAMOUNT").ToString(), String), decimalCount, , , TriState.False)
+                lblDiscount.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_DISAMT").ToString(), decimalCount, , , TriState.False)
+                lblAdvance.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_ADVAMOUNT").ToString(), decimalCount, , , TriState.False)
                 hidadvance.Value = dtbilleddetails.Rows(0).Item("BMN_ADVAMOUNT").ToString()
                 ' Val gives 0 for an empty advance.
                 hidOrgAdvance.Value = Val(hidadvance.Value)
-                lblNonInsured.InnerText = FormatNumber(CType(dtbilleddetails.Rows(0).Item("noninsuredAmt").ToString(), String), decimalCount, , , TriState.False)
+                lblNonInsured.InnerText = FormatNumber(dtbilleddetails.Rows(0).Item("noninsuredAmt").ToString(), decimalCount, , , TriState.False)
 
                 hfbmncash.Value = FormatNumber(dtbilleddetails.Rows(0).Item("BMN_CASH").ToString, decimalCount, , , TriState.False)
 
