@@ -246,13 +246,13 @@ Partial Public Class BL_Billing
                         dr("TaxCode") = dtbilleddetails.Rows(i)("TaxCode").ToString()
                         dr("TaxSalePer") = dtbilleddetails.Rows(i)("Taxsaleper").ToString()
                         dr("TaxAmt") = FormatNumber(dtbilleddetails.Rows(i)("Taxamt").ToString(), decimalCount, , , TriState.False)
-                        Dim Displayrate As Decimal = Val(dtbilleddetails.Rows(i)("Taxsaleper").ToString)
-                        Dim taxamt As Decimal = Val(dtbilleddetails.Rows(i)("Bdn_Taxsplitper").ToString)
+                        Dim taxSalePer As Decimal = Val(dtbilleddetails.Rows(i)("Taxsaleper").ToString)
+                        Dim taxSplitPer As Decimal = Val(dtbilleddetails.Rows(i)("Bdn_Taxsplitper").ToString)
                         ' This is the first split's share of the total tax rate, in percent: a
                         ' sale rate of 18 with a split rate of 9 gives 50. A zero or negative sale
                         ' rate stores 0 instead of dividing. An empty value counts as 0.
-                        If Displayrate > 0 Then
-                            dr("Sgstper") = (taxamt / Displayrate) * 100
+                        If taxSalePer > 0 Then
+                            dr("Sgstper") = (taxSplitPer / taxSalePer) * 100
                         Else
                             dr("Sgstper") = 0
                         End If
@@ -359,12 +359,12 @@ Partial Public Class BL_Billing
                         dr("CreditExcludeProc") = excludecreditprocedure
                         dr("Tax") = dtbilleddetails.Rows(i)("Tax").ToString()
                         dr("TaxCode") = dtbilleddetails.Rows(i)("TaxCode").ToString()
-                        Dim Displayrate As Decimal = Val(dtbilleddetails.Rows(i)("Taxsaleper").ToString)
+                        Dim taxSalePer As Decimal = Val(dtbilleddetails.Rows(i)("Taxsaleper").ToString)
                         dr("TaxSalePer") = dtbilleddetails.Rows(i)("Taxsaleper").ToString()
                         dr("TaxAmt") = FormatNumber(dtbilleddetails.Rows(i)("Taxamt").ToString(), decimalCount, , , TriState.False)
-                        Dim taxamt As Decimal = Val(dtbilleddetails.Rows(i)("Bdn_Taxsplitper").ToString)
-                        If Displayrate > 0 Then
-                            dr("Sgstper") = (taxamt / Displayrate) * 100
+                        Dim taxSplitPer As Decimal = Val(dtbilleddetails.Rows(i)("Bdn_Taxsplitper").ToString)
+                        If taxSalePer > 0 Then
+                            dr("Sgstper") = (taxSplitPer / taxSalePer) * 100
                         Else
                             dr("Sgstper") = 0
                         End If
