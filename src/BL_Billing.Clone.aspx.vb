@@ -17,14 +17,12 @@ Partial Public Class BL_Billing
     ''' </summary>
     Private Sub LoadBillForClone(ByVal bmcslno As String)
         Try
-            Dim DTbilldtdetails As New DataTable
-            Dim dtbill, dt As New DataTable
+            Dim DTbilldtdetails As DataTable
+            Dim dt As New DataTable
             Dim DrBill As DataRow
             Dim PkValid As String
             Dim totdeduct As Decimal
             Dim totcopayamt As Decimal
-            Dim OpcSlno As String = ""
-            Dim pharmacySale As String = ""
             Dim taxable As Boolean = False
             Dim admitstatus As String = ""
             Dim excllim As String = "N"
@@ -113,7 +111,7 @@ Partial Public Class BL_Billing
                     ' this loop, so this lookup uses the source bill's own insurance.
                     excllim = "N"
                     If (DTbilldtdetails.Rows(0).Item("ins_slno").ToString <> "") Then
-                        Dim _DTcoperbasedoncategory As New DataTable
+                        Dim _DTcoperbasedoncategory As DataTable
                         _DTcoperbasedoncategory = bl_billing.GetCoperBasedOnCategory(DTbilldtdetails.Rows(0).Item("ins_slno").ToString, DTbilldtdetails.Rows(rowct).Item("ProcedureCode").ToString)
                         If (_DTcoperbasedoncategory.Rows.Count > 0) Then
                             ' lblBillMode is set to IP or OP only after the loop. This branch
@@ -473,7 +471,7 @@ Partial Public Class BL_Billing
                 If DTbilldtdetails.Rows(0).Item("BMC_IPOP").ToString = "I" Then
                     ' An IP bill stays IP only when the discharge check returns no row or a blank
                     ' Ipc_Status. Any status switches the form to OP with no bed shown.
-                    Dim billfndtls As New DataTable
+                    Dim billfndtls As DataTable
                     billfndtls = bl_billing.CheckDischargeStatus(DTbilldtdetails.Rows(0).Item("IP_NO").ToString)
                     If (billfndtls.Rows.Count > 0) Then
                         admitstatus = billfndtls.Rows(0).Item("Ipc_Status").ToString()
@@ -529,7 +527,7 @@ Partial Public Class BL_Billing
                         ddlBill.Enabled = True
                     End If
                 ElseIf (DTbilldtdetails.Rows(0).Item("BMC_CACR").ToString.Trim = "I") Then
-                    Dim billfndtls As New DataTable
+                    Dim billfndtls As DataTable
                     ' The discharge status is read again for IP credit, so admitstatus can also be
                     ' set from here for OP-mode bills.
                     billfndtls = bl_billing.CheckDischargeStatus(DTbilldtdetails.Rows(0).Item("IP_NO").ToString)
