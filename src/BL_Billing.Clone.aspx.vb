@@ -211,7 +211,7 @@ Partial Public Class BL_Billing
                         Else
                             PkValid = "N"
                         End If
-                        DrBill.Item("PK") = PkValid.ToString
+                        DrBill.Item("PK") = PkValid
                         DrBill.Item("DiscountCategory") = DTbilldtdetails.Rows(rowct).Item("DiscountCategory").ToString
                         DrBill.Item("DiscountCategoryCode") = DTbilldtdetails.Rows(rowct).Item("DiscountCategoryCode").ToString
                         DrBill.Item("ApprovalCode") = IIf(IsDBNull(DTbilldtdetails.Rows(rowct).Item("INS_APPROVALCODE")) = True, String.Empty, DTbilldtdetails.Rows(rowct).Item("INS_APPROVALCODE"))
@@ -344,7 +344,7 @@ Partial Public Class BL_Billing
                         Else
                             PkValid = "N"
                         End If
-                        DrBill.Item("PK") = PkValid.ToString
+                        DrBill.Item("PK") = PkValid
                         DrBill.Item("DiscountCategory") = DTbilldtdetails.Rows(rowct).Item("DiscountCategory").ToString
                         DrBill.Item("DiscountCategoryCode") = DTbilldtdetails.Rows(rowct).Item("DiscountCategoryCode").ToString
                         DrBill.Item("ApprovalCode") = IIf(IsDBNull(DTbilldtdetails.Rows(rowct).Item("INS_APPROVALCODE")) = True, "", DTbilldtdetails.Rows(rowct).Item("INS_APPROVALCODE"))
