@@ -574,13 +574,13 @@ Partial Public Class BL_Billing
                         _genfun.RunScript(Me, "ShowError('Warning','OP final bill prepared/started preparation against doctor " & HttpUtility.JavaScriptStringEncode(txtDoctor.Value) & "');", False)
 
                     ElseIf (result = 7) Then
-                        Dim txtDate As DateTime
+                        Dim visitDate As DateTime
                         ' The visit date is parsed as dd/MM/yyyy. The prompt offers the visit from
                         ' one day earlier.
-                        _genfun.ConvertToDate(hidVisitDate.Value, txtDate, "dd/MM/yyyy")
+                        _genfun.ConvertToDate(hidVisitDate.Value, visitDate, "dd/MM/yyyy")
 
-                        _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " & txtDate.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & ", Do you want to continue with the visit on " & txtDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
-                        _genfun.RunScript(Me, "ShowVisitConfirmation('" & txtDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
+                        _genfun.RunScript(Me, "$('#divConfVisit').text('No open visit found on " & visitDate.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & ", Do you want to continue with the visit on " & visitDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
+                        _genfun.RunScript(Me, "ShowVisitConfirmation('" & visitDate.AddDays(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "');", False)
 
 
                     End If
