@@ -12,77 +12,62 @@ Partial Public Class billing_billing_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control304() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidtaxamt"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control305() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootTaxCh"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control306() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootTaxCr"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control307() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootTaxSgstCh"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control308() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootTaxSgstCr"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control309() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootTaxCgstCh"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control310() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootTaxCgstCr"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control302() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim ctrl As New HtmlTableCell("td")
         ctrl.ID = "Td4"
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 4%;")
@@ -115,8 +100,7 @@ Partial Public Class billing_billing_aspx
         parser.AddParsedSubObject(hidden7)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control302
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control302(ByVal sender As Object, ByVal e As EventArgs)
@@ -128,7 +112,6 @@ Partial Public Class billing_billing_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control312() As HtmlInputText
-        Dim result As HtmlInputText
         Dim ctrl As New HtmlInputText()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
         ctrl.ID = "txtCessAmt"
@@ -139,43 +122,35 @@ Partial Public Class billing_billing_aspx
         CType(ctrl, IAttributeAccessor).SetAttribute("readonly", "")
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 80%; text-align: right;")
         CType(ctrl, IAttributeAccessor).SetAttribute("autocomplete", "off")
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control313() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootCessAmt"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control314() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootCessCh"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control315() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootCessCr"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control311() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim ctrl As New HtmlTableCell("td")
         ctrl.ID = "Td5"
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 4%;")
@@ -196,8 +171,7 @@ Partial Public Class billing_billing_aspx
         parser.AddParsedSubObject(hidden3)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control311
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control311(ByVal sender As Object, ByVal e As EventArgs)
@@ -209,38 +183,31 @@ Partial Public Class billing_billing_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control317() As HtmlInputCheckBox
-        Dim result As HtmlInputCheckBox
         Dim ctrl As New HtmlInputCheckBox()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "checkbox")
         ctrl.ID = "chkInsured"
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "chkInsured")
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control318() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootInsured"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control319() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidInsured"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control316() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim ctrl As New HtmlTableCell("td")
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "text-align: center; width: 4%;")
         Dim checkInput As HtmlInputCheckBox
@@ -256,45 +223,37 @@ Partial Public Class billing_billing_aspx
         hidden2 = __BuildControl__control319()
         parser.AddParsedSubObject(hidden2)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control321() As CheckBox
-        Dim result As CheckBox
         Dim ctrl As New CheckBox()
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "chkpk"
         ctrl.Enabled = False
         ctrl.Visible = False
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control322() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootpk"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control323() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidpk"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control320() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim ctrl As New HtmlTableCell("td")
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "text-align: center; width: 2%;")
         Dim checkBox As CheckBox
@@ -310,13 +269,11 @@ Partial Public Class billing_billing_aspx
         hidden2 = __BuildControl__control323()
         parser.AddParsedSubObject(hidden2)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control325() As HtmlInputText
-        Dim result As HtmlInputText
         Dim ctrl As New HtmlInputText()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
         ctrl.ID = "txtDiscAuthority"
@@ -324,53 +281,43 @@ Partial Public Class billing_billing_aspx
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "input_allocate4")
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 85%;")
         CType(ctrl, IAttributeAccessor).SetAttribute("autocomplete", "off")
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control326() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidtxtFootDiscAuthority"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control327() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootDiscAuthority"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control328() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidDiscAuthorityCode"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control329() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootDiscAuthorityCode"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control324() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim ctrl As New HtmlTableCell("td")
         ctrl.ID = "ftdsuthority"
         Dim textInput As HtmlInputText
@@ -393,8 +340,7 @@ Partial Public Class billing_billing_aspx
         parser.AddParsedSubObject(hidden4)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control324
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control324(ByVal sender As Object, ByVal e As EventArgs)
@@ -406,7 +352,6 @@ Partial Public Class billing_billing_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control331() As HtmlInputText
-        Dim result As HtmlInputText
         Dim ctrl As New HtmlInputText()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
         ctrl.ID = "txtDiscountCategory"
@@ -414,43 +359,35 @@ Partial Public Class billing_billing_aspx
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "input_allocate4")
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 84%;")
         CType(ctrl, IAttributeAccessor).SetAttribute("autocomplete", "off")
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control332() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidtxtFoocrmtDiscountCategory"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control333() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidFootDiscountCategoryCode"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control334() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim ctrl As New HtmlInputHidden()
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
         ctrl.ID = "hidDiscountCategoryCode"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control330() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim ctrl As New HtmlTableCell("td")
         ctrl.ID = "ftdcategory"
         Dim textInput As HtmlInputText
@@ -470,8 +407,7 @@ Partial Public Class billing_billing_aspx
         parser.AddParsedSubObject(hidden3)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control330
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control330(ByVal sender As Object, ByVal e As EventArgs)
@@ -483,13 +419,11 @@ Partial Public Class billing_billing_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control336() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As New DataBoundLiteralControl(2, 1)
         ctrl.SetStaticString(0, vbCrLf & vbCrLf & "                                                <span style=""")
         ctrl.SetStaticString(1, """>" & vbCrLf & "                                                    ")
         AddHandler ctrl.DataBinding, AddressOf Me.__DataBind__control336
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control336(ByVal sender As Object, ByVal e As EventArgs)
@@ -501,47 +435,39 @@ Partial Public Class billing_billing_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control339() As ListItem
-        Dim result As ListItem
         Dim item As New ListItem()
         item.Selected = True
         item.Value = ""
         item.Text = ""
         item.Text = "--Select--"
-        result = item
-        Return result
+        Return item
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control340() As ListItem
-        Dim result As ListItem
         Dim item As New ListItem()
         item.Selected = False
         item.Value = "N"
         item.Text = "Nurse"
-        result = item
-        Return result
+        Return item
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control341() As ListItem
-        Dim result As ListItem
         Dim item As New ListItem()
         item.Selected = False
         item.Value = "D"
         item.Text = "Doctor"
-        result = item
-        Return result
+        Return item
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control342() As ListItem
-        Dim result As ListItem
         Dim item As New ListItem()
         item.Selected = False
         item.Value = "L"
         item.Text = "Lab Technician"
-        result = item
-        Return result
+        Return item
     End Function
 End Class
 End Namespace
