@@ -28,7 +28,6 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control470() As BoundField
-        Dim result As BoundField
         Dim field As BoundField = New BoundField()
         field.DataField = "OUC_DESC"
         field.HeaderText = "Request From"
@@ -36,8 +35,7 @@ Partial Public Class billing_billing_aspx
         field.ItemStyle.HorizontalAlign = HorizontalAlign.Left
         __BuildControl__control471(field.HeaderStyle)
         __BuildControl__control472(field.ItemStyle)
-        result = field
-        Return result
+        Return field
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -60,7 +58,6 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control473() As BoundField
-        Dim result As BoundField
         Dim field As BoundField = New BoundField()
         field.DataField = "PRD_ORDERED_DATE"
         field.HeaderText = "Ordered date"
@@ -69,20 +66,17 @@ Partial Public Class billing_billing_aspx
         field.DataFormatString = "{0:dd/MM/yyyy hh:mm:ss tt}"
         __BuildControl__control474(field.HeaderStyle)
         __BuildControl__control475(field.ItemStyle)
-        result = field
-        Return result
+        Return field
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control478() As Label
-        Dim result As Label
         Dim packageLabel As Label = New Label()
         packageLabel.TemplateControl = Me
         packageLabel.ApplyStyleSheetSkin(Me)
         packageLabel.ID = "lblPackage"
         AddHandler packageLabel.DataBinding, AddressOf __DataBinding__control478
-        result = packageLabel
-        Return result
+        Return packageLabel
     End Function
 
     Public Sub __DataBinding__control478(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -94,14 +88,12 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control479() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim hidden As HtmlInputHidden = New HtmlInputHidden()
         hidden.TemplateControl = Me
         CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
         hidden.ID = "hfPkCode"
         AddHandler hidden.DataBinding, AddressOf __DataBinding__control479
-        result = hidden
-        Return result
+        Return hidden
     End Function
 
     Public Sub __DataBinding__control479(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -146,36 +138,30 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control476() As TemplateField
-        Dim result As TemplateField
         Dim field As TemplateField = New TemplateField()
         field.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control477), Nothing)
         field.HeaderText = "Package"
         __BuildControl__control480(field.HeaderStyle)
         __BuildControl__control481(field.ItemStyle)
-        result = field
-        Return result
+        Return field
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control484() As CheckBox
-        Dim result As CheckBox
         Dim check As CheckBox = New CheckBox()
         check.TemplateControl = Me
         check.ApplyStyleSheetSkin(Me)
         check.ID = "chkcheck"
-        result = check
-        Return result
+        Return check
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control485() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim hidden As HtmlInputHidden = New HtmlInputHidden()
         hidden.TemplateControl = Me
         CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
         hidden.ID = "hidSingle"
-        result = hidden
-        Return result
+        Return hidden
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -194,13 +180,11 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control487() As CheckBox
-        Dim result As CheckBox
         Dim check As CheckBox = New CheckBox()
         check.TemplateControl = Me
         check.ApplyStyleSheetSkin(Me)
         check.ID = "chkAllRequest"
-        result = check
-        Return result
+        Return check
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -233,14 +217,12 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control482() As TemplateField
-        Dim result As TemplateField
         Dim field As TemplateField = New TemplateField()
         field.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control483), Nothing)
         field.HeaderTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control486))
         __BuildControl__control488(field.HeaderStyle)
         __BuildControl__control489(field.ItemStyle)
-        result = field
-        Return result
+        Return field
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -272,7 +254,6 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControlgrdproced() As GridView
-        Dim result As GridView
         Dim grid As GridView = New GridView()
         grdproced = grid
         grid.TemplateControl = Me
@@ -289,21 +270,18 @@ Partial Public Class billing_billing_aspx
         __BuildControl__control438(grid.PagerSettings)
         __BuildControl__control439(grid.PagerStyle)
         __BuildControl__control440(grid.Columns)
-        result = grid
-        Return result
+        Return grid
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControlbtSelect() As HtmlInputButton
-        Dim result As HtmlInputButton
         Dim button As HtmlInputButton = New HtmlInputButton()
         btSelect = button
         button.TemplateControl = Me
         CType(button, IAttributeAccessor).SetAttribute("type", "button")
         button.ID = "btSelect"
         CType(button, IAttributeAccessor).SetAttribute("style", "display:none")
-        result = button
-        Return result
+        Return button
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -326,22 +304,18 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control491() As AsyncPostBackTrigger
-        Dim result As AsyncPostBackTrigger
         Dim trigger As AsyncPostBackTrigger = New AsyncPostBackTrigger()
         trigger.ControlID = "btSelect"
         trigger.EventName = "ServerClick"
-        result = trigger
-        Return result
+        Return trigger
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control492() As AsyncPostBackTrigger
-        Dim result As AsyncPostBackTrigger
         Dim trigger As AsyncPostBackTrigger = New AsyncPostBackTrigger()
         trigger.ControlID = "btSave"
         trigger.EventName = "Click"
-        result = trigger
-        Return result
+        Return trigger
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -354,14 +328,12 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControlUpdatePanel2() As UpdatePanel
-        Dim result As UpdatePanel
         Dim panel As UpdatePanel = New UpdatePanel()
         UpdatePanel2 = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control437))
         panel.ID = "UpdatePanel2"
         __BuildControl__control490(panel.Triggers)
-        result = panel
-        Return result
+        Return panel
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -372,15 +344,13 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control496() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim literal As DataBoundLiteralControl = New DataBoundLiteralControl(3, 2)
         literal.TemplateControl = Me
         literal.SetStaticString(0, vbCrLf & "                                <body>" & vbCrLf & "                                    <tr>" & vbCrLf & "                                        <td style=""width: 1%;"">" & vbCrLf & "                                            ")
         literal.SetStaticString(1, vbCrLf & "                                        </td>" & vbCrLf & "                                        <td style=""width: 25%;"">" & vbCrLf & "                                            ")
         literal.SetStaticString(2, vbCrLf & "                                            ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control496
-        result = literal
-        Return result
+        Return literal
     End Function
 
     Public Sub __DataBind__control496(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -393,14 +363,12 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control497() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim hidden As HtmlInputHidden = New HtmlInputHidden()
         hidden.TemplateControl = Me
         CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
         hidden.ID = "hdnptno"
         AddHandler hidden.DataBinding, AddressOf __DataBinding__control497
-        result = hidden
-        Return result
+        Return hidden
     End Function
 
     Public Sub __DataBinding__control497(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -412,7 +380,6 @@ Partial Public Class billing_billing_aspx
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Private Function __BuildControl__control498() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim literal As DataBoundLiteralControl = New DataBoundLiteralControl(6, 5)
         literal.TemplateControl = Me
         literal.SetStaticString(0, vbCrLf & "                                        </td>" & vbCrLf & "                                        <td style=""width: 5%;"">" & vbCrLf & "                                            ")
@@ -422,8 +389,7 @@ Partial Public Class billing_billing_aspx
         literal.SetStaticString(4, vbCrLf & "                                        </td>" & vbCrLf & "                                        <td style=""width: 5%;"">" & vbCrLf & "                                            ")
         literal.SetStaticString(5, vbCrLf & "                                        </td>" & vbCrLf & "                                        <td style=""width: 5%; text-align: right;"">" & vbCrLf & "                                            ")
         AddHandler literal.DataBinding, AddressOf __DataBind__control498
-        result = literal
-        Return result
+        Return literal
     End Function
 End Class
 End Namespace

@@ -13,7 +13,6 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControldiv_medIssueList() As HtmlGenericControl
-            Dim result As HtmlGenericControl
             Dim div As HtmlGenericControl = New HtmlGenericControl("div")
             div_medIssueList = div
             div.ID = "div_medIssueList"
@@ -29,13 +28,11 @@ Namespace ASP
             repeater = __BuildControlRptProcedReq()
             parser.AddParsedSubObject(repeater)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
-            result = div
-            Return result
+            Return div
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlBillingGridDiv() As HtmlGenericControl
-            Dim result As HtmlGenericControl
             Dim div As HtmlGenericControl = New HtmlGenericControl("div")
             ' The page field points at this div before its nested div is built, so both fields are
             ' set once this method returns.
@@ -49,8 +46,7 @@ Namespace ASP
             child = __BuildControldiv_medIssueList()
             parser.AddParsedSubObject(child)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
-            result = div
-            Return result
+            Return div
         End Function
 
         ''' <summary>
@@ -70,14 +66,12 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control375() As DataBoundLiteralControl
-            Dim result As DataBoundLiteralControl
             Dim literal As DataBoundLiteralControl = New DataBoundLiteralControl(2, 1)
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                        <body>" & vbCrLf & "                                            <tr>" & vbCrLf & "                                                <td style=""width: 1%;"">" & vbCrLf & "                                                    ")
             literal.SetStaticString(1, vbCrLf & "                                                </td>" & vbCrLf & "                                                <td style=""width: 10%;"">" & vbCrLf & "                                                    ")
             AddHandler literal.DataBinding, AddressOf __DataBind__control375
-            result = literal
-            Return result
+            Return literal
         End Function
 
         ''' <summary>
@@ -97,7 +91,6 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control376() As HtmlInputText
-            Dim result As HtmlInputText
             Dim input As HtmlInputText = New HtmlInputText()
             input.TemplateControl = Me
             DirectCast(input, IAttributeAccessor).SetAttribute("type", "text")
@@ -105,8 +98,7 @@ Namespace ASP
             input.MaxLength = 14
             DirectCast(input, IAttributeAccessor).SetAttribute("style", "width: 87%; text-align: right;")
             AddHandler input.DataBinding, AddressOf __DataBinding__control376
-            result = input
-            Return result
+            Return input
         End Function
 
         ''' <summary>
@@ -126,14 +118,12 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control377() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hidlblProcedurelist"
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control377
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control377(ByVal sender As Object, ByVal e As EventArgs)
@@ -149,14 +139,12 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control378() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hidpdcpde"
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control378
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         Public Sub __DataBinding__control378(ByVal sender As Object, ByVal e As EventArgs)
@@ -172,7 +160,6 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control379() As HtmlInputText
-            Dim result As HtmlInputText
             Dim input As HtmlInputText = New HtmlInputText()
             input.TemplateControl = Me
             DirectCast(input, IAttributeAccessor).SetAttribute("type", "text")
@@ -181,20 +168,17 @@ Namespace ASP
             DirectCast(input, IAttributeAccessor).SetAttribute("style", "width: 90%;")
             ' autocomplete off keeps browsers from offering earlier entries for this box.
             DirectCast(input, IAttributeAccessor).SetAttribute("autocomplete", "off")
-            result = input
-            Return result
+            Return input
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control380() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hfApprovalCode"
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control380
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         ''' <summary>
@@ -253,7 +237,6 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControlrptPtBillSearch() As Repeater
-            Dim result As Repeater
             Dim repeater As Repeater = New Repeater()
             rptPtBillSearch = repeater
             repeater.HeaderTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control373))
@@ -263,13 +246,11 @@ Namespace ASP
             ' RepeaterItem is a naming container, their rendered ids and names get a per-row
             ' prefix.
             repeater.ID = "rptPtBillSearch"
-            result = repeater
-            Return result
+            Return repeater
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlbtOK() As Button
-            Dim result As Button
             Dim button As Button = New Button()
             btOK = button
             ' The skin is applied before the properties below, so CssClass, Text and the rest
@@ -283,13 +264,11 @@ Namespace ASP
             ' depends on the browser.
             button.AccessKey = "O"
             DirectCast(button, IAttributeAccessor).SetAttribute("Style", "margin-left: 40%; width: 100px;")
-            result = button
-            Return result
+            Return button
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControldivPatientBillSerach() As HtmlGenericControl
-            Dim result As HtmlGenericControl
             Dim div As HtmlGenericControl = New HtmlGenericControl("div")
             divPatientBillSerach = div
             div.TemplateControl = Me
@@ -313,13 +292,11 @@ Namespace ASP
             button = __BuildControlbtOK()
             parser.AddParsedSubObject(button)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </div>" & vbCrLf & "                        "))
-            result = div
-            Return result
+            Return div
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControltxtreason() As TextBox
-            Dim result As TextBox
             Dim textBox As TextBox = New TextBox()
             txtreason = textBox
             textBox.TemplateControl = Me
@@ -328,8 +305,7 @@ Namespace ASP
             textBox.ApplyStyleSheetSkin(Me)
             textBox.ID = "txtreason"
             DirectCast(textBox, IAttributeAccessor).SetAttribute("Style", "width: 85%;")
-            result = textBox
-            Return result
+            Return textBox
         End Function
 
         ''' <summary>
@@ -338,11 +314,9 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control383() As ListItem
-            Dim result As ListItem
             Dim item As ListItem = New ListItem()
             item.Text = "--Select--"
-            result = item
-            Return result
+            Return item
         End Function
 
         <DebuggerNonUserCode()>
@@ -353,7 +327,6 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlDdlAuthority() As DropDownList
-            Dim result As DropDownList
             Dim dropDown As DropDownList = New DropDownList()
             DdlAuthority = dropDown
             dropDown.TemplateControl = Me
@@ -365,48 +338,40 @@ Namespace ASP
             Dim width As Unit = New Unit(88.0R, UnitType.Percentage)
             target.Width = width
             __BuildControl__control382(dropDown.Items)
-            result = dropDown
-            Return result
+            Return dropDown
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control385() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As HtmlTableCell = New HtmlTableCell("td")
             cell.Width = "15%"
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl("TPA" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control386() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As HtmlTableCell = New HtmlTableCell("td")
             cell.Width = "5%"
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl(":" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControllblTpa() As Label
-            Dim result As Label
             Dim label As Label = New Label()
             lblTpa = label
             label.ApplyStyleSheetSkin(Me)
             label.ID = "lblTpa"
             label.Text = ""
             DirectCast(label, IAttributeAccessor).SetAttribute("Style", "font-size: 11px;")
-            result = label
-            Return result
+            Return label
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control387() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As HtmlTableCell = New HtmlTableCell("td")
             cell.Width = "30%"
             Dim label As Label
@@ -415,41 +380,34 @@ Namespace ASP
             label = __BuildControllblTpa()
             parser.AddParsedSubObject(label)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control388() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As HtmlTableCell = New HtmlTableCell("td")
             cell.Width = "15%"
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control389() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As HtmlTableCell = New HtmlTableCell("td")
             cell.Width = "5%"
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control390() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As HtmlTableCell = New HtmlTableCell("td")
             cell.Width = "30%"
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         ''' <summary>
@@ -477,14 +435,12 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControltrTpa() As HtmlTableRow
-            Dim result As HtmlTableRow
             Dim row As HtmlTableRow = New HtmlTableRow()
             trTpa = row
             row.TemplateControl = Me
             row.ID = "trTpa"
             __BuildControl__control384(row.Cells)
-            result = row
-            Return result
+            Return row
         End Function
 
         ''' <summary>
@@ -492,7 +448,6 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControllblInsurance() As Label
-            Dim result As Label
             Dim label As Label = New Label()
             lblInsurance = label
             label.TemplateControl = Me
@@ -500,13 +455,11 @@ Namespace ASP
             label.ID = "lblInsurance"
             label.Text = ""
             DirectCast(label, IAttributeAccessor).SetAttribute("Style", "font-size: 11px;")
-            result = label
-            Return result
+            Return label
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControllblPolicy() As Label
-            Dim result As Label
             Dim label As Label = New Label()
             lblPolicy = label
             label.TemplateControl = Me
@@ -514,13 +467,11 @@ Namespace ASP
             label.ID = "lblPolicy"
             label.Text = ""
             DirectCast(label, IAttributeAccessor).SetAttribute("Style", "font-size: 11px;")
-            result = label
-            Return result
+            Return label
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControllblScheme() As Label
-            Dim result As Label
             Dim label As Label = New Label()
             lblScheme = label
             label.TemplateControl = Me
@@ -528,13 +479,11 @@ Namespace ASP
             label.ID = "lblScheme"
             label.Text = ""
             DirectCast(label, IAttributeAccessor).SetAttribute("Style", "font-size: 11px;")
-            result = label
-            Return result
+            Return label
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControllblPolicyNo() As Label
-            Dim result As Label
             Dim label As Label = New Label()
             lblPolicyNo = label
             label.TemplateControl = Me
@@ -542,8 +491,7 @@ Namespace ASP
             label.ID = "lblPolicyNo"
             label.Text = ""
             DirectCast(label, IAttributeAccessor).SetAttribute("Style", "font-size: 11px;")
-            result = label
-            Return result
+            Return label
         End Function
 
         ''' <summary>
@@ -551,7 +499,6 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControlbtnInsurence() As HtmlInputButton
-            Dim result As HtmlInputButton
             Dim button As HtmlInputButton = New HtmlInputButton()
             btnInsurence = button
             ' type "button" renders a plain button, and clicking it does not submit the form by
@@ -561,8 +508,7 @@ Namespace ASP
             button.Value = "New Insurance"
             DirectCast(button, IAttributeAccessor).SetAttribute("class", "NewButton")
             DirectCast(button, IAttributeAccessor).SetAttribute("title", "New Insurance")
-            result = button
-            Return result
+            Return button
         End Function
 
         ''' <summary>
@@ -581,7 +527,6 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control393() As DataBoundLiteralControl
-            Dim result As DataBoundLiteralControl
             Dim literal As DataBoundLiteralControl = New DataBoundLiteralControl(3, 2)
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                    <body>" & vbCrLf & "                                        <tr>" & vbCrLf & "                                            <td class=""TAL"">" & vbCrLf & "                                                ")
@@ -590,8 +535,7 @@ Namespace ASP
             literal.SetStaticString(1, vbCrLf & "                                            </td>" & vbCrLf & "                                            <td class=""TAL"">" & vbCrLf & "                                                <label id=""lbltpa"">")
             literal.SetStaticString(2, "</label>" & vbCrLf & "                                                ")
             AddHandler literal.DataBinding, AddressOf __DataBind__control393
-            result = literal
-            Return result
+            Return literal
         End Function
 
         ''' <summary>
@@ -608,14 +552,12 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control394() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             hidden.ID = "hdninsslno1"
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control394
-            result = hidden
-            Return result
+            Return hidden
         End Function
 
         ''' <summary>
@@ -631,14 +573,12 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control395() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim hidden As HtmlInputHidden = New HtmlInputHidden()
             hidden.TemplateControl = Me
             hidden.ID = "rpthdnsccode"
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             AddHandler hidden.DataBinding, AddressOf __DataBinding__control395
-            result = hidden
-            Return result
+            Return hidden
         End Function
     End Class
 End Namespace
