@@ -333,10 +333,8 @@ Namespace ASP
             dropDown.ApplyStyleSheetSkin(Me)
             dropDown.ID = "DdlAuthority"
             DirectCast(dropDown, IAttributeAccessor).SetAttribute("class", "chooseCombo")
-            Dim target As DropDownList = dropDown
             ' Width is 88% of the containing element, as a percentage Unit, not pixels.
-            Dim width As Unit = New Unit(88.0R, UnitType.Percentage)
-            target.Width = width
+            dropDown.Width = New Unit(88.0R, UnitType.Percentage)
             __BuildControl__control382(dropDown.Items)
             Return dropDown
         End Function
