@@ -83,7 +83,7 @@ Partial Public Class billing_billing_aspx
         Dim Container As IDataItemContainer
         Dim target As Label = CType(sender, Label)
         Container = CType(target.BindingContainer, IDataItemContainer)
-        target.Text = System.Convert.ToString(Eval("pkc_desc").ToString(), System.Globalization.CultureInfo.CurrentCulture)
+        target.Text = Eval("pkc_desc").ToString()
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()> _
