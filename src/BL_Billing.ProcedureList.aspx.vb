@@ -218,7 +218,7 @@ Partial Class BL_Billing
 
 
                                 ' The package's own procedures are loaded through
-                                ' LoadProcedureByPackage. The package amount is taken from the
+                                ' LoadProcedureByPackage. The package name is taken from the
                                 ' grid label only when no list was supplied.
                                 LoadProcedureByPackage(mhCode, pkCode, PtAdmstatus, "", proMastSlno, pac)
 
